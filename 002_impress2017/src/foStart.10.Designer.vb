@@ -1,0 +1,52 @@
+Partial Class foStart
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btPersAdrClpb As System.Windows.Forms.Button
+    Friend WithEvents mnExImExcel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnExExOutlook As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents coFilter As System.Windows.Forms.ComboBox
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ConLiPersGruppe As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents conLiPersGrNachverfolgen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents conLiPersGrUmbenennen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents conLiPersGrDelLink As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents conLiPersGrDelAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnExImObnerel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label68 As System.Windows.Forms.Label
+    Friend WithEvents btArbeitJetztDatum As System.Windows.Forms.Button
+    Friend WithEvents teArbeitJetztDatum As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents teArbeitJetztProzent As System.Windows.Forms.TextBox
+    Friend WithEvents Label67 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents teArbeitVorher As System.Windows.Forms.TextBox
+    Friend WithEvents teGeschlecht As System.Windows.Forms.TextBox
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents teSocialMedia2 As System.Windows.Forms.TextBox
+    Friend WithEvents teStrasse As System.Windows.Forms.TextBox
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents teDringlichkeit As System.Windows.Forms.DomainUpDown
+    Friend WithEvents chErledigt As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnExAnzErledigteRes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnNeuPerson As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator29 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnBeaPers As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnBeaPersStatus As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnBeaPersMail As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator30 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnBeaCopyDB As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnExExcelTabelleAkt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator31 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnExExcelAnrede1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnExExcelAnredeBeruf As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnHiSpenden As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btSerienMail As System.Windows.Forms.Button
+    Friend WithEvents SplitRes As System.Windows.Forms.SplitContainer
+    Friend WithEvents teResNotizen As System.Windows.Forms.TextBox
+    Friend WithEvents picResBox As System.Windows.Forms.PictureBox
+    Friend WithEvents ResWebBrowser As System.Windows.Forms.WebBrowser
+    Friend WithEvents ToolStripSeparator32 As System.Windows.Forms.ToolStripSeparator
+End Class

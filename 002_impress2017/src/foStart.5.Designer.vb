@@ -1,0 +1,52 @@
+Partial Class foStart
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnStart As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnDatenbank As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDaÖffnen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDaSchliessen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusStrip As System.Windows.Forms.StatusStrip
+    Friend WithEvents syListe As System.Windows.Forms.ToolStrip
+    Friend WithEvents coStw As System.Windows.Forms.ComboBox
+    Friend WithEvents coRes As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents coBib As System.Windows.Forms.ComboBox
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnDaNeu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDaLetzteDB As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDaImport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnDaOpenFile1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDaÖffnenSep As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnDaEnd As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnNeu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnNeuRes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnNeuBuch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnBearb As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnBeaVolltext As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnBeaFilter As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnBeaReplace As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnExtra As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDaOpenFile2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDaOpenFile3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDaOpenFile4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDaOpenFile5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDaOpenFile6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDaOpenFile7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDaOpenFile8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnExEinstellungen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HilfeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnHiSupport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnHiImpressum As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents teRes As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents tabMain As System.Windows.Forms.TabControl
+    Friend WithEvents tabRes As System.Windows.Forms.TabPage
+    Friend WithEvents tabBuch As System.Windows.Forms.TabPage
+    Friend WithEvents btResNeu As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btBuchNeu As System.Windows.Forms.ToolStripButton
+    Friend WithEvents liResBib As System.Windows.Forms.ListBox
+    Friend WithEvents coResBib As System.Windows.Forms.ComboBox
+End Class

@@ -1,0 +1,50 @@
+Partial Class foStart
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents coResStw As System.Windows.Forms.ComboBox
+    Friend WithEvents liResStw As System.Windows.Forms.ListBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents teResBuchSeite As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents teResBuchNr As System.Windows.Forms.TextBox
+    Friend WithEvents coResBuchTitel As System.Windows.Forms.ComboBox
+    Friend WithEvents laResBuchTitel As System.Windows.Forms.Label
+    Friend WithEvents teResLink As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents coResAutor As System.Windows.Forms.ComboBox
+    Friend WithEvents laResAutor As System.Windows.Forms.Label
+    Friend WithEvents btResVersionNeu As System.Windows.Forms.Button
+    Friend WithEvents liResVersionen As System.Windows.Forms.ListView
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents teResDatum As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents teResAblageNr As System.Windows.Forms.TextBox
+    Friend WithEvents teResAblage As System.Windows.Forms.TextBox
+    Friend WithEvents teResWert As System.Windows.Forms.TextBox
+    Friend WithEvents coResOrt As System.Windows.Forms.ComboBox
+    Friend WithEvents laResOrt As System.Windows.Forms.Label
+    Friend WithEvents teResTitel As System.Windows.Forms.TextBox
+    Friend WithEvents laRes1 As System.Windows.Forms.Label
+    Friend WithEvents coResArt As System.Windows.Forms.ComboBox
+    Friend WithEvents laResArt As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents teResLinkNotiz As System.Windows.Forms.TextBox
+    Friend WithEvents liResLinks As System.Windows.Forms.ListView
+    Friend WithEvents panelRes As System.Windows.Forms.Panel
+    Friend WithEvents btResNeuPanel As System.Windows.Forms.Button
+    Friend WithEvents btResWord As System.Windows.Forms.Button
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents liResDateiPfad As System.Windows.Forms.ListView
+    Friend WithEvents btResDateiNeu As System.Windows.Forms.Button
+    Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents btResLinkNeu As System.Windows.Forms.Button
+    Friend WithEvents statRes As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents statBuch As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents statPers As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents mnHiAbkAusn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnNeuWordDokument As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+End Class

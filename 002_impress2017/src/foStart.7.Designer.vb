@@ -1,0 +1,51 @@
+Partial Class foStart
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnNeuOutlookAtt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnHiTipps As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnHiChangeImpress2017 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents conResFileToClipboard As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents conResFilePath As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnHiFeedback As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents conResFileFromClipboard As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btResShortKey As System.Windows.Forms.ToolStripButton
+    Friend WithEvents conResBtShortKey As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents conResBtSkNewDate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents conResBtSkWriteDate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents conResPicWinExplor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents conResBtSkAlle As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents panelBuch2 As System.Windows.Forms.Panel
+    Friend WithEvents teBuchNotizen As System.Windows.Forms.TextBox
+    Friend WithEvents btResDel As System.Windows.Forms.Button
+    Friend WithEvents mnExExcelUser As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents nmExExcelUserDefine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnExWordRes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator22 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tabPerson As System.Windows.Forms.TabPage
+    Friend WithEvents PanelPers As System.Windows.Forms.Panel
+    Friend WithEvents btPersStatus As System.Windows.Forms.Button
+    Friend WithEvents btGebDate As System.Windows.Forms.Button
+    Friend WithEvents btOutlGebDate As System.Windows.Forms.Button
+    Friend WithEvents btPersNeuPanel As System.Windows.Forms.Button
+    Friend WithEvents coName As System.Windows.Forms.ComboBox
+    Friend WithEvents coPersGruppe As System.Windows.Forms.ComboBox
+    Friend WithEvents liPersGruppe As System.Windows.Forms.ListBox
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents teGebDate As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents teJahrgang As System.Windows.Forms.TextBox
+    Friend WithEvents teVorname1 As System.Windows.Forms.TextBox
+    Friend WithEvents laVorname As System.Windows.Forms.Label
+    Friend WithEvents laName As System.Windows.Forms.Label
+    Friend WithEvents btGrBibChange As System.Windows.Forms.ToolStripButton
+    Friend WithEvents teAnzeigeName As System.Windows.Forms.TextBox
+    Friend WithEvents laAnzeigeName As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents teMail2 As System.Windows.Forms.TextBox
+    Friend WithEvents teNationalität As System.Windows.Forms.TextBox
+    Friend WithEvents tePartnerNachname As System.Windows.Forms.TextBox
+    Friend WithEvents teTelefon As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,49 @@
+Partial Class foStart
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents teZivilstand As System.Windows.Forms.TextBox
+    Friend WithEvents teMail1 As System.Windows.Forms.TextBox
+    Friend WithEvents tePartnerVorname As System.Windows.Forms.TextBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents laMail1 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents laMail2 As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents teVorname2 As System.Windows.Forms.TextBox
+    Friend WithEvents teLand As System.Windows.Forms.TextBox
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents teOrt As System.Windows.Forms.TextBox
+    Friend WithEvents tePlz As System.Windows.Forms.TextBox
+    Friend WithEvents laPlzOrt As System.Windows.Forms.Label
+    Friend WithEvents teAdrZusatz As System.Windows.Forms.TextBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents laStrasse As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents laPartnerVorname As System.Windows.Forms.Label
+    Friend WithEvents teHandy As System.Windows.Forms.TextBox
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents teAnrede2 As System.Windows.Forms.TextBox
+    Friend WithEvents teAnrede1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents tePartnerAnrede As System.Windows.Forms.TextBox
+    Friend WithEvents teSocialMedia1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents teWebseite As System.Windows.Forms.TextBox
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents teBerufSocialMedia As System.Windows.Forms.TextBox
+    Friend WithEvents teBerufWebseite1 As System.Windows.Forms.TextBox
+    Friend WithEvents teBerufMail1 As System.Windows.Forms.TextBox
+    Friend WithEvents laBerufMail As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents teAusbildung1 As System.Windows.Forms.TextBox
+    Friend WithEvents teBerufAnrede As System.Windows.Forms.TextBox
+    Friend WithEvents teBerufHandy As System.Windows.Forms.TextBox
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents teBerufLand As System.Windows.Forms.TextBox
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents teBerufOrt As System.Windows.Forms.TextBox
+    Friend WithEvents teBerufPlz As System.Windows.Forms.TextBox
+    Friend WithEvents laBerufPlzOrt As System.Windows.Forms.Label
+End Class

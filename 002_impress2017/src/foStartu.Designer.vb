@@ -1,0 +1,50 @@
+Partial Class foStart
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ConResgrRes As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents PanelBuch As System.Windows.Forms.Panel
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents liBuchBib As System.Windows.Forms.ListView
+    Friend WithEvents GrBoxAusgeliehen As System.Windows.Forms.GroupBox
+    Friend WithEvents coBuchGeliehen As System.Windows.Forms.ComboBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents teBuchAuflage As System.Windows.Forms.TextBox
+    Friend WithEvents coBuchHauptGebiet As System.Windows.Forms.ComboBox
+    Friend WithEvents laBuchHauptgebiet As System.Windows.Forms.Label
+    Friend WithEvents coBuchFachgebiet As System.Windows.Forms.ComboBox
+    Friend WithEvents laBuchFachgebiet As System.Windows.Forms.Label
+    Friend WithEvents teBuchUnterTitel As System.Windows.Forms.TextBox
+    Friend WithEvents btBuchKopie As System.Windows.Forms.Button
+    Friend WithEvents btBuchLöschen As System.Windows.Forms.Button
+    Friend WithEvents btBuchNeuPanel As System.Windows.Forms.Button
+    Friend WithEvents coBuchGelesen As System.Windows.Forms.ComboBox
+    Friend WithEvents liBuchStw As System.Windows.Forms.ListView
+    Friend WithEvents coBuchBib As System.Windows.Forms.ComboBox
+    Friend WithEvents coBuchStw As System.Windows.Forms.ComboBox
+    Friend WithEvents teBuchJahr As System.Windows.Forms.TextBox
+    Friend WithEvents laBuchGelesen As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents teBuchISBN As System.Windows.Forms.TextBox
+    Friend WithEvents coBuchAutor As System.Windows.Forms.ComboBox
+    Friend WithEvents laBuchAutor As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents teBuchNr3 As System.Windows.Forms.TextBox
+    Friend WithEvents teBuchNr2 As System.Windows.Forms.TextBox
+    Friend WithEvents teBuchNr1 As System.Windows.Forms.TextBox
+    Friend WithEvents coBuchVerlag As System.Windows.Forms.ComboBox
+    Friend WithEvents laBuchVerlag As System.Windows.Forms.Label
+    Friend WithEvents teBuchTitel As System.Windows.Forms.TextBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents chBuchGeliehen As System.Windows.Forms.CheckBox
+    Friend WithEvents teBuchSpezial As System.Windows.Forms.TextBox
+    Friend WithEvents statErfasst As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents statBearbeitet As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel3 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents btBuchBibSeite As System.Windows.Forms.Button
+    Friend WithEvents btBuchStwSeite As Button
+End Class
