@@ -40,6 +40,25 @@ Public Class foKonvert
 
     End Sub
 
+    ''' <summary>
+    ''' Converts the picked file into a new .accdb file of the same name in the same folder.
+    ''' </summary>
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        vFileDest = Path.ChangeExtension(vFileSource, ".accdb")
+        If File.Exists(vFileDest) Then
+            MessageBox.Show("Die Datei " & vFileDest & " ist bereits vorhanden. Die Konvertierung wird nicht gestartet.", "Datenbank-Konvertierung", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+
+        Label4.Visible = True
+        Application.DoEvents()
+        AdvancedCompactDatabase(vFileSource, vFileDest, "")
+        Label4.Visible = False
+        MessageBox.Show("Die konvertierte Datenbank wurde unter " & vFileDest & " gespeichert.", "Datenbank-Konvertierung", MessageBoxButtons.OK, MessageBoxIcon.Information)
+
+    End Sub
+
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
 
         System.Windows.Forms.Application.Exit()
