@@ -169,6 +169,18 @@ Namespace Global.JetSqlite
             Return result
         End Function
 
+        Friend Function PrimaryColumns(conn As SqliteConnection, table As String) As List(Of String)
+            Dim cols As New List(Of String)
+            Using cmd As New SqliteCommand("PRAGMA table_info(" & Quote(table) & ")", conn)
+                Using r As SqliteDataReader = cmd.ExecuteReader()
+                    While r.Read()
+                        If CLng(r("pk")) > 0 Then cols.Add(CStr(r("name")))
+                    End While
+                End Using
+            End Using
+            Return cols
+        End Function
+
         Friend Function Quote(name As String) As String
             Return """" & name.Replace("""", """""") & """"
         End Function

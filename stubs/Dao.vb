@@ -347,15 +347,7 @@ Namespace Global.Microsoft.Office.Interop.Access.Dao
         End Property
 
         Friend Function PrimaryColumns() As List(Of String)
-            Dim cols As New List(Of String)
-            Using cmd As New SqliteCommand("PRAGMA table_info(" & Jet.Quote(tableName) & ")", Db.Conn)
-                Using r As SqliteDataReader = cmd.ExecuteReader()
-                    While r.Read()
-                        If CLng(r("pk")) > 0 Then cols.Add(CStr(r("name")))
-                    End While
-                End Using
-            End Using
-            Return cols
+            Return Jet.PrimaryColumns(Db.Conn, tableName)
         End Function
 
         Private Function IsAutoIncrement() As Boolean
@@ -689,7 +681,7 @@ Namespace Global.Microsoft.Office.Interop.Access.Dao
                 declared.Add(CStr(c.ExtendedProperties("DeclaredType")))
             Next
             If table <> "" Then
-                Dim pk As List(Of String) = New TableDef(table) With {.Db = db}.PrimaryColumns()
+                Dim pk As List(Of String) = Jet.PrimaryColumns(db.Conn, table)
                 If pk.Count = 1 Then autoColumn = columnNames.FindIndex(Function(n) n <> "__rowid" AndAlso String.Equals(n, pk(0), StringComparison.OrdinalIgnoreCase))
             End If
             rows = dt.Rows.Cast(Of DataRow)().Select(Function(r) r.ItemArray).ToList()
@@ -888,13 +880,13 @@ Namespace Global.Microsoft.Office.Interop.Access.Dao
             Load()
         End Sub
 
-        Public Sub Seek(Comparison As String, Key1 As Object, Optional Key2 As Object = Nothing, Optional Key3 As Object = Nothing)
+        Public Sub Seek(Comparison As String, Key1 As Object, ParamArray MoreKeys() As Object)
             Dim cols As List(Of Integer) = IndexColumns()
-            Dim keys As Object() = {Key1, Key2, Key3}
+            Dim keys As Object() = {Key1}.Concat(MoreKeys.Select(Function(k) If(TypeOf k Is Global.System.Reflection.Missing, Nothing, k))).ToArray()
             mode = 0
             For i As Integer = 0 To rows.Count - 1
                 Dim ok As Boolean = True
-                For k As Integer = 0 To Math.Min(cols.Count, 3) - 1
+                For k As Integer = 0 To Math.Min(cols.Count, keys.Length) - 1
                     If k > 0 AndAlso keys(k) Is Nothing Then Exit For
                     If CompareValues(rows(i)(cols(k)), keys(k)) <> 0 Then ok = False : Exit For
                 Next

@@ -823,6 +823,40 @@ Module ModuleAllg
 
     End Sub
 
+    ''' <summary>
+    ''' Brings the system database up to date: runs the system steps from the one stored in
+    ''' FileOpen.dbSysVersion on and stores the next one after each; "updateSys0006" is current.
+    ''' </summary>
+    Public Sub dbVersionsUpdateSys()
+        rsSysTemp = dbSysDao.OpenRecordset("SELECT * FROM FileOpen")
+        dbSysVersion = rsSysTemp.Fields("dbSysVersion").Value & ""
+
+        Dim habDuAlles As Boolean = False
+        While habDuAlles = False
+            Select Case dbSysVersion
+                Case "", "updateSys0002"
+                    updateSys0002()
+                    dbSysVersion = "updateSys0003"
+                    SaveDbSysVersion()
+                Case "updateSys0003"
+                    updateSys0003()
+                    dbSysVersion = "updateSys0004"
+                    SaveDbSysVersion()
+                Case "updateSys0004"
+                    updateSys0004()
+                    dbSysVersion = "updateSys0005"
+                    SaveDbSysVersion()
+                Case "updateSys0005"
+                    updateSys0005()
+                    dbSysVersion = "updateSys0006"
+                    SaveDbSysVersion()
+                Case Else
+                    habDuAlles = True
+            End Select
+        End While
+
+    End Sub
+
     Public Sub dbVersionsUpdateImpDBs()
         rsSysTemp = dbSysDao.OpenRecordset("SELECT * FROM Optionen WHERE rdbName = '" & Replace(rDbName, "'", "''") & "'")
         dbVersion = rsSysTemp.Fields("dbVersion").Value
@@ -1138,6 +1172,47 @@ Module ModuleAllg
     End Sub
 
     ''' <summary>
+    ''' Upgrade step 3 adds the Ressourcen fields Mail, GrPersAnbinden and Bild, which the resource
+    ''' grid and panel read and no other step adds. A field that exists already is skipped.
+    ''' </summary>
+    Private Sub update0003()
+        foStart.Cursor = Cursors.WaitCursor
+
+        Try
+            If dbConn.State = ConnectionState.Open Then
+                dbConn.Close()
+            End If
+            BackupDatabase(vdbPath)
+
+            Dim dbEn As New DBEngine
+            Dim db As Database = dbEn.OpenDatabase(vdbPath)
+            Dim tdfTemp As TableDef = db.TableDefs("Ressourcen")
+
+            Dim flds(2) As Field
+            flds(0) = tdfTemp.CreateField("Mail", dbText, 255)
+            flds(0).AllowZeroLength = True
+            flds(1) = tdfTemp.CreateField("GrPersAnbinden", dbBoolean)
+            flds(2) = tdfTemp.CreateField("Bild", dbText, 255)
+            flds(2).AllowZeroLength = True
+
+            For i = 0 To 2
+                Try
+                    tdfTemp.Fields.Append(flds(i))
+                Catch ex As Exception
+                    If ex.Message <> "Feld kann nur einmal definiert werden." And ex.Message <> "Cannot define field more than once." Then Throw
+                End Try
+            Next
+
+            db.Close()
+
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Fehler beim Update der Datenbank. Wenden Sie sich an info@helpdesk.example")
+        End Try
+
+        foStart.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
     ''' Upgrade step 4 adds person fields for gender and work history, and adds Erledigt and
     ''' Dringlichkeit to Ressourcen.
     ''' </summary>
@@ -1201,6 +1276,57 @@ Module ModuleAllg
         Catch ex As Exception
             If ex.Message = "Feld kann nur einmal definiert werden." Or ex.Message = "Cannot define field more than once." Then
                 Exit Sub
+            Else
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Fehler beim Update der Datenbank. Wenden Sie sich an info@helpdesk.example")
+            End If
+        End Try
+
+        foStart.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Upgrade step 5 renames the Ressourcen fields Ablage to Kategorie, Nr to Wert and Wertung to
+    ''' Punkte; Wert and Punkte become numbers, their texts are converted with Val.
+    ''' </summary>
+    Private Sub update0005()
+        foStart.Cursor = Cursors.WaitCursor
+
+        Try
+            If dbConn.State = ConnectionState.Open Then
+                dbConn.Close()
+            End If
+            BackupDatabase(vdbPath)
+
+            Dim dbEn As New DBEngine
+            Dim db As Database = dbEn.OpenDatabase(vdbPath)
+            Dim tdfTemp As TableDef = db.TableDefs("Ressourcen")
+
+            tdfTemp.Fields.Append(tdfTemp.CreateField("Wert", dbDouble))
+            tdfTemp.Fields.Append(tdfTemp.CreateField("Punkte", dbDouble))
+            tdfTemp.Fields("Ablage").Name = "Kategorie"
+
+            Dim rsRes As Recordset = db.OpenRecordset("Ressourcen", dbOpenTable)
+            With rsRes
+                Do While Not .EOF
+                    .Edit()
+                    If Not IsDBNull(.Fields("Nr").Value) Then .Fields("Wert").Value = Val(.Fields("Nr").Value)
+                    If Not IsDBNull(.Fields("Wertung").Value) Then .Fields("Punkte").Value = Val(.Fields("Wertung").Value)
+                    .Update()
+                    .MoveNext()
+                Loop
+                .Close()
+            End With
+            tdfTemp.Fields.Delete("Nr")
+            tdfTemp.Fields.Delete("Wertung")
+
+            ' Keeps the in-memory resource select list in step with the renamed columns.
+            sqlgrResSelect = "Ressourcen.ResId, Art, Titel, Notizen, Autor, Ort, Datum, Punkte, Kategorie, Wert, DateiLinks, BuchTitel, BuchSeite, BuchNr, Dringlichkeit, Erledigt, Mail, Bild, GrPersAnbinden, WriteDate, NewDate"
+
+            db.Close()
+
+        Catch ex As Exception
+            If ex.Message = "Feld kann nur einmal definiert werden." Or ex.Message = "Cannot define field more than once." Then
+                Exit Try
             Else
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Fehler beim Update der Datenbank. Wenden Sie sich an info@helpdesk.example")
             End If
@@ -2002,6 +2128,58 @@ Module ModuleAllg
     End Sub
 
     ''' <summary>
+    ''' Searches the file name vDatei under the folder vOrdner ("alle Laufwerke": under every fixed
+    ''' drive) and returns its full path: the only hit, or the one the user picks in foSearch; ""
+    ''' when nothing is found or the choice is cancelled.
+    ''' </summary>
+    Public Function DateiSuchen(ByVal vDatei As String, ByVal vOrdner As String) As String
+        Dim vTreffer As New List(Of String)
+        Dim vOrdnerListe As New Stack(Of String)
+        If vOrdner = "alle Laufwerke" Then
+            For Each nLaufwerk As DriveInfo In DriveInfo.GetDrives()
+                If nLaufwerk.DriveType = DriveType.Fixed Then vOrdnerListe.Push(nLaufwerk.RootDirectory.FullName)
+            Next
+        ElseIf vOrdner <> "" AndAlso Directory.Exists(vOrdner) Then
+            vOrdnerListe.Push(vOrdner)
+        End If
+        Do While vOrdnerListe.Count > 0
+            Dim vAktOrdner As String = vOrdnerListe.Pop()
+            Try
+                vTreffer.AddRange(Directory.GetFiles(vAktOrdner, vDatei))
+                For Each vUnterOrdner As String In Directory.GetDirectories(vAktOrdner)
+                    If (File.GetAttributes(vUnterOrdner) And FileAttributes.ReparsePoint) = 0 Then vOrdnerListe.Push(vUnterOrdner)
+                Next
+            Catch ex As Exception
+                ' Folders that cannot be read are left out of the search.
+            End Try
+        Loop
+
+        If vTreffer.Count <= 1 Then Return If(vTreffer.Count = 1, vTreffer(0), "")
+        foSearch.liSearchDateien.Items.Clear()
+        For Each vPfad As String In vTreffer
+            foSearch.liSearchDateien.Items.Add(vPfad)
+        Next
+        vSearchDatei = ""
+        foSearch.ShowDialog()
+        Return vSearchDatei
+    End Function
+
+    ''' <summary>
+    ''' Sort key of a Bible reference such as "Röm 8,28" or "1Kor 13": book in Bible order, then
+    ''' chapter, then verse (book * 1000000 + chapter * 1000 + verse). Unknown books sort last.
+    ''' </summary>
+    Public Function BibelSort(ByVal vBibStelle As String) As Long
+        Dim vBuecher() As String = Split("1mo 2mo 3mo 4mo 5mo jos ri rut 1sam 2sam 1kön 2kön 1chr 2chr esr neh est hiob ps spr pred hld jes jer klgl hes dan hos joel am obd jona mi nah hab zef hag sach mal " &
+                                          "mt mk lk joh apg röm 1kor 2kor gal eph phil kol 1thess 2thess 1tim 2tim tit phlm 1petr 2petr 1joh 2joh 3joh hebr jak jud offb")
+        Dim m As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(LCase(vBibStelle), "^\s*(\d?)\.?\s*([a-zäöü]+)\.?\s*(\d*)\s*[,:]?\s*(\d*)")
+        Dim vBuch As Integer = 99
+        For i As Integer = 0 To UBound(vBuecher)
+            If (m.Groups(1).Value & m.Groups(2).Value).StartsWith(vBuecher(i)) Then vBuch = i + 1 : Exit For
+        Next
+        Return vBuch * 1000000L + Val(m.Groups(3).Value) * 1000 + Val(m.Groups(4).Value)
+    End Function
+
+    ''' <summary>
     ''' Copies the given Access file into a DbBackup folder beside it. It runs at the start of every
     ''' update step, so each step has its own backup.
     ''' </summary>
@@ -2016,7 +2194,7 @@ Module ModuleAllg
         ' "C:\Daten\DbBackup\impress-dd-MM-yyyy-NNNN.accdb", with today's date and a random
         ' four-digit number. The "- 7" counts the leading backslash plus ".accdb", so the name
         ' part is cut correctly only for a six-character extension.
-        Dim vDbTemp As String = Left(vDB, InStrRev(vDB, "\", Len(vDB) - 1)) & "DbBackup\" & Mid(vDB, InStrRev(vDB, "\") + 1, Len(Mid(vDB, InStrRev(vDB, "\"))) - 7) & "-" & Format(Now(), "dd-MM-yyyy") & "-" & ZufallsZahl & ".accdb"
+        Dim vDbTemp As String = Left(vDB, InStrRev(vDB, "\", Len(vDB) - 1)) & "DbBackup\" & Mid(vDB, InStrRev(vDB, "\") + 1, Len(Mid(vDB, InStrRev(vDB, "\"))) - 7) & "-" & Strings.Format(Now(), "dd-MM-yyyy") & "-" & ZufallsZahl & ".accdb"
         ' File.Copy is called without overwrite, so it throws if a backup with the same date and
         ' random number already exists.
         File.Copy(vDB, vDbTemp)

@@ -2165,6 +2165,51 @@ ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer)
     End Sub
 
     ''' <summary>
+    ''' Runs an SQL command on the connection cn (dbConn for the open database) with the values
+    ''' bound to its "?" placeholders in order; returns the first value of a query, or for other
+    ''' commands the number of rows changed.
+    ''' </summary>
+    Public Function SqlMitWerten(ByVal cn As OleDbConnection, ByVal sql As String, ByVal ParamArray werte() As Object) As Object
+        Dim dbCmd As New OleDbCommand(sql, cn)
+        For Each w In werte
+            dbCmd.Parameters.AddWithValue("", w)
+        Next
+        Dim warZu As Boolean = cn.State = ConnectionState.Closed
+        If warZu Then cn.Open()
+        Try
+            If sql.TrimStart().StartsWith("SELECT", StringComparison.OrdinalIgnoreCase) Then Return dbCmd.ExecuteScalar()
+            Return dbCmd.ExecuteNonQuery()
+        Finally
+            If warZu Then cn.Close()
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Replaces vSuche by vErsatz in the field vFeld of every record of vTabelle (that meets the
+    ''' condition vWhere, when one is given), comparing as vCompare says, and returns how many
+    ''' records were changed.
+    ''' </summary>
+    Public Function ReplaceSql(ByVal vTabelle As String, ByVal vFeld As String, ByVal vSuche As String, ByVal vErsatz As String,
+                               ByVal vWhere As String, ByVal vCompare As CompareMethod) As Long
+        ReplaceSql = 0
+        dbDao = dbEn.OpenDatabase(vdbPath)
+        Dim rsReplace = dbDao.OpenRecordset("SELECT * FROM [" & vTabelle & "]" & If(vWhere <> "", " WHERE " & vWhere, ""))
+        With rsReplace
+            Do While Not .EOF
+                If TypeOf .Fields(vFeld).Value Is String AndAlso InStr(1, .Fields(vFeld).Value, vSuche, vCompare) > 0 Then
+                    .Edit()
+                    .Fields(vFeld).Value = Replace(.Fields(vFeld).Value, vSuche, vErsatz, 1, -1, vCompare)
+                    .Update()
+                    ReplaceSql += 1
+                End If
+                .MoveNext()
+            Loop
+            .Close()
+        End With
+        dbDao.Close()
+    End Function
+
+    ''' <summary>
     ''' Sends a real left click through the system input queue at the screen point (form Left + 100,
     ''' form Top + 142). It moves the user's mouse pointer and clicks whatever window lies under
     ''' that point. It reaches the grid only while foStart is in front and the layout keeps a grid

@@ -97,6 +97,24 @@ Partial Public Class foStart
     End Sub
 
     ''' <summary>
+    ''' Links the keyword in coBuchStw to the current book. A keyword that is not in Stichworte
+    ''' yet is saved there first (GrSpeichern).
+    ''' </summary>
+    Private Sub coBuchStwSub()
+        Dim vStw As String = Trim(coBuchStw.Text)
+        If Len(vStw) = 0 Then Exit Sub
+        coBuchStw.DroppedDown = False
+        dbDao = dbEn.OpenDatabase(vdbPath)
+        Dim vStwId As Long = GrSpeichern(vStw)
+        dbDao.Close()
+        If SqlMitWerten(dbConn, "SELECT count(*) FROM StwBuchVerw WHERE StwId = ? AND BuchId = ?", vStwId, vBuchGridId) = 0 Then
+            SqlMitWerten(dbConn, "INSERT INTO StwBuchVerw (StwId, BuchId) VALUES (?, ?)", vStwId, vBuchGridId)
+        End If
+        LiBuchStw_fill()
+        vKeyCode = Nothing
+    End Sub
+
+    ''' <summary>
     ''' A plain left click loads the page text of the selected keyword for editing. Ctrl+Shift+left
     ''' click removes the keyword's link to this book. SubItems(1) is the page and SubItems(2) the
     ''' id.

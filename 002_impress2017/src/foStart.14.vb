@@ -104,6 +104,42 @@ Partial Public Class foStart
         'Datei öffnen
         FileOpenSeek("Res")
     End Sub
+
+    ''' <summary>
+    ''' Opens the file selected in liResDateiPfad ("Res") or liBuchDateiPfad ("Buch"). A missing
+    ''' file is searched by name under the search folder of the options (DateiSuchen); the path
+    ''' found becomes its new Pfad in File or FileBuch.
+    ''' </summary>
+    Friend Sub FileOpenSeek(ByVal vArt As String)
+        Dim liDatei As ListView = If(vArt = "Res", liResDateiPfad, liBuchDateiPfad)
+        If liDatei.SelectedItems.Count = 0 Then Exit Sub
+        Dim vDatei As String = liDatei.SelectedItems(0).Text
+        Dim vPfad As String = liDatei.SelectedItems(0).SubItems(1).Text
+        Dim vId As Long = Val(liDatei.SelectedItems(0).SubItems(2).Text)
+
+        If Not File.Exists(vPfad & vDatei) Then
+            Dim vOrdner As Object = SqlMitWerten(New OleDbConnection("PROVIDER=Microsoft.ACE.OLEDB.12.0; Data Source=" & vdbSysPath), "SELECT optOrdnerSuche FROM Optionen WHERE rdbName = ?", rDbName)
+            Dim vGefunden As String = DateiSuchen(vDatei, If(IsDBNull(vOrdner), "", vOrdner))
+            If vGefunden = "" Then
+                MessageBox.Show("Die Datei <" & vDatei & "> wurde nicht gefunden.", "Datei nicht gefunden", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Exit Sub
+            End If
+            vPfad = Strings.Left(vGefunden, Len(vGefunden) - Len(vDatei))
+            If vArt = "Res" Then
+                SqlMitWerten(dbConn, "UPDATE File SET Pfad = ? WHERE FileId = ?", vPfad, vId)
+                LiResDateiPfad_fill()
+            Else
+                SqlMitWerten(dbConn, "UPDATE FileBuch SET Pfad = ? WHERE eBookId = ?", vPfad, vId)
+                LiBuchDateiPfad_fill()
+            End If
+        End If
+
+        Try
+            Process.Start(vPfad & vDatei)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Datei kann nicht geöffnet werden", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
     ''' <summary>
     ''' vDelAll True also sends the file to the Recycle Bin; False removes only the database row. An
     ''' item must be selected in liResDateiPfad. Its columns are: Text = file name, SubItems(1) =

@@ -343,6 +343,32 @@ Partial Public Class foStart
         vKeyCode = 0
 
     End Sub
+
+    ''' <summary>
+    ''' Returns the StwId of the keyword vStichwort in the open dbDao, saving it first when it is
+    ''' new: with "(gr)" after its first character as a group. dbDao stays open.
+    ''' </summary>
+    Private Function GrSpeichern(ByVal vStichwort As String) As Long
+        Dim rsStw = dbDao.OpenRecordset("Stichworte", Microsoft.Office.Interop.Access.Dao.RecordsetTypeEnum.dbOpenTable)
+        With rsStw
+            .Index = "Stichwort"
+            .Seek("=", vStichwort)
+            If .NoMatch Then
+                .AddNew()
+                .Fields("Stichwort").Value = vStichwort
+                .Fields("Gruppe").Value = InStr(vStichwort, "(gr)") > 1
+                GrSpeichern = .Fields("StwId").Value
+                .Update()
+                SetComboMain(True, False)
+                SetComboRes(False, True)
+                SetComboBuch(False, True)
+                SetComboPers(False, True)
+            Else
+                GrSpeichern = .Fields("StwId").Value
+            End If
+            .Close()
+        End With
+    End Function
     Private Sub liPersGruppe_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles liPersGruppe.MouseClick
         ' Only a left click with both Shift and Ctrl held reaches liPersGrDel. A plain click only
         ' selects.

@@ -37,9 +37,9 @@ Partial Public Class foStart
                 ' btGrBibChange decides whether liResBib lists Bible references or persons, so the
                 ' heading and the empty text follow it.
                 If btGrBibChange.Checked = False Then
-                    vString = Left(vString, Len(vString) - 2) & zs & "Unter folgenden Bibelstellen abgelegt: "
+                    vString = Strings.Left(vString, Len(vString) - 2) & zs & "Unter folgenden Bibelstellen abgelegt: "
                 Else
-                    vString = Left(vString, Len(vString) - 2) & zs & "Folgende Personen sind zugeordnet: "
+                    vString = Strings.Left(vString, Len(vString) - 2) & zs & "Folgende Personen sind zugeordnet: "
                 End If
                 If liResBib.Items.Count = 0 Then
                     If btGrBibChange.Checked = False Then
@@ -51,7 +51,7 @@ Partial Public Class foStart
                     For i = liResBib.Items.Count - 1 To 0 Step -1
                         vString = vString & liResBib.Items(i) & ", "
                     Next i
-                    vString = Left(vString, Len(vString) - 2) & zs
+                    vString = Strings.Left(vString, Len(vString) - 2) & zs
                 End If
                 vString = vString & "Notizen:" & zs & teResNotizen.Text & zs & zs
                 objRange.Text = vString
@@ -98,7 +98,7 @@ Partial Public Class foStart
                     vString = vString & i.Text & ", "
                 Next i
 
-                vString = Left(vString, Len(vString) - 2) & zs & "Unter folgenden Bibelstellen abgelegt: "
+                vString = Strings.Left(vString, Len(vString) - 2) & zs & "Unter folgenden Bibelstellen abgelegt: "
                 If liBuchBib.Items.Count = 0 Then
                     vString = vString & " keine Bibelstellen zugeordnet" & zs
                 Else
@@ -106,7 +106,7 @@ Partial Public Class foStart
                         vString = vString & i.Text & ", "
                     Next i
 
-                    vString = Left(vString, Len(vString) - 2) & zs
+                    vString = Strings.Left(vString, Len(vString) - 2) & zs
                 End If
 
                 ' No trailing line breaks are added because no pictures follow a book record.
@@ -128,7 +128,7 @@ Partial Public Class foStart
                     For i = liPersGruppe.Items.Count - 1 To 0 Step -1
                         vString = vString & liPersGruppe.Items(i) & ", "
                     Next i
-                    vString = Left(vString, Len(vString) - 2) & zs
+                    vString = Strings.Left(vString, Len(vString) - 2) & zs
                 End If
 
                 vString = vString & "Notizen:" & zs & tePersNotizen.Text & zs & zs

@@ -205,7 +205,7 @@ Partial Public Class foStart
             LiResDateiPfad_fill(Nothing)
             LiResLinks_fill()
             coResStw.Text = "Stichwort wählen / eingeben"
-            LiResVersionen()
+            ModuleDataBinding.LiResVersionen()
 
         Catch ex As Exception
             ' Only exceptions whose message starts with this German text are shown to the user.

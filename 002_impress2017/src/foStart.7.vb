@@ -288,6 +288,53 @@ Partial Public Class foStart
       dbDao.Close()
    End Sub
 
+   ''' <summary>
+   ''' Links the keyword in coResStw to the current resource. A keyword that is not in Stichworte
+   ''' yet is saved there first (GrSpeichern).
+   ''' </summary>
+   Private Sub coResStwSub()
+      Dim vStw As String = Trim(coResStw.Text)
+      If Len(vStw) = 0 Then Exit Sub
+      coResStw.DroppedDown = False
+      dbDao = dbEn.OpenDatabase(vdbPath)
+      Dim vStwId As Long = GrSpeichern(vStw)
+      dbDao.Close()
+      If SqlMitWerten(dbConn, "SELECT count(*) FROM StwResVerw WHERE StwId = ? AND ResId = ?", vStwId, vResGridId) = 0 Then
+         SqlMitWerten(dbConn, "INSERT INTO StwResVerw (StwId, ResId) VALUES (?, ?)", vStwId, vResGridId)
+      End If
+      LiResStw_fill()
+      vKeyCode = Nothing
+   End Sub
+
+   ''' <summary>
+   ''' Returns the BibId of the Bible reference vBibStelle. A reference that is not in
+   ''' Bibelstellen yet is saved there, with its Sort key (BibelSort), once the user agrees;
+   ''' 0 when the user declines.
+   ''' </summary>
+   Private Function coResBib_NeueBibelstelle(ByVal vBibStelle As String) As Long
+      coResBib_NeueBibelstelle = 0
+      dbDao = dbEn.OpenDatabase(vdbPath)
+      Dim rsBib = dbDao.OpenRecordset("Bibelstellen", Microsoft.Office.Interop.Access.Dao.RecordsetTypeEnum.dbOpenTable)
+      With rsBib
+         .Index = "Bibelstelle"
+         .Seek("=", vBibStelle)
+         If Not .NoMatch Then
+            coResBib_NeueBibelstelle = .Fields("BibId").Value
+         ElseIf MessageBox.Show("Die Bibelstelle <" & vBibStelle & "> ist noch nicht erfasst. Soll sie neu gespeichert werden?", "Neue Bibelstelle", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+            .AddNew()
+            .Fields("Bibelstelle").Value = vBibStelle
+            .Fields("Sort").Value = BibelSort(vBibStelle)
+            coResBib_NeueBibelstelle = .Fields("BibId").Value
+            .Update()
+            SetComboMain(False, True)
+            SetComboRes(False, False, True)
+            SetComboBuch(False, False, True)
+         End If
+         .Close()
+      End With
+      dbDao.Close()
+   End Function
+
    Private Sub grRes_ColumnHeaderMouseClick(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles grRes.ColumnHeaderMouseClick
       Dim vCol As String
       Dim vSortorder As String

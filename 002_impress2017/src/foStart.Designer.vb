@@ -63,7 +63,7 @@ Partial Class foStart
         Me.Seperator = New System.Windows.Forms.ToolStripSeparator()
         Me.mnExImport = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnExImExcel = New System.Windows.Forms.ToolStripMenuItem()
-        Me.mnExImChrischona = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnExImObnerel = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
         Me.mnExExOutlook = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnExExport = New System.Windows.Forms.ToolStripMenuItem()
@@ -864,7 +864,7 @@ Partial Class foStart
         '
         'mnExImport
         '
-        Me.mnExImport.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnExImExcel, Me.mnExImChrischona, Me.ToolStripSeparator3, Me.mnExExOutlook})
+        Me.mnExImport.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnExImExcel, Me.mnExImObnerel, Me.ToolStripSeparator3, Me.mnExExOutlook})
         Me.mnExImport.Enabled = False
         Me.mnExImport.Name = "mnExImport"
         Me.mnExImport.Size = New System.Drawing.Size(349, 34)
@@ -876,11 +876,11 @@ Partial Class foStart
         Me.mnExImExcel.Size = New System.Drawing.Size(468, 34)
         Me.mnExImExcel.Text = "Datenimport aus Excel / adcase..."
         '
-        'mnExImChrischona
+        'mnExImObnerel
         '
-        Me.mnExImChrischona.Name = "mnExImChrischona"
-        Me.mnExImChrischona.Size = New System.Drawing.Size(468, 34)
-        Me.mnExImChrischona.Text = "Chrischona Schweiz, Datenimport..."
+        Me.mnExImObnerel.Name = "mnExImObnerel"
+        Me.mnExImObnerel.Size = New System.Drawing.Size(468, 34)
+        Me.mnExImObnerel.Text = "Chrischona Schweiz, Datenimport..."
         '
         'ToolStripSeparator3
         '

@@ -148,7 +148,7 @@ Partial Public Class foStart
             With NeuerTermin
                 ' Builds the date as text from day, month and the chosen year. For a birth date of
                 ' 05.03.1970 and the year 2025 this gives "05.03.2025".
-                .Start = Format(gebtag, "dd.MM.") & gebJahr
+                .Start = Strings.Format(gebtag, "dd.MM.") & gebJahr
                 ' The subject shows the full original birth date, including the birth year.
                 .Subject = "GebTag: " & teAnzeigeName.Text & " (" & gebtag & ")"
                 .AllDayEvent = True
