@@ -190,7 +190,7 @@ Namespace Global.Microsoft.Office.Interop.Access.Dao
         End Sub
 
         Public Function OpenRecordset(Name As String, Optional Type As Object = Nothing, Optional Options As Object = Nothing, Optional LockEdit As Object = Nothing) As Recordset
-            Return New Recordset(Me, Name, If(Type Is Nothing, 0, CInt(Type)))
+            Return New Recordset(Me, Name, If(Type Is Nothing OrElse TypeOf Type Is Global.System.Reflection.Missing, 0, CInt(Type)))
         End Function
 
         Public Sub Close()

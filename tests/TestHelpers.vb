@@ -8,16 +8,27 @@ Public Module TestHelpers
     ''' <summary>The texts of the message boxes answered during the last Answering call.</summary>
     Public ReadOnly Shown As New List(Of String)
 
-    ''' <summary>Runs an action and answers each message box it shows with the next of the given results.</summary>
-    Public Sub Answering(action As Action, ParamArray answers() As DialogResult)
+    ''' <summary>
+    ''' Runs an action and answers each message box or file dialog it shows with the next answer:
+    ''' a DialogResult for a message box, a file path for a file dialog (OK otherwise).
+    ''' </summary>
+    Public Sub Answering(action As Action, ParamArray answers() As Object)
         Shown.Clear()
-        Dim queue As New Queue(Of DialogResult)(answers)
+        Dim queue As New Queue(Of Object)(answers)
         Dim t As New Timer() With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
-                                       Shown.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & MessageText(f))
-                                       f.DialogResult = If(queue.Count > 0, queue.Dequeue(), DialogResult.OK)
+                                   If Not f.Visible Then Continue For
+                                   If f.GetType().Name = "MessageBoxForm" Then
+                                       Shown.Add(f.Text & ": " & MessageText(f))
+                                       f.DialogResult = If(queue.Count > 0, CType(queue.Dequeue(), DialogResult), DialogResult.OK)
+                                   ElseIf f.GetType().Name = "DialogForm" AndAlso queue.Count > 0 AndAlso TypeOf queue.Peek() Is String Then
+                                       Dim file As String = CStr(queue.Dequeue())
+                                       Dim all = Descendants(f)
+                                       For Each c In all.OfType(Of ComboBox)().Where(Function(x) x.DropDownStyle = ComboBoxStyle.DropDown AndAlso x.GetType() Is GetType(ComboBox))
+                                           c.Text = file
+                                       Next
+                                       all.OfType(Of Button)().First(Function(b) {"Öffnen", "Speichern", "Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
                                    End If
                                Next
                            End Sub
@@ -34,6 +45,22 @@ Public Module TestHelpers
         Dim fi = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         If fi Is Nothing Then Return ""
         Return " " & CStr(fi.GetValue(f))
+    End Function
+
+    Private Function Descendants(c As Control) As List(Of Control)
+        Dim all As New List(Of Control)
+        For Each child As Control In c.Controls
+            all.Add(child)
+            all.AddRange(Descendants(child))
+        Next
+        Return all
+    End Function
+
+    ''' <summary>Calls a member of the program that is not public, as its event would.</summary>
+    Public Function Run(target As Object, member As String, ParamArray args() As Object) As Object
+        Dim t As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
+        Dim m = t.GetMethod(member, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.IgnoreCase)
+        Return m.Invoke(If(TypeOf target Is Type, Nothing, target), args)
     End Function
 
     Public Function NewFolder() As String

@@ -2184,6 +2184,8 @@ Module ModuleAllg
     ''' update step, so each step has its own backup.
     ''' </summary>
     Public Sub BackupDatabase(ByVal vDB As String)
+        ' A path with "/" (as file dialogs give it outside Windows) is cut at "\" like any other.
+        vDB = Replace(vDB, "/", "\")
         ' The search starts at Len(vDB) - 1, so a trailing backslash is skipped. For
         ' "C:\Daten\impress.accdb", Left(...) gives "C:\Daten\" and the backup folder is
         ' "C:\Daten\DbBackup".

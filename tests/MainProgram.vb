@@ -1,0 +1,50 @@
+Imports impress_2017
+
+''' <summary>The main program's window, started once for all tests, with its support files in a fresh user folder.</summary>
+Public Module MainProgram
+
+    Private window As foStart
+    Public ReadOnly Bin As String = Path.GetDirectoryName(New Uri(GetType(MainProgram).Assembly.CodeBase).LocalPath)
+    Public UserFolder As String
+
+    Public Function Start() As foStart
+        If window IsNot Nothing Then Return window
+        Dim config As String = NewFolder()
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", config)
+        UserFolder = Path.Combine(config, "pelvoza", "impress2017")
+        Directory.CreateDirectory(UserFolder)
+        For Each f In {"impress2017Sys.accdb", "impressPlzChDA.accdb"}
+            File.Copy(Path.Combine(Bin, f), Path.Combine(UserFolder, f))
+        Next
+        ' New databases are copies of the template in the program folder, which is the test host's here.
+        File.Copy(Path.Combine(Bin, "impressNeuDb.accdb"), Path.Combine(Application.StartupPath, "impressNeuDb.accdb"), True)
+        window = Global.impress_2017.My.MyProject.Forms.foStart
+        window.Show()
+        Application.DoEvents()
+        Return window
+    End Function
+
+    ''' <summary>Datenbank ▸ Neu, saved as the given file; returns its path.</summary>
+    Public Function NewDatabase(Optional name As String = "Test") As String
+        Dim fo As foStart = Start()
+        Dim file As String = Path.Combine(NewFolder(), name & ".accdb")
+        Answering(Sub() fo.mnDaNeu.PerformClick(), file)
+        Pump()
+        Return file
+    End Function
+
+    ''' <summary>Lets the window handle what is queued (keys sent, clicks, timers).</summary>
+    Public Sub Pump()
+        For i As Integer = 1 To 20
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Next
+    End Sub
+
+    Public ReadOnly Property SysDb As String
+        Get
+            Return Path.Combine(UserFolder, "impress2017Sys.accdb")
+        End Get
+    End Property
+
+End Module
