@@ -33,6 +33,21 @@ Public Module MainProgram
         Return file
     End Function
 
+    ''' <summary>Neu ▸ Ressource, with Art and Titel, saved through the panel: the new resource is the one shown.</summary>
+    Public Sub NewResource(art As String, titel As String)
+        Dim fo As foStart = Start()
+        Answering(Sub() fo.mnNeuRes.PerformClick())
+        fo.coResArt.Text = art
+        fo.teResTitel.Text = titel
+        Answering(Sub() fo.btResNeuPanel.PerformClick())
+        Pump()
+    End Sub
+
+    ''' <summary>Presses a key in a control, as the user would.</summary>
+    Public Sub Press(target As Control, handler As String, key As Keys)
+        Run(Start(), handler, target, New KeyEventArgs(key))
+    End Sub
+
     ''' <summary>Lets the window handle what is queued (keys sent, clicks, timers).</summary>
     Public Sub Pump()
         For i As Integer = 1 To 20

@@ -593,7 +593,7 @@ Module ModuleAllg
     End Sub
 
     Public Function ZufallsZahl()
-        Dim zahl As Random = New Random
+        Static zahl As Random = New Random
         ' The upper bound of Next is exclusive, so the result is 1000 to 9998.
         Return zahl.Next(1000, 9999)
     End Function
