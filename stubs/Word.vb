@@ -139,7 +139,9 @@ Namespace Global.Microsoft.Office.Interop.Word
             name = name.Substring(Math.Max(name.LastIndexOf("\"c), name.LastIndexOf("/"c)) + 1)
             name = System.IO.Path.GetFileNameWithoutExtension(name)
             If name = "" Then name = "document-" & Number
-            WriteText(name)
+            Dim text As String = WriteText(name)
+            ' The saved document stands at its own path too, as plain text.
+            If FileName IsNot Nothing Then System.IO.File.WriteAllText(CStr(FileName), text)
         End Sub
 
         Public Sub SaveAs2(Optional FileName As Object = Nothing, Optional FileFormat As Object = Nothing)
@@ -151,7 +153,7 @@ Namespace Global.Microsoft.Office.Interop.Word
         End Sub
 
         ''' <summary>Writes the text, then each table cell that was used as a "[table t, cell r,c]" line followed by its text.</summary>
-        Friend Sub WriteText(baseName As String)
+        Friend Function WriteText(baseName As String) As String
             Dim sb As New StringBuilder(Body.Text)
             For t = 0 To TableList.Count - 1
                 For Each row In TableList(t).CellMap
@@ -166,7 +168,8 @@ Namespace Global.Microsoft.Office.Interop.Word
             Dim folder = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "impress2017-office")
             System.IO.Directory.CreateDirectory(folder)
             System.IO.File.WriteAllText(System.IO.Path.Combine(folder, baseName & ".txt"), text)
-        End Sub
+            Return text
+        End Function
     End Class
 
     ''' <summary>A stretch of a text (a document's or a table cell's), from a start to an end position.</summary>

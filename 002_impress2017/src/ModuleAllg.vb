@@ -1104,18 +1104,7 @@ Module ModuleAllg
             TdfStw.Fields.Append(flds5)
             db.Close()
 
-            ' Datenbank kopieren damit die Laufzeit kleiner wird
-            Dim imp2017TEMP As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\Imp2017Compact.accdb"
-            File.Copy(vdbPath, imp2017TEMP, True)
-            My.Computer.FileSystem.DeleteFile(vdbPath, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
-
-            Dim dbtemp As DBEngine = New DBEngine()
-            dbtemp.CompactDatabase(imp2017TEMP, vdbPath)
-            dbtemp = Nothing
-            My.Computer.FileSystem.DeleteFile(imp2017TEMP, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
-
-            ' Points the working connection back at the compacted file.
-            dbConn.ConnectionString = "PROVIDER=Microsoft.ACE.OLEDB.12.0; Data Source=" & vdbPath
+            DatenbankKomprimieren()
 
             foStart.UseWaitCursor = False
 
@@ -1130,6 +1119,25 @@ Module ModuleAllg
         End Try
         foStart.Cursor = Cursors.Default
 
+    End Sub
+
+    ''' <summary>
+    ''' Compacts the closed database vdbPath: a copy in the temporary folder is compacted back onto
+    ''' vdbPath, whose old file goes to the recycle bin.
+    ''' </summary>
+    Public Sub DatenbankKomprimieren()
+        ' Datenbank kopieren damit die Laufzeit kleiner wird
+        Dim imp2017TEMP As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\Imp2017Compact.accdb"
+        File.Copy(vdbPath, imp2017TEMP, True)
+        My.Computer.FileSystem.DeleteFile(vdbPath, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
+
+        Dim dbtemp As DBEngine = New DBEngine()
+        dbtemp.CompactDatabase(imp2017TEMP, vdbPath)
+        dbtemp = Nothing
+        My.Computer.FileSystem.DeleteFile(imp2017TEMP, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
+
+        ' Points the working connection back at the compacted file.
+        dbConn.ConnectionString = "PROVIDER=Microsoft.ACE.OLEDB.12.0; Data Source=" & vdbPath
     End Sub
 
     ''' <summary>
@@ -2128,11 +2136,12 @@ Module ModuleAllg
     End Sub
 
     ''' <summary>
-    ''' Searches the file name vDatei under the folder vOrdner ("alle Laufwerke": under every fixed
-    ''' drive) and returns its full path: the only hit, or the one the user picks in foSearch; ""
-    ''' when nothing is found or the choice is cancelled.
+    ''' Searches the file name vDatei under the search folder of the options (optOrdnerSuche;
+    ''' "alle Laufwerke": under every fixed drive) and returns its full path: the only hit, or the
+    ''' one the user picks in foSearch; "" when nothing is found or the choice is cancelled.
     ''' </summary>
-    Public Function DateiSuchen(ByVal vDatei As String, ByVal vOrdner As String) As String
+    Public Function DateiSuchen(ByVal vDatei As String) As String
+        Dim vOrdner As String = SqlMitWerten(New OleDb.OleDbConnection("PROVIDER=Microsoft.ACE.OLEDB.12.0; Data Source=" & vdbSysPath), "SELECT optOrdnerSuche FROM Optionen WHERE rdbName = ?", rDbName) & ""
         Dim vTreffer As New List(Of String)
         Dim vOrdnerListe As New Stack(Of String)
         If vOrdner = "alle Laufwerke" Then

@@ -170,11 +170,10 @@ Partial Public Class foOption
             Dim wordApp As Word.Application
             Try
                 ' A running Word instance is reused. If none is running, GetActiveObject throws
-                ' and a new instance is started from its class ID.
+                ' and a new instance is started.
                 wordApp = CType(Marshal.GetActiveObject("Word.Application"), Word.Application)
             Catch
-                wordApp = CType(Activator.CreateInstance(Marshal.GetTypeFromCLSID( _
-                    New Guid("000209FF-0000-0000-C000-000000000046"))), Word.Application)
+                wordApp = New Word.Application
             End Try
 
 
@@ -215,6 +214,98 @@ Partial Public Class foOption
             End With
 
         End If
+    End Sub
+
+    ''' <summary>
+    ''' "Reorganisieren Datenbank": after a backup, removes the keywords, groups and Bible references
+    ''' that nothing links any more and the link rows whose record is gone, compacts the file and
+    ''' opens it again.
+    ''' </summary>
+    Private Sub btDbReorg_Click(sender As Object, e As EventArgs) Handles btDbReorg.Click
+        If MessageBox.Show("Die Datenbank wird gesichert, nicht zugeordnete Stichworte, Gruppen und Bibelstellen werden entfernt und die Datenbank wird komprimiert. Möchten Sie fortfahren?", "Reorganisieren Datenbank", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
+        Me.Cursor = Cursors.WaitCursor
+        If dbConn.State = ConnectionState.Open Then dbConn.Close()
+        BackupDatabase(vdbPath)
+
+        Dim vAnzahl As Long = 0
+        dbDao = dbEn.OpenDatabase(vdbPath)
+        For Each vSql As String In {"DELETE FROM StwResVerw WHERE ResId NOT IN (SELECT ResId FROM Ressourcen) OR StwId NOT IN (SELECT StwId FROM Stichworte)",
+                                   "DELETE FROM StwBuchVerw WHERE BuchId NOT IN (SELECT BuchId FROM Bücher) OR StwId NOT IN (SELECT StwId FROM Stichworte)",
+                                   "DELETE FROM PersStwVerw WHERE PersId NOT IN (SELECT PersId FROM Personen) OR StwId NOT IN (SELECT StwId FROM Stichworte)",
+                                   "DELETE FROM BibResVerw WHERE ResId NOT IN (SELECT ResId FROM Ressourcen) OR BibId NOT IN (SELECT BibId FROM Bibelstellen)",
+                                   "DELETE FROM BibBuchVerw WHERE BuchId NOT IN (SELECT BuchId FROM Bücher) OR BibId NOT IN (SELECT BibId FROM Bibelstellen)",
+                                   "DELETE FROM PersResVerw WHERE PersId NOT IN (SELECT PersId FROM Personen) OR ResId NOT IN (SELECT ResId FROM Ressourcen)",
+                                   "DELETE FROM Stichworte WHERE StwId NOT IN (SELECT StwId FROM StwResVerw) AND StwId NOT IN (SELECT StwId FROM StwBuchVerw) AND StwId NOT IN (SELECT StwId FROM PersStwVerw)",
+                                   "DELETE FROM Bibelstellen WHERE BibId NOT IN (SELECT BibId FROM BibResVerw) AND BibId NOT IN (SELECT BibId FROM BibBuchVerw)"}
+            dbDao.Execute(vSql)
+            vAnzahl += dbDao.RecordsAffected
+        Next
+        dbDao.Close()
+
+        DatenbankKomprimieren()
+        dbDao = dbEn.OpenDatabase(vdbPath)
+
+        SetComboMain(True, True)
+        SetComboRes(True)
+        SetComboBuch(True)
+        SetComboPers(True, True)
+        DataCount()
+        grFill_optTabMain()
+        Me.Cursor = Cursors.Default
+        MessageBox.Show(vAnzahl & " Einträge wurden entfernt und die Datenbank wurde komprimiert.", "Reorganisieren Datenbank", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    ''' <summary>
+    ''' "Suche Starten...": every file linked in File or FileBuch that is missing is searched by name
+    ''' under the search folder (DateiSuchen); the path found replaces the link's Pfad.
+    ''' </summary>
+    Private Sub btOptAutoDateiSuche_Click(sender As Object, e As EventArgs) Handles btOptAutoDateiSuche.Click
+        Dim vErsetzt As Integer = 0
+        For Each vTabelle As String In {"File", "FileBuch"}
+            Dim vId As String = If(vTabelle = "File", "FileId", "eBookId")
+            Dim dtDateien As New DataTable
+            Dim daDateien As New OleDb.OleDbDataAdapter("SELECT " & vId & ", Datei, Pfad FROM " & vTabelle, dbConn)
+            daDateien.Fill(dtDateien)
+            ProgressBar.Maximum = Math.Max(dtDateien.Rows.Count, 1)
+            ProgressBar.Value = 0
+            For Each vZeile As DataRow In dtDateien.Rows
+                ProgressBar.Value += 1
+                If File.Exists(vZeile("Pfad").ToString & vZeile("Datei").ToString) Then Continue For
+                Dim vGefunden As String = DateiSuchen(vZeile("Datei").ToString)
+                If vGefunden = "" Then Continue For
+                SqlMitWerten(dbConn, "UPDATE " & vTabelle & " SET Pfad = ? WHERE " & vId & " = ?", Strings.Left(vGefunden, Len(vGefunden) - Len(vZeile("Datei").ToString)), vZeile(vId))
+                laDateipfad.Text = "Dateipfad ersetzt: " & vGefunden
+                laDateipfad.Visible = True
+                Application.DoEvents()
+                vErsetzt += 1
+            Next
+        Next
+        MessageBox.Show(vErsetzt & " Dateipfade wurden ersetzt.", "Suche verlorener Dateiverknüpfungen", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    ''' <summary>
+    ''' "Konvertieren...": each linked Word file of the old format (.doc) is converted
+    ''' (ConversWordDateien), and its link in File or FileBuch then names the new .docx file.
+    ''' </summary>
+    Private Sub btConversOffice_Click(sender As Object, e As EventArgs) Handles btConversOffice.Click
+        If MessageBox.Show("impress konvertiert alle alten Word-Dateien (*.doc) der Datenbank in das aktuelle Format (*.docx). Möchten Sie fortfahren?", "Konvertiert alte WORD-Dateien der aktuellen Festplatte", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
+        Dim vKonvertiert As Integer = 0
+        For Each vTabelle As String In {"File", "FileBuch"}
+            Dim vId As String = If(vTabelle = "File", "FileId", "eBookId")
+            Dim dtDateien As New DataTable
+            Dim daDateien As New OleDb.OleDbDataAdapter("SELECT " & vId & ", Datei, Pfad FROM " & vTabelle & " WHERE Datei LIKE '%.doc'", dbConn)
+            daDateien.Fill(dtDateien)
+            For Each vZeile As DataRow In dtDateien.Rows
+                Dim vDatei As String = vZeile("Pfad").ToString & vZeile("Datei").ToString
+                If Not File.Exists(vDatei) Then Continue For
+                ConversWordDateien(vDatei)
+                If File.Exists(vDatei & "x") Then
+                    SqlMitWerten(dbConn, "UPDATE " & vTabelle & " SET Datei = ? WHERE " & vId & " = ?", vZeile("Datei").ToString & "x", vZeile(vId))
+                    vKonvertiert += 1
+                End If
+            Next
+        Next
+        MessageBox.Show(vKonvertiert & " Word-Dateien wurden konvertiert.", "Konvertiert alte WORD-Dateien der aktuellen Festplatte", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
     Private Sub BtDataBase_Click(sender As System.Object, e As System.EventArgs) Handles BtDataBase.Click

@@ -118,8 +118,7 @@ Partial Public Class foStart
         Dim vId As Long = Val(liDatei.SelectedItems(0).SubItems(2).Text)
 
         If Not File.Exists(vPfad & vDatei) Then
-            Dim vOrdner As Object = SqlMitWerten(New OleDbConnection("PROVIDER=Microsoft.ACE.OLEDB.12.0; Data Source=" & vdbSysPath), "SELECT optOrdnerSuche FROM Optionen WHERE rdbName = ?", rDbName)
-            Dim vGefunden As String = DateiSuchen(vDatei, If(IsDBNull(vOrdner), "", vOrdner))
+            Dim vGefunden As String = DateiSuchen(vDatei)
             If vGefunden = "" Then
                 MessageBox.Show("Die Datei <" & vDatei & "> wurde nicht gefunden.", "Datei nicht gefunden", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub

@@ -73,6 +73,52 @@ Partial Public Class foStart
         Dim vNewVersionId As Integer = Val(liResVersionen.SelectedItems(0).SubItems(3).Text)
     End Sub
 
+    ''' <summary>
+    ''' "+" at Versionen: the current resource is kept as a version and a further version of it is
+    ''' added, a copy with the same VersionId and the next VersionNr whose Ort, Datum, Punkte,
+    ''' Kategorie and Wert the user then fills in; its links are copied. The new version is shown.
+    ''' </summary>
+    Private Sub btResVersionNeu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btResVersionNeu.Click
+        If vResGridId = 0 Or vNeuRB Then Exit Sub
+        Dim vAltResId As Integer = vResGridId
+        Dim vVersionId As Integer = Val(SqlMitWerten(dbConn, "SELECT VersionId FROM Ressourcen WHERE ResId = ?", vAltResId) & "")
+        If vVersionId = 0 Then
+            vVersionId = Val(SqlMitWerten(dbConn, "SELECT Max(VersionId) FROM Ressourcen") & "") + 1
+            SqlMitWerten(dbConn, "UPDATE Ressourcen SET VersionId = ?, VersionNr = 1 WHERE ResId = ?", vVersionId, vAltResId)
+        End If
+        Dim vVersionNr As Integer = Val(SqlMitWerten(dbConn, "SELECT Max(VersionNr) FROM Ressourcen WHERE VersionId = ?", vVersionId) & "") + 1
+
+        coResOrt.Text = ""
+        teResDatum.Text = ""
+        teResWert.Text = ""
+        teResAblage.Text = ""
+        teResAblageNr.Text = ""
+        SaveNewRes(vVersionId, vVersionNr)
+
+        SqlMitWerten(dbConn, "UPDATE Ressourcen SET Anzeigen = False WHERE VersionId = ? AND ResId <> ?", vVersionId, vResGridId)
+        Dim db As Database = dbEn.OpenDatabase(vdbPath)
+        SaveResStwBibFileWeb(vAltResId, vResGridId, db)
+        db.Close()
+        grRes_ClickAction()
+    End Sub
+
+    ''' <summary>
+    ''' Double click on a version: it becomes the version that the grid and the panel show.
+    ''' </summary>
+    Private Sub liResVersionen_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles liResVersionen.MouseDoubleClick
+        If liResVersionen.SelectedItems.Count = 0 Or vNeuRB Then Exit Sub
+        Dim vResId As Integer = Val(liResVersionen.SelectedItems(0).SubItems(3).Text)
+        Dim vVersionId As Integer = Val(SqlMitWerten(dbConn, "SELECT VersionId FROM Ressourcen WHERE ResId = ?", vResId) & "")
+        SqlMitWerten(dbConn, "UPDATE Ressourcen SET Anzeigen = False WHERE VersionId = ?", vVersionId)
+        SqlMitWerten(dbConn, "UPDATE Ressourcen SET Anzeigen = True WHERE ResId = ?", vResId)
+
+        sqlgrResFrom = "Ressourcen"
+        sqlgrResWhere = "Ressourcen.ResId= " & vResId & " AND Erledigt=" & optResErledigt
+        grResFill(False)
+        grRes.Rows(0).Selected = True
+        grRes_ClickAction()
+    End Sub
+
     Private Sub grRes_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grRes.MouseClick
         ' Only a right click opens the grid action.
         If e.Button = System.Windows.Forms.MouseButtons.Right Then GridClick()
