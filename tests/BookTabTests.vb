@@ -19,6 +19,27 @@ Public Class BookTabTests
         Run(fo, handler & "_LostFocus", field, EventArgs.Empty)
     End Sub
 
+    ''' <summary>Runs an action and types the answer into each InputBox it shows (a plain form with a TextBox and OK).</summary>
+    Private Sub Typing(action As Action, ParamArray answers() As String)
+        Dim queue As New Queue(Of String)(answers)
+        Dim t As New Timer() With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If f.Visible AndAlso f.GetType() Is GetType(Form) AndAlso queue.Count > 0 Then
+                                       f.Controls.OfType(Of TextBox)().First().Text = queue.Dequeue()
+                                       f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub NewBookIsCancelledOrRefusedWithoutTitleThenSavedAndCopied()
         Dim fo As foStart = Start()
@@ -71,6 +92,30 @@ Public Class BookTabTests
         Answering(Sub() fo.btBuchLöschen.PerformClick(), DialogResult.Yes)
         Assert.Equal(0L, Sql(db, "SELECT count(*) FROM Bücher"))
         Assert.Equal("Bücher (0)", fo.tabMain.TabPages(1).Text)
+    End Sub
+
+    <Fact>
+    Public Sub BookNumberComesFromHauptgebietAndFachgebiet()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Nummern")
+        NewBook("Weltgeschichte")
+        Run(fo, "grBuch_ClickAction")
+        Typing(Sub() Answering(Sub() Edit(fo.coBuchHauptGebiet, "coBuchHauptGebiet", "Geschichte"), DialogResult.Yes), "GES")
+        Edit(fo.coBuchFachgebiet, "coBuchFachgebiet", "Antike")
+        Assert.Equal("Geschichte|Antike|GES.1.1|1", Sql(db, "SELECT Hauptgebiet || '|' || Fachgebiet || '|' || BuchNr || '|' || FachId FROM Bücher"))
+        Answering(Sub() Edit(fo.coBuchHauptGebiet, "coBuchHauptGebiet", "Kirche"), DialogResult.No)
+        Assert.Equal("Geschichte GES.1.1", fo.coBuchHauptGebiet.Text & " " & fo.teBuchNr1.Text & "." & fo.teBuchNr2.Text & "." & fo.teBuchNr3.Text)
+
+        For Each fach In {"Antike", "Mittelalter"}
+            Answering(Sub() fo.btBuchNeu.PerformClick())
+            fo.teBuchTitel.Text = fach & " 2"
+            Answering(Sub() Edit(fo.coBuchHauptGebiet, "coBuchHauptGebiet", "Geschichte"))
+            Edit(fo.coBuchFachgebiet, "coBuchFachgebiet", fach)
+            Answering(Sub() fo.btBuchNeuPanel.PerformClick())
+            Pump()
+        Next
+        Assert.Equal("GES.1.1|1,GES.1.2|1,GES.2.1|2", Sql(db, "SELECT group_concat(BuchNr || '|' || FachId) FROM Bücher"))
+        Assert.Empty(Shown)
     End Sub
 
 End Class

@@ -461,10 +461,6 @@ Partial Public Class foStart
                 rsTemp = dbDao.OpenRecordset("SELECT FachId FROM Bücher WHERE FachID <> 0 ORDER BY FachId")
                 If rsTemp.EOF = True And rsTemp.BOF = True Then
                     vFachId = 1
-                    rsTemp.Close()
-                    ' This path returns before teBuchNrSave, so the number stays only in the
-                    ' fields and is not written to the record.
-                    Exit Sub
 
                 Else
                     rsTemp.MoveLast()
