@@ -19,16 +19,12 @@ Public Class BookTabTests
         Run(fo, handler & "_LostFocus", field, EventArgs.Empty)
     End Sub
 
-    ''' <summary>Runs an action and types the answer into each InputBox it shows (a plain form with a TextBox and OK).</summary>
-    Private Sub Typing(action As Action, ParamArray answers() As String)
-        Dim queue As New Queue(Of String)(answers)
+    ''' <summary>Runs an action and hands each other window it shows (InputBox, calendar) to answer.</summary>
+    Private Sub Dialog(action As Action, answer As Action(Of Form))
         Dim t As New Timer() With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Visible AndAlso f.GetType() Is GetType(Form) AndAlso queue.Count > 0 Then
-                                       f.Controls.OfType(Of TextBox)().First().Text = queue.Dequeue()
-                                       f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                                   End If
+                                   If f.Visible AndAlso Not TypeOf f Is foStart AndAlso f.GetType().Name <> "MessageBoxForm" Then answer(f)
                                Next
                            End Sub
         t.Start()
@@ -39,6 +35,14 @@ Public Class BookTabTests
             t.Dispose()
         End Try
     End Sub
+
+    ''' <summary>Types the text into an InputBox (a plain form with a TextBox and OK).</summary>
+    Private Function Typed(text As String) As Action(Of Form)
+        Return Sub(f)
+                   f.Controls.OfType(Of TextBox)().First().Text = text
+                   f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+               End Sub
+    End Function
 
     <Fact>
     Public Sub NewBookIsCancelledOrRefusedWithoutTitleThenSavedAndCopied()
@@ -100,7 +104,7 @@ Public Class BookTabTests
         Dim db As String = NewDatabase("Nummern")
         NewBook("Weltgeschichte")
         Run(fo, "grBuch_ClickAction")
-        Typing(Sub() Answering(Sub() Edit(fo.coBuchHauptGebiet, "coBuchHauptGebiet", "Geschichte"), DialogResult.Yes), "GES")
+        Dialog(Sub() Answering(Sub() Edit(fo.coBuchHauptGebiet, "coBuchHauptGebiet", "Geschichte"), DialogResult.Yes), Typed("GES"))
         Edit(fo.coBuchFachgebiet, "coBuchFachgebiet", "Antike")
         Assert.Equal("Geschichte|Antike|GES.1.1|1", Sql(db, "SELECT Hauptgebiet || '|' || Fachgebiet || '|' || BuchNr || '|' || FachId FROM Bücher"))
         Answering(Sub() Edit(fo.coBuchHauptGebiet, "coBuchHauptGebiet", "Kirche"), DialogResult.No)
@@ -115,6 +119,27 @@ Public Class BookTabTests
             Pump()
         Next
         Assert.Equal("GES.1.1|1,GES.1.2|1,GES.2.1|2", Sql(db, "SELECT group_concat(BuchNr || '|' || FachId) FROM Bücher"))
+        Assert.Empty(Shown)
+    End Sub
+
+    <Fact>
+    Public Sub LendingStoresBorrowerAndCalendarDateAndIsCleared()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Ausleihe")
+        NewBook("Ausleihbuch")
+        Run(fo, "grBuch_ClickAction")
+        fo.chBuchGeliehen.Checked = True
+        fo.coBuchGeliehen.Text = "Muster Hans"
+        Answering(Sub() Press(fo.coBuchGeliehen, "coBuchGeliehen_KeyDown", Keys.Enter))
+        Assert.Equal("1|Muster Hans", Sql(db, "SELECT AusgeliehenCheck || '|' || AusgeliehenPerson FROM Bücher"))
+        Dialog(Sub() fo.btBuchGeliehen.PerformClick(), Sub(f)
+                                                          Dim d As foDatum = CType(f, foDatum)
+                                                          d.calDatum.SetDate(#3/1/2026#)
+                                                          d.btOK.PerformClick()
+                                                      End Sub)
+        Assert.Equal(#3/1/2026#, CDate(Sql(db, "SELECT AusgeliehenDate FROM Bücher")))
+        fo.chBuchGeliehen.Checked = False
+        Assert.Equal("0||1", Sql(db, "SELECT AusgeliehenCheck || '|' || AusgeliehenPerson || '|' || (AusgeliehenDate IS NULL) FROM Bücher"))
         Assert.Empty(Shown)
     End Sub
 
