@@ -143,4 +143,46 @@ Public Class BookTabTests
         Assert.Empty(Shown)
     End Sub
 
+    Private Sub Click(list As ListView, handler As String)
+        list.Items(0).Selected = True
+        Answering(Sub() Run(Start(), handler, list, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+    End Sub
+
+    <Fact>
+    Public Sub KeywordGetsItsPageNote()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Seiten")
+        NewBook("Über die Gnade")
+        Run(fo, "grBuch_ClickAction")
+        fo.coBuchStw.Text = "Gnade"
+        Answering(Sub() Press(fo.coBuchStw, "coBuchStw_KeyDown", Keys.Enter))
+        Click(fo.liBuchStw, "liBuchStw_MouseClick")
+        Assert.True(fo.teBuchStwSeite.Enabled)
+        fo.teBuchStwSeite.Text = "S. 12–15"
+        Answering(Sub() Press(fo.teBuchStwSeite, "teBuchStwSeite_KeyDown", Keys.Enter))
+        Assert.Equal("S. 12–15", Sql(db, "SELECT BuchSeite FROM StwBuchVerw"))
+        Assert.Equal("S. 12–15", fo.liBuchStw.Items(0).SubItems(1).Text)
+        Assert.False(fo.teBuchStwSeite.Enabled)
+        Assert.Empty(Shown)
+    End Sub
+
+    <Fact>
+    Public Sub BibleReferenceIsLinkedOnceAndGetsItsPageNote()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Bibelseiten")
+        NewBook("Römerbrief")
+        Run(fo, "grBuch_ClickAction")
+        fo.coBuchBib.Text = "Röm 8,28"
+        Answering(Sub() Press(fo.coBuchBib, "coBuchBib_KeyDown", Keys.Enter), DialogResult.Yes)
+        fo.coBuchBib.Text = "Röm 8,28"
+        Answering(Sub() Press(fo.coBuchBib, "coBuchBib_KeyDown", Keys.Enter), DialogResult.Yes)
+        Assert.Equal(1L, Sql(db, "SELECT count(*) FROM BibBuchVerw"))
+        Assert.Equal("Röm 8,28", fo.liBuchBib.Items(0).Text)
+        Click(fo.liBuchBib, "liBuchBib_MouseClick")
+        fo.teBuchBibSeite.Text = "S. 40"
+        Answering(Sub() fo.btBuchBibSeite.PerformClick())
+        Assert.Equal("S. 40", Sql(db, "SELECT BuchSeite FROM BibBuchVerw"))
+        Assert.Equal("S. 40", fo.liBuchBib.Items(0).SubItems(1).Text)
+    End Sub
+
 End Class
