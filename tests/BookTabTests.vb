@@ -185,4 +185,34 @@ Public Class BookTabTests
         Assert.Equal("S. 40", fo.liBuchBib.Items(0).SubItems(1).Text)
     End Sub
 
+    <Fact>
+    Public Sub EBooksAreAttachedByDialogDropAndClipboard()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("EBooks")
+        NewBook("Bibliothek")
+        Run(fo, "grBuch_ClickAction")
+        Dim folder As String = NewFolder()
+        Dim books = {"A.pdf", "B.epub", "C.txt", "D.pdf"}.Select(Function(n) Path.Combine(folder, n)).ToArray()
+        For Each b In books
+            File.WriteAllText(b, "eBook")
+        Next
+        Answering(Sub() Run(fo, "btBuchDateiNeu_MouseDown", fo.btBuchDateiNeu, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)), books(0))
+        Run(fo, "liBuchDateiPfad_DragDrop", fo.liBuchDateiPfad, New DragEventArgs(New DataObject(DataFormats.FileDrop, {books(1)}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        Dim list As New Specialized.StringCollection()
+        list.Add(books(2))
+        Clipboard.SetFileDropList(list)
+        fo.ConBuchFileLoadClipboard.PerformClick()
+        Dim store As String = NewFolder()
+        Sql(SysDb, "UPDATE Optionen SET optOrdnerWord = ? WHERE rDbName LIKE '%EBooks'", store)
+        list(0) = books(3)
+        Clipboard.SetFileDropList(list)
+        Answering(Sub() fo.ConBuchFileFromClipboard.PerformClick())
+        Dim saved As String = store & "\" & Today.ToString("yyyy-MM-dd") & "_D.pdf"
+        Assert.True(File.Exists(saved))
+        Assert.Equal(String.Join("|", books.Take(3).Concat({saved})), Sql(db, "SELECT group_concat(Pfad || Datei, '|') FROM (SELECT Pfad, Datei FROM FileBuch ORDER BY eBookId)"))
+        Assert.Equal(4, fo.liBuchDateiPfad.Items.Count)
+        Assert.Equal(4, Split(CStr(Sql(db, "SELECT eBooks FROM Bücher")), "; ").Length)
+        Assert.Empty(Shown)
+    End Sub
+
 End Class

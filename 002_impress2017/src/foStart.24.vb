@@ -475,14 +475,14 @@ Partial Public Class foStart
                 If IsNothing(i) Then Exit For
                 ' The copy is named folder + today as yyyy-MM-dd + "_" + source file name, e.g.
                 ' "D:\Ablage\" and "x.pdf" give "D:\Ablage\yyyy-MM-dd_x.pdf".
-                vNewFileName = vOrdnerWord & Format(Today, "yyyy-MM-dd") & "_" & Mid(i, InStrRev(i, "\") + 1)
+                vNewFileName = vOrdnerWord & Format(Today, "yyyy-MM-dd") & "_" & System.IO.Path.GetFileName(i)
                 If System.IO.File.Exists(vNewFileName) Then
                     If MessageBox.Show("Die Datei <" & vNewFileName & "> ist schon vorhanden. Soll impress der Datei einen erweiterten Namen geben?" & zs & "Mit <Nein> wird der Vorgang abgebrochen.", "impress gibt der Datei einen erweiterten Namen", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         Exit Sub
                     End If
                     ' On a name clash the ZufallsZahl result is put between the date and the file
                     ' name.
-                    vNewFileName = vOrdnerWord & Format(Today, "yyyy-MM-dd") & "_" & ZufallsZahl() & "_" & Mid(i, InStrRev(i, "\") + 1)
+                    vNewFileName = vOrdnerWord & Format(Today, "yyyy-MM-dd") & "_" & ZufallsZahl() & "_" & System.IO.Path.GetFileName(i)
                 End If
                 ' The copied files, not the clipboard originals, are the ones recorded in the
                 ' library.
