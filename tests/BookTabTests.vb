@@ -19,12 +19,12 @@ Public Class BookTabTests
         Run(fo, handler & "_LostFocus", field, EventArgs.Empty)
     End Sub
 
-    ''' <summary>Runs an action and hands each other window it shows (InputBox, calendar) to answer.</summary>
+    ''' <summary>Runs an action and hands each other window it shows (InputBox, calendar, message box) to answer.</summary>
     Private Sub Dialog(action As Action, answer As Action(Of Form))
         Dim t As New Timer() With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Visible AndAlso Not TypeOf f Is foStart AndAlso f.GetType().Name <> "MessageBoxForm" Then answer(f)
+                                   If f.Visible AndAlso Not TypeOf f Is foStart Then answer(f)
                                Next
                            End Sub
         t.Start()
@@ -39,6 +39,7 @@ Public Class BookTabTests
     ''' <summary>Types the text into an InputBox (a plain form with a TextBox and OK).</summary>
     Private Function Typed(text As String) As Action(Of Form)
         Return Sub(f)
+                   If f.GetType() IsNot GetType(Form) Then Return
                    f.Controls.OfType(Of TextBox)().First().Text = text
                    f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
                End Sub
@@ -133,7 +134,8 @@ Public Class BookTabTests
         Answering(Sub() Press(fo.coBuchGeliehen, "coBuchGeliehen_KeyDown", Keys.Enter))
         Assert.Equal("1|Muster Hans", Sql(db, "SELECT AusgeliehenCheck || '|' || AusgeliehenPerson FROM Bücher"))
         Dialog(Sub() fo.btBuchGeliehen.PerformClick(), Sub(f)
-                                                          Dim d As foDatum = CType(f, foDatum)
+                                                          Dim d As foDatum = TryCast(f, foDatum)
+                                                          If d Is Nothing Then Return
                                                           d.calDatum.SetDate(#3/1/2026#)
                                                           d.btOK.PerformClick()
                                                       End Sub)
@@ -213,6 +215,76 @@ Public Class BookTabTests
         Assert.Equal(4, fo.liBuchDateiPfad.Items.Count)
         Assert.Equal(4, Split(CStr(Sql(db, "SELECT eBooks FROM Bücher")), "; ").Length)
         Assert.Empty(Shown)
+    End Sub
+
+    ''' <summary>A new book with the given files attached by drag and drop, shown in its panel.</summary>
+    Private Function BookWithFiles(ParamArray names() As String) As String()
+        Dim fo As foStart = Start()
+        NewBook("Mit eBooks")
+        Run(fo, "grBuch_ClickAction")
+        Dim folder As String = NewFolder()
+        Dim files = names.Select(Function(n) Path.Combine(folder, n)).ToArray()
+        For Each f In files
+            File.WriteAllText(f, "eBook")
+        Next
+        Run(fo, "liBuchDateiPfad_DragDrop", fo.liBuchDateiPfad, New DragEventArgs(New DataObject(DataFormats.FileDrop, files), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        Return files
+    End Function
+
+    Private Sub Pick(index As Integer, Optional handler As String = Nothing, Optional clicks As Integer = 1)
+        Dim fo As foStart = Start()
+        fo.liBuchDateiPfad.Items(index).Selected = True
+        If handler IsNot Nothing Then Answering(Sub() Run(fo, handler, fo.liBuchDateiPfad, New MouseEventArgs(MouseButtons.Left, clicks, 0, 0, 0)))
+    End Sub
+
+    <Fact>
+    Public Sub PdfIsPreviewedToggledAndOpened()
+        Dim fo As foStart = Start()
+        NewDatabase("Vorschau")
+        Dim files = BookWithFiles("Kommentar.pdf", "Notizen.txt")
+        fo.tabMain.SelectedTab = fo.tabBuch
+        Pick(0, "liBuchDateiPfad_MouseClick")
+        Assert.True(fo.BuchWebBrowser.Visible)
+        Assert.Equal("txt", fo.BtBuchPdfTxt.Tag)
+        fo.BtBuchPdfTxt.PerformClick()
+        Assert.False(fo.BuchWebBrowser.Visible)
+        fo.BtBuchPdfTxt.PerformClick()
+        Assert.True(fo.BuchWebBrowser.Visible)
+        Pick(1, "liBuchDateiPfad_MouseClick")
+        Assert.False(fo.BuchWebBrowser.Visible)
+        Assert.Empty(Shown)
+        Pick(1, "liBuchDateiPfad_MouseDoubleClick", 2)
+        Assert.Equal("Datei kann nicht geöffnet werden", Shown.Single().Split(":"c)(0))
+    End Sub
+
+    <Fact>
+    Public Sub EBookIsCopiedAndRemovedFromDatabaseOrDisk()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Entfernen")
+        Dim files = BookWithFiles("A.pdf", "B.pdf", "C.pdf")
+        Pick(0)
+        fo.ConBuchFileToClipboard.PerformClick()
+        Assert.Equal(files(0), CType(Clipboard.GetDataObject().GetData(DataFormats.FileDrop), String())(0))
+        ' Explorer is not on this machine: the folder is handed to Process.Start, which fails.
+        Dim ex = Assert.Throws(Of ComponentModel.Win32Exception)(Sub() fo.ConBuchFilePath.PerformClick())
+        Assert.Contains("Process.Start", ex.StackTrace)
+        Answering(Sub() fo.ConBuchFileDelDb.PerformClick())
+        Assert.True(File.Exists(files(0)))
+        Pick(0)
+        Answering(Sub() fo.ConBuchFileDelDbHd.PerformClick())
+        Assert.False(File.Exists(files(1)))
+        File.Delete(files(2))
+        Pick(0)
+        Dialog(Sub() fo.ConBuchFileDelDbHd.PerformClick(), Sub(f)
+                                                              Dim no = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) {"No", "Nein"}.Contains(b.Text.Replace("&", "")))
+                                                              If no IsNot Nothing Then no.PerformClick() Else f.DialogResult = DialogResult.OK
+                                                          End Sub)
+        Assert.Equal(1L, Sql(db, "SELECT count(*) FROM FileBuch"))
+        Answering(Sub() fo.ConBuchFileDelDbHd.PerformClick(), DialogResult.Yes)
+        Assert.Contains("kann nicht gefunden werden", Shown.Single())
+        Assert.Equal(0L, Sql(db, "SELECT count(*) FROM FileBuch"))
+        Assert.Equal(0, fo.liBuchDateiPfad.Items.Count)
+        Assert.Equal("", Sql(db, "SELECT eBooks FROM Bücher"))
     End Sub
 
 End Class

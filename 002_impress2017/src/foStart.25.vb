@@ -50,7 +50,7 @@ Partial Public Class foStart
                     End If
                 End Try
             Else
-                If MsgBox("Die Datei:  " & vNewPfad & zs & "kann nicht gefunden werden. Soll der Eintrag aus der Datenbank gelöscht werden?", MsgBoxStyle.Question, "Fehlende eBook-Datei") = MsgBoxResult.No Then
+                If MsgBox("Die Datei:  " & vNewPfad & zs & "kann nicht gefunden werden. Soll der Eintrag aus der Datenbank gelöscht werden?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Fehlende eBook-Datei") = MsgBoxResult.No Then
                     Exit Sub
                 End If
             End If
