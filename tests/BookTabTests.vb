@@ -287,4 +287,21 @@ Public Class BookTabTests
         Assert.Equal("", Sql(db, "SELECT eBooks FROM Bücher"))
     End Sub
 
+    <Fact>
+    Public Sub WebLinkIsSavedAndHandedToTheBrowser()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Weblink")
+        NewBook("Online-Kommentar")
+        Run(fo, "grBuch_ClickAction")
+        Edit(fo.teBuchWebLink, "teBuchWeblink", "https://example.org/kommentar")
+        Assert.Equal("https://example.org/kommentar", Sql(db, "SELECT Weblink FROM Bücher"))
+        fo.teBuchWebLink.Text = ""
+        Run(fo, "grBuch_ClickAction")
+        Assert.Equal("https://example.org/kommentar", fo.teBuchWebLink.Text)
+        ' Mono hands no URL to the desktop: Process.Start fails with the link it was given.
+        Dim ex = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Run(fo, "teBuchWebLink_MouseDoubleClick", fo.teBuchWebLink, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))
+        Assert.IsType(Of ComponentModel.Win32Exception)(ex.InnerException)
+        Assert.Contains("Process.Start", ex.InnerException.StackTrace)
+    End Sub
+
 End Class
