@@ -304,4 +304,32 @@ Public Class BookTabTests
         Assert.Contains("Process.Start", ex.InnerException.StackTrace)
     End Sub
 
+    ''' <summary>Runs an action and returns the rows of the one workbook it showed that holds the given text.</summary>
+    Private Function Workbook(action As Action, holding As String) As String()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "impress2017-office")
+        Directory.CreateDirectory(folder)
+        Dim before = Directory.GetFiles(folder).ToDictionary(Function(f) f, Function(f) File.GetLastWriteTimeUtc(f))
+        Answering(action)
+        Dim texts = Directory.GetFiles(folder, "workbook-*.txt").Where(Function(f) Not before.ContainsKey(f) OrElse File.GetLastWriteTimeUtc(f) <> before(f)).Select(Function(f) File.ReadAllText(f)).Where(Function(t) t.Contains(holding))
+        Return texts.Single().Split({Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
+
+    <Fact>
+    Public Sub ExcelListsNewAndChangedBooksByNumber()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Excelliste")
+        For Each t In {"Kirchengeschichte alt", "Kirchengeschichte neu", "Kirchengeschichte vergessen"}
+            NewBook(t)
+        Next
+        Sql(db, "UPDATE Bücher SET Hauptgebiet = 'Geschichte', Fachgebiet = 'Kirche', BuchNr = 'GES.1.' || (4 - BuchId)")
+        Sql(db, "UPDATE Bücher SET NewDate = datetime('now', 'localtime', '-30 days') WHERE BuchId <> 2")
+        Sql(db, "UPDATE Bücher SET WriteDate = datetime('now', 'localtime', '-30 days') WHERE BuchId = 3")
+        Sql(SysDb, "UPDATE Optionen SET TageNeueEinträge = 7, TageLetzteEinträge = 7 WHERE rDbName LIKE '%Excelliste'")
+        Assert.Equal({"Kirchengeschichte neu" & vbTab & "Geschichte" & vbTab & "Kirche" & vbTab & "GES.1.2"},
+                     Workbook(Sub() fo.mnExExcelBuchNeu.PerformClick(), "Kirchengeschichte"))
+        Assert.Equal({"Kirchengeschichte neu" & vbTab & "Geschichte" & vbTab & "Kirche" & vbTab & "GES.1.2", "Kirchengeschichte alt" & vbTab & "Geschichte" & vbTab & "Kirche" & vbTab & "GES.1.3"},
+                     Workbook(Sub() fo.mnExExcelBuchVerändert.PerformClick(), "Kirchengeschichte"))
+        Assert.Empty(Shown)
+    End Sub
+
 End Class
