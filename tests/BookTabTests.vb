@@ -151,7 +151,7 @@ Public Class BookTabTests
     End Sub
 
     <Fact>
-    Public Sub KeywordGetsItsPageNote()
+    Public Sub KeywordGetsItsPageNoteAndIsRemoved()
         Dim fo As foStart = Start()
         Dim db As String = NewDatabase("Seiten")
         NewBook("Über die Gnade")
@@ -166,10 +166,29 @@ Public Class BookTabTests
         Assert.Equal("S. 12–15", fo.liBuchStw.Items(0).SubItems(1).Text)
         Assert.False(fo.teBuchStwSeite.Enabled)
         Assert.Empty(Shown)
+
+        fo.liBuchStw.Items(0).Selected = True
+        CtrlShift(Sub() Run(fo, "liBuchStw_MouseClick", fo.liBuchStw, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+        Assert.Equal(0L, Sql(db, "SELECT count(*) FROM StwBuchVerw"))
+        Assert.Equal(0, fo.liBuchStw.Items.Count)
+    End Sub
+
+    ''' <summary>Runs an action with Ctrl and Shift held down on the keyboard.</summary>
+    Private Sub CtrlShift(action As Action)
+        Dim fo As foStart = Start()
+        Cursor.Position = fo.PointToScreen(New Drawing.Point(fo.ClientSize.Width \ 2, fo.ClientSize.Height \ 2))
+        Process.Start("xdotool", "keydown ctrl+shift").WaitForExit()
+        Pump()
+        Try
+            Answering(action)
+        Finally
+            Process.Start("xdotool", "keyup ctrl+shift").WaitForExit()
+            Pump()
+        End Try
     End Sub
 
     <Fact>
-    Public Sub BibleReferenceIsLinkedOnceAndGetsItsPageNote()
+    Public Sub BibleReferenceIsLinkedOnceGetsItsPageNoteAndIsRemoved()
         Dim fo As foStart = Start()
         Dim db As String = NewDatabase("Bibelseiten")
         NewBook("Römerbrief")
@@ -185,6 +204,10 @@ Public Class BookTabTests
         Answering(Sub() fo.btBuchBibSeite.PerformClick())
         Assert.Equal("S. 40", Sql(db, "SELECT BuchSeite FROM BibBuchVerw"))
         Assert.Equal("S. 40", fo.liBuchBib.Items(0).SubItems(1).Text)
+        fo.liBuchBib.Items(0).Selected = True
+        CtrlShift(Sub() Run(fo, "liBuchBib_MouseClick", fo.liBuchBib, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+        Assert.Equal(0L, Sql(db, "SELECT count(*) FROM BibBuchVerw"))
+        Assert.Equal(1L, Sql(db, "SELECT count(*) FROM Bibelstellen"))
     End Sub
 
     <Fact>
