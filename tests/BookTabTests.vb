@@ -60,7 +60,7 @@ Public Class BookTabTests
         Answering(Sub() fo.btBuchNeu.PerformClick())
         Answering(Sub() fo.btBuchNeuPanel.PerformClick(), DialogResult.Cancel)
         Assert.Contains("Fehler bei Buch-Neueingabe", Shown.Single())
-        Assert.Equal("&Neues Buch", fo.btBuchNeuPanel.Text)
+        Assert.Equal("&Neues Buch|Aktuelles Buch &kopieren", fo.btBuchNeuPanel.Text & "|" & fo.btBuchKopie.Text)
         Assert.Equal(0L, Sql(db, "SELECT count(*) FROM Bücher"))
 
         Answering(Sub() fo.btBuchNeu.PerformClick())

@@ -249,7 +249,7 @@ Partial Public Class foStart
                         .Font = New Font(.Font.Name, .Font.Size, FontStyle.Regular)
                         .ForeColor = Color.Black
                         With btBuchKopie
-                            .Text = "Neues Buch &kopieren"
+                            .Text = "Aktuelles Buch &kopieren"
                             .BackColor = Color.WhiteSmoke
                             .Font = New Font(.Font.Name, .Font.Size, FontStyle.Regular)
                             .ForeColor = Color.Black
