@@ -110,6 +110,7 @@ Public Class BookTabTests
         Assert.Equal("Geschichte|Antike|GES.1.1|1", Sql(db, "SELECT Hauptgebiet || '|' || Fachgebiet || '|' || BuchNr || '|' || FachId FROM Bücher"))
         Answering(Sub() Edit(fo.coBuchHauptGebiet, "coBuchHauptGebiet", "Kirche"), DialogResult.No)
         Assert.Equal("Geschichte GES.1.1", fo.coBuchHauptGebiet.Text & " " & fo.teBuchNr1.Text & "." & fo.teBuchNr2.Text & "." & fo.teBuchNr3.Text)
+        Edit(fo.teBuchNr3, "teBuchNr3", "5")
 
         For Each fach In {"Antike", "Mittelalter"}
             Answering(Sub() fo.btBuchNeu.PerformClick())
@@ -119,7 +120,7 @@ Public Class BookTabTests
             Answering(Sub() fo.btBuchNeuPanel.PerformClick())
             Pump()
         Next
-        Assert.Equal("GES.1.1|1,GES.1.2|1,GES.2.1|2", Sql(db, "SELECT group_concat(BuchNr || '|' || FachId) FROM Bücher"))
+        Assert.Equal("GES.1.5|1,GES.1.6|1,GES.2.1|2", Sql(db, "SELECT group_concat(BuchNr || '|' || FachId) FROM Bücher"))
         Assert.Empty(Shown)
     End Sub
 
@@ -264,7 +265,7 @@ Public Class BookTabTests
     Public Sub PdfIsPreviewedToggledAndOpened()
         Dim fo As foStart = Start()
         NewDatabase("Vorschau")
-        Dim files = BookWithFiles("Kommentar.pdf", "Notizen.txt")
+        BookWithFiles("Kommentar.pdf", "Notizen.txt")
         fo.tabMain.SelectedTab = fo.tabBuch
         Pick(0, "liBuchDateiPfad_MouseClick")
         Assert.True(fo.BuchWebBrowser.Visible)
