@@ -116,6 +116,7 @@ Public Class BookTabTests
             Answering(Sub() fo.btBuchNeu.PerformClick())
             fo.teBuchTitel.Text = fach & " 2"
             Answering(Sub() Edit(fo.coBuchHauptGebiet, "coBuchHauptGebiet", "Geschichte"))
+            Assert.True(fo.coBuchFachgebiet.Enabled)
             Edit(fo.coBuchFachgebiet, "coBuchFachgebiet", fach)
             Answering(Sub() fo.btBuchNeuPanel.PerformClick())
             Pump()
