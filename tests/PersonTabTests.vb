@@ -49,6 +49,115 @@ Public Class PersonTabTests
         Assert.Equal("Basel", Sql(db, "SELECT Ort FROM Personen"))
     End Sub
 
+    <Fact>
+    Public Sub DatesArePickedFromTheCalendar()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Daten")
+        NewPerson("Muster", "Anna", "Bern")
+        Picking(Sub() fo.btGebDate.PerformClick(), #3/14/1985#)
+        Assert.Equal("1985", fo.teJahrgang.Text)
+        Picking(Sub() fo.btArbeitJetztDatum.PerformClick(), #8/1/2020#)
+        Assert.Equal("1985-03-14|2020-08-01", Sql(db, "SELECT date(GebDate) || '|' || date(ArbeitJetztDatum) FROM Personen"))
+    End Sub
+
+    <Fact>
+    Public Sub BirthdayGoesIntoTheOutlookCalendarOnlyWithADate()
+        Dim fo As foStart = Start()
+        NewDatabase("Geburtstag")
+        NewPerson("Muster", "Anna", "Bern")
+        Answering(Sub() fo.btOutlGebDate.PerformClick())
+        Assert.StartsWith("Fehlende Angaben", Shown(0))
+
+        Picking(Sub() fo.btGebDate.PerformClick(), #3/5/1970#)
+        Dim item As String = Written(Sub() Answering(Sub() fo.btOutlGebDate.PerformClick()), "appointment")
+        Assert.StartsWith("Outlook-Kalender: ", Shown(0))
+        Dim jahr As Integer = If(New Date(Today.Year, 3, 5) < Today, Today.Year + 1, Today.Year)
+        Assert.Contains("Subject: GebTag: Muster Anna, Bern (05.03.1970)", item)
+        Assert.Contains("Start: " & jahr & "-03-05 00:00:00", item)
+        Assert.Contains("AllDayEvent: True", item)
+        Assert.Contains("Categories: impressDirekt-GebDate", item)
+    End Sub
+
+    <Fact>
+    Public Sub PassivePersonLeavesTheListOfActiveOnes()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Status")
+        NewPerson("Muster", "Anna", "Bern")
+        NewPerson("Beispiel", "Hans", "Basel")
+        fo.mnExOptPassAdr.Checked = True
+        fo.mnExOptAktAdr.Checked = True
+        fo.mnExOptPassAdr.PerformClick()
+        AllPersons()
+        Assert.Equal(2, fo.grPers.Rows.Count)
+        fo.grPers.CurrentCell = fo.grPers.Rows(1).Cells("Name")
+        fo.grPers.Rows(1).Selected = True
+        Run(fo, "grPers_ClickAction")
+        Assert.Equal("Status aktuelle Person: Aktiv", fo.statPersonStatus.Text)
+        fo.btPersStatus.PerformClick()
+        Assert.Equal("P", Sql(db, "SELECT Status FROM Personen WHERE Name = 'Muster'"))
+        Assert.Equal(1, fo.grPers.Rows.Count)
+        Assert.Equal("Beispiel", fo.grPers.Rows(0).Cells("Name").Value)
+        fo.mnExOptPassAdr.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub PersonsAreDeletedOnlyWhenAgreed()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Löschen")
+        NewPerson("Muster", "Anna", "Bern")
+        NewPerson("Beispiel", "Hans", "Basel")
+        NewPerson("Dritte", "Eva", "Thun")
+        fo.coPersGruppe.Text = "Chor"
+        Answering(Sub() Press(fo.coPersGruppe, "coPersGruppe_KeyDown", Keys.Enter))
+        AllPersons()
+        Answering(Sub() fo.btPersDel.PerformClick(), DialogResult.No)
+        Assert.Equal(3L, Sql(db, "SELECT count(*) FROM Personen"))
+        Answering(Sub() fo.btPersDel.PerformClick(), DialogResult.Yes)
+        Assert.Equal(2L, Sql(db, "SELECT count(*) FROM Personen"))
+        Assert.Equal(0L, Sql(db, "SELECT count(*) FROM PersStwVerw"))
+        Assert.Equal("Personen (2)", fo.tabMain.TabPages(2).Text)
+
+        Answering(Sub() Press(fo.grPers, "grPers_KeyDown", Keys.Delete), DialogResult.Yes)
+        Assert.Equal(1L, Sql(db, "SELECT count(*) FROM Personen"))
+        Assert.Equal("Personen (1)", fo.tabMain.TabPages(2).Text)
+    End Sub
+
+    <Fact>
+    Public Sub GroupsAreAssignedToMarkedPersonsAndRemoved()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Gruppe")
+        NewPerson("Muster", "Anna", "Bern")
+        NewPerson("Beispiel", "Hans", "Basel")
+        NewPerson("Dritte", "Eva", "Thun")
+        AllPersons()
+        fo.grPers.ClearSelection()
+        fo.grPers.Rows(0).Selected = True
+        fo.grPers.Rows(2).Selected = True
+        Typing(Sub() Answering(Sub() fo.conPersNeuGruppe.PerformClick(), DialogResult.Yes), "Chor")
+        Assert.StartsWith("Personen Gruppe zuordnen:  2 Personen sind markiert, um der Gruppe zugeordnet <Chor (gr)>", Shown(0))
+        Assert.Equal(2L, Sql(db, "SELECT count(*) FROM PersStwVerw JOIN Stichworte USING (StwId) WHERE Stichwort = 'Chor (gr)'"))
+
+        ' The group chosen in "Stichwort wählen" lists its members; Ctrl+Alt+click removes one.
+        fo.coStw.Text = "Chor (gr)"
+        Answering(Sub() Press(fo.coStw, "coStw_KeyDown", Keys.Enter))
+        Assert.Equal(2, fo.grPers.Rows.Count)
+        fo.grPers.CurrentCell = fo.grPers.Rows(0).Cells("Name")
+        Run(fo, "grPersGrDelete")
+        Assert.Equal(1, fo.grPers.Rows.Count)
+        Assert.Equal("Personen (1)", fo.tabMain.TabPages(2).Text)
+        Assert.Equal(1L, Sql(db, "SELECT count(*) FROM PersStwVerw"))
+        Assert.Equal(3L, Sql(db, "SELECT count(*) FROM Personen"))
+
+        ' Ctrl+Shift+click on a group in the person's list unlinks it.
+        fo.grPers.CurrentCell = fo.grPers.Rows(0).Cells("Name")
+        Run(fo, "grPers_ClickAction")
+        Assert.Equal("Chor (gr)", fo.liPersGruppe.Items(0))
+        fo.liPersGruppe.SelectedIndex = 0
+        Answering(Sub() fo.conLiPersGrDelLink.PerformClick())
+        Assert.Equal(0, fo.liPersGruppe.Items.Count)
+        Assert.Equal(0L, Sql(db, "SELECT count(*) FROM PersStwVerw"))
+    End Sub
+
     ' --- helpers ---
 
     ''' <summary>Neu ▸ Person, saved through the panel: the new person is the one shown.</summary>
@@ -70,5 +179,65 @@ Public Class PersonTabTests
         box.Text = text
         Answering(Sub() Run(fo, box.Name & "_LostFocus", box, EventArgs.Empty))
     End Sub
+
+    ''' <summary>Lists all persons, as "Alle anzeigen" does.</summary>
+    Private Sub AllPersons()
+        Dim fo As foStart = Start()
+        fo.tabMain.SelectTab(2)
+        fo.coRes.Text = "Alle anzeigen"
+        Answering(Sub() Run(fo, "coRes_KeyDown", fo.coRes, New KeyEventArgs(Keys.Enter)))
+        Pump()
+    End Sub
+
+    ''' <summary>Runs an action and picks the given day in the calendar window it opens.</summary>
+    Private Sub Picking(action As Action, day As Date)
+        Dim t As New Timer() With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If f.Visible AndAlso f.Name = "foDatum" Then
+                                       f.Controls.OfType(Of MonthCalendar)().First().SetDate(day)
+                                       f.Controls.OfType(Of Button)().First(Function(b) b.Name = "btOK").PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>Runs an action and types the text into the input box it opens.</summary>
+    Private Sub Typing(action As Action, text As String)
+        Dim t As New Timer() With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If f.Visible AndAlso f.Name <> "foStart" AndAlso f.GetType().Name <> "MessageBoxForm" AndAlso f.Controls.OfType(Of TextBox)().Any() Then
+                                       f.Controls.OfType(Of TextBox)().First().Text = text
+                                       f.AcceptButton.PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>Runs an action and returns the text of the Office item of that kind it wrote.</summary>
+    Private Function Written(action As Action, kind As String) As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "impress2017-office")
+        Directory.CreateDirectory(folder)
+        Dim before As New HashSet(Of String)(Directory.GetFiles(folder, kind & "*"))
+        action()
+        Dim neu = Directory.GetFiles(folder, kind & "*").Where(Function(f) Not before.Contains(f)).ToList()
+        Assert.Single(neu)
+        Return File.ReadAllText(neu(0))
+    End Function
 
 End Class

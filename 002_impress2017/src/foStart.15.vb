@@ -213,7 +213,7 @@ Partial Public Class foStart
                 .Rows(vIndex).Selected = True
                 .CurrentCell = .Rows(vIndex).Cells("Name")
             Else
-                tabMain.TabPages(2).Text = "Personen (0)"
+                tabMain.TabPages(2).Text = "Personen (" & .RowCount & ")"
             End If
 
         End With
@@ -245,7 +245,7 @@ Partial Public Class foStart
                 .Rows(vIndex).Selected = True
                 .CurrentCell = .Rows(vIndex).Cells("Name")
             Else
-                tabMain.TabPages(2).Text = "Personen (0)"
+                tabMain.TabPages(2).Text = "Personen (" & .RowCount & ")"
             End If
         End With
         PanelPers.Enabled = False
