@@ -158,6 +158,73 @@ Public Class PersonTabTests
         Assert.Equal(0L, Sql(db, "SELECT count(*) FROM PersStwVerw"))
     End Sub
 
+    <Fact>
+    Public Sub PostalAddressGoesToTheClipboard()
+        Dim fo As foStart = Start()
+        NewDatabase("Adresse")
+        NewPerson("Muster", "Hans", "")
+        Edit(fo.teAnrede1, "Herr")
+        Edit(fo.teStrasse, "Hauptstr. 1")
+        Edit(fo.tePlz, "3000")
+        Run(fo, "btPersAdrClpb_MouseClick", fo.btPersAdrClpb, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Assert.Equal("Herr" & vbCr & "Hans Muster" & vbCr & "Hauptstr. 1" & vbCr & "3000 Bern" & vbCr & "Schweiz", Clipboard.GetText())
+    End Sub
+
+    <Fact>
+    Public Sub MailWebAndMapLinksAreHandedToTheDesktop()
+        Dim fo As foStart = Start()
+        NewDatabase("Links")
+        NewPerson("Muster", "Anna", "Bern")
+        Edit(fo.teMail1, "@example.org")
+        Edit(fo.teWebseite, "Musterseite")
+        Run(fo, "laMail1_Click", fo.laMail1, EventArgs.Empty)
+        Press(fo.teWebseite, "teWebseite_KeyDown", Keys.Enter)
+
+        Edit(fo.teMail1, "anna@example.org")
+        Edit(fo.teBerufWebseite1, "https://example.org")
+        Edit(fo.teStrasse, "Hauptstr. 1")
+        HandedOn(Sub() Press(fo.teMail1, "teMail1_KeyDown", Keys.Enter), "teMail1_MouseDoubleClick")
+        HandedOn(Sub() Run(fo, "teBerufWebseite1_MouseDoubleClick", fo.teBerufWebseite1, Nothing), "teBerufWebseite1_MouseDoubleClick")
+        HandedOn(Sub() Run(fo, "laStrasse_Click", fo.laStrasse, EventArgs.Empty), "laStrasse_Click")
+    End Sub
+
+    <Fact>
+    Public Sub MailToAllPersonsOfTheGridReadsTheirAddresses()
+        Dim fo As foStart = Start()
+        NewDatabase("Rundmail")
+        NewPerson("Muster", "Anna", "Bern")
+        Edit(fo.teMail1, "anna@example.org")
+        NewPerson("Beispiel", "Hans", "Basel")
+        Edit(fo.teBerufMail1, "hans@example.org")
+        AllPersons()
+        HandedOn(Sub() Run(fo, "btPersMail_MouseClick", fo.btPersMail, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)), "SendMail")
+    End Sub
+
+    <Fact>
+    Public Sub EnvelopeAndLabelGetSenderAndAddressInWord()
+        Dim fo As foStart = Start()
+        NewDatabase("Brief")
+        NewPerson("Muster", "Anna", "")
+        Edit(fo.teAnrede1, "Frau")
+        Edit(fo.teStrasse, "Hauptstr. 1")
+        Edit(fo.tePlz, "3000")
+        Answering(Sub() fo.mnExWordBriefC5.PerformClick())
+        Assert.StartsWith("Fehlender Absender", Shown(0))
+
+        Sql(SysDb, "UPDATE Optionen SET optResText2 = ? WHERE rDbName LIKE '%/Brief'", "Muster & Co, Bern")
+        Dim adresse As String = "Frau|Anna Muster|Hauptstr. 1|3000 Bern|Schweiz".Replace("|", Environment.NewLine)
+        Dim doc As String = Written(Sub() Answering(Sub() fo.mnExWordBriefC5.PerformClick()), "document")
+        Assert.Empty(Shown)
+        Assert.Equal("Muster " & Environment.NewLine & " Co, Bern" & Environment.NewLine & Environment.NewLine & adresse, doc)
+
+        doc = Written(Sub() Typing(Sub() Answering(Sub() fo.mnExWordA4EtikettenAdressen6xHerma4653.PerformClick()), "4"), "document")
+        Assert.Empty(Shown)
+        Assert.Contains("[table 1, cell 2,3]" & Environment.NewLine & "Muster " & Environment.NewLine & " Co, Bern" & Environment.NewLine & Environment.NewLine & adresse, doc)
+
+        Typing(Sub() Answering(Sub() fo.mnExWordA4EtikettenAdressen6xHerma4653.PerformClick()), "")
+        Assert.StartsWith("Der Export nach Word ist nicht möglich", Shown(0))
+    End Sub
+
     ' --- helpers ---
 
     ''' <summary>Neu ▸ Person, saved through the panel: the new person is the one shown.</summary>
@@ -175,9 +242,9 @@ Public Class PersonTabTests
     ''' <summary>Enters a field, types the text and leaves it, as the user would.</summary>
     Private Sub Edit(box As Control, text As String)
         Dim fo As foStart = Start()
-        Run(fo, box.Name & "_GotFocus", box, EventArgs.Empty)
+        Run(box, "OnGotFocus", EventArgs.Empty)
         box.Text = text
-        Answering(Sub() Run(fo, box.Name & "_LostFocus", box, EventArgs.Empty))
+        Answering(Sub() Run(box, "OnLostFocus", EventArgs.Empty))
     End Sub
 
     ''' <summary>Lists all persons, as "Alle anzeigen" does.</summary>
@@ -233,11 +300,20 @@ Public Class PersonTabTests
     Private Function Written(action As Action, kind As String) As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "impress2017-office")
         Directory.CreateDirectory(folder)
-        Dim before As New HashSet(Of String)(Directory.GetFiles(folder, kind & "*"))
+        Dim before = Directory.GetFiles(folder, kind & "-*").ToDictionary(Function(f) f, Function(f) File.GetLastWriteTimeUtc(f))
         action()
-        Dim neu = Directory.GetFiles(folder, kind & "*").Where(Function(f) Not before.Contains(f)).ToList()
-        Assert.Single(neu)
+        Dim neu = Directory.GetFiles(folder, kind & "-*").Where(Function(f) Not before.ContainsKey(f) OrElse before(f) <> File.GetLastWriteTimeUtc(f)).ToList()
+        Assert.True(neu.Count = 1, String.Join("/", Shown))
         Return File.ReadAllText(neu(0))
     End Function
+
+    ''' <summary>The action ends in Process.Start of a document, URL or mailto, called by the given member (Mono can't hand those on).</summary>
+    Private Sub HandedOn(action As Action, caller As String)
+        Dim ex As Exception = Assert.ThrowsAny(Of Exception)(action)
+        If TypeOf ex Is Reflection.TargetInvocationException Then ex = ex.InnerException
+        Assert.IsType(Of ComponentModel.Win32Exception)(ex)
+        Dim frames = ex.StackTrace.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(l) l.Trim()).SkipWhile(Function(l) Not l.StartsWith("at System.Diagnostics.Process.Start (System.String")).ToList()
+        Assert.Contains("." & caller & " ", frames(1))
+    End Sub
 
 End Class
