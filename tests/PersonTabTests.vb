@@ -225,6 +225,99 @@ Public Class PersonTabTests
         Assert.StartsWith("Der Export nach Word ist nicht möglich", Shown(0))
     End Sub
 
+    <Fact>
+    Public Sub SerialMailIsSentThroughOutlookWithAccountAndAttachments()
+        Dim fo As foStart = Start()
+        NewDatabase("Serie")
+        NewPerson("Muster", "Hans", "Bern")
+        Edit(fo.teAnrede1, "Herr")
+        Edit(fo.teMail1, "hans@example.org")
+        NewPerson("Beispiel", "Eva", "Basel")
+        Edit(fo.teAnrede1, "Frau")
+        Edit(fo.teMail1, "eva@example.org")
+        AllPersons()
+        Sql(SysDb, "UPDATE Optionen SET optAufgabenOutlookMail = ? WHERE rDbName LIKE '%/Serie'", "ich@example.org")
+        Dim konten As String = Path.Combine(Path.GetTempPath(), "impress2017-office", "accounts.txt")
+        Dim anhang As String = Path.Combine(NewFolder(), "Programm.txt")
+        File.WriteAllText(anhang, "Programm")
+        File.WriteAllLines(konten, {"ich@example.org", "verein@example.org"})
+        Dim sm As foSerienMail = Global.impress_2017.My.MyProject.Forms.foSerienMail
+        Try
+            sm.Show()
+            sm.opAnredeSie.Checked = True
+            sm.teBetreff.Text = "Einladung"
+            sm.teNachricht.Text = "Hallo" & vbCrLf & "Welt"
+            Dim mails = WrittenAll(Sub() Answering(Sub() sm.btSend.PerformClick(), DialogResult.OK, DialogResult.OK), "mail")
+            Assert.StartsWith("Serienmail-Versand erfolgreich", Shown(1))
+            Dim alle As String = String.Join("", mails)
+            Assert.Equal(2, mails.Count)
+            Assert.Contains("To: hans@example.org" & vbLf & "Subject: Einladung" & vbLf & "SendUsingAccount: ich@example.org", alle)
+            Assert.Contains("HTMLBody: Sehr geehrter Herr Muster<br><br>Hallo<br>Welt", alle)
+            Assert.Contains("HTMLBody: Sehr geehrte Frau Beispiel<br><br>Hallo<br>Welt", alle)
+            Assert.All(mails, Sub(m) Assert.Contains("Actions: Send", m))
+
+            Dim test = WrittenAll(Sub() Answering(Sub() sm.btTestMail.PerformClick()), "mail")
+            Assert.Single(test)
+            Assert.Contains("Actions: Display" & vbLf & "To: ich@example.org", test(0))
+
+            Run(sm.chMailAdr1, "OnClick", EventArgs.Empty)
+            Assert.Equal({"ich@example.org", "verein@example.org"}, sm.coMailKonto.Items.Cast(Of String)())
+            Assert.Equal("Versand-Mail-Konto wählen", sm.coMailKonto.Text)
+            sm.coMailKonto.Text = "verein@example.org"
+            Answering(Sub() sm.btDateien.PerformClick(), anhang)
+            Assert.Equal(anhang, sm.teDateien.Text)
+            mails = WrittenAll(Sub() Answering(Sub() sm.btSend.PerformClick(), DialogResult.OK, DialogResult.OK), "mail")
+            Assert.Equal(2, mails.Count)
+            Assert.All(mails, Sub(m) Assert.Contains("SendUsingAccount: verein@example.org", m))
+            Assert.All(mails, Sub(m) Assert.Contains("Attachments: Programm.txt", m))
+        Finally
+            sm.Close()
+            File.Delete(konten)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SerialMailTextIsSavedOpenedClearedAndFormatted()
+        Dim fo As foStart = Start()
+        NewDatabase("Text")
+        NewPerson("Muster", "Anna", "Bern")
+        Dim offen As Boolean
+        Dialog(Sub() fo.btSerienMail.PerformClick(), "foSerienMail", Sub(f)
+                                                                     offen = True
+                                                                     CType(f, foSerienMail).btEsc.PerformClick()
+                                                                 End Sub)
+        Assert.True(offen)
+
+        Dim sm As foSerienMail = Global.impress_2017.My.MyProject.Forms.foSerienMail
+        Try
+            sm.Show()
+            sm.teBetreff.Text = "Einladung"
+            sm.teNachricht.Text = "Liebe Gruesse"
+            Answering(Sub() sm.btSaveTextFile.PerformClick())
+            Dim datei As String = Shown(0).Substring(Shown(0).IndexOf("<") + 1).Split(">"c)(0)
+            Assert.EndsWith("#Einladung.smail", datei)
+            Assert.True(File.Exists(datei))
+
+            Run(sm.chMailAdr1, "OnClick", EventArgs.Empty)
+            sm.btNewMail.PerformClick()
+            Assert.Equal("", sm.teBetreff.Text & sm.teNachricht.Text & sm.teDateien.Text)
+            Assert.True(sm.chMailAdr1.Checked)
+
+            Answering(Sub() sm.btOpenTextFile.PerformClick(), datei)
+            Assert.Equal("Einladung", sm.teBetreff.Text)
+            Assert.StartsWith("Liebe Gruesse", sm.teNachricht.Text)
+
+            sm.teNachricht.Text = "Hallo Welt"
+            sm.teNachricht.Select(0, 5)
+            sm.btFontBold.PerformClick()
+            sm.teNachricht.Select(sm.teNachricht.Text.Length - 4, 4)
+            Typing(Sub() sm.btLink.PerformClick(), "https://example.org")
+            Assert.Equal("<b>Hallo</b> <a href='https://example.org'>Welt</a>", sm.teNachricht.Text)
+        Finally
+            sm.Close()
+        End Try
+    End Sub
+
     ' --- helpers ---
 
     ''' <summary>Neu ▸ Person, saved through the panel: the new person is the one shown.</summary>
@@ -241,7 +334,6 @@ Public Class PersonTabTests
 
     ''' <summary>Enters a field, types the text and leaves it, as the user would.</summary>
     Private Sub Edit(box As Control, text As String)
-        Dim fo As foStart = Start()
         Run(box, "OnGotFocus", EventArgs.Empty)
         box.Text = text
         Answering(Sub() Run(box, "OnLostFocus", EventArgs.Empty))
@@ -256,14 +348,14 @@ Public Class PersonTabTests
         Pump()
     End Sub
 
-    ''' <summary>Runs an action and picks the given day in the calendar window it opens.</summary>
-    Private Sub Picking(action As Action, day As Date)
+    ''' <summary>Runs an action and handles the window of that name when it shows.</summary>
+    Private Sub Dialog(action As Action, name As String, handle As Action(Of Form))
         Dim t As New Timer() With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Visible AndAlso f.Name = "foDatum" Then
-                                       f.Controls.OfType(Of MonthCalendar)().First().SetDate(day)
-                                       f.Controls.OfType(Of Button)().First(Function(b) b.Name = "btOK").PerformClick()
+                                   If f.Visible AndAlso f.Name = name Then
+                                       t.Stop()
+                                       handle(f)
                                    End If
                                Next
                            End Sub
@@ -276,12 +368,20 @@ Public Class PersonTabTests
         End Try
     End Sub
 
+    ''' <summary>Runs an action and picks the given day in the calendar window it opens.</summary>
+    Private Sub Picking(action As Action, day As Date)
+        Dialog(action, "foDatum", Sub(f)
+                                      f.Controls.OfType(Of MonthCalendar)().First().SetDate(day)
+                                      f.Controls.OfType(Of Button)().First(Function(b) b.Name = "btOK").PerformClick()
+                                  End Sub)
+    End Sub
+
     ''' <summary>Runs an action and types the text into the input box it opens.</summary>
     Private Sub Typing(action As Action, text As String)
         Dim t As New Timer() With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Visible AndAlso f.Name <> "foStart" AndAlso f.GetType().Name <> "MessageBoxForm" AndAlso f.Controls.OfType(Of TextBox)().Any() Then
+                                   If f.Visible AndAlso f.GetType().Assembly IsNot GetType(foStart).Assembly AndAlso f.GetType().Name <> "MessageBoxForm" AndAlso f.Controls.OfType(Of TextBox)().Any() Then
                                        f.Controls.OfType(Of TextBox)().First().Text = text
                                        f.AcceptButton.PerformClick()
                                    End If
@@ -296,15 +396,21 @@ Public Class PersonTabTests
         End Try
     End Sub
 
-    ''' <summary>Runs an action and returns the text of the Office item of that kind it wrote.</summary>
+    ''' <summary>Runs an action and returns the text of the one Office item of that kind it wrote.</summary>
     Private Function Written(action As Action, kind As String) As String
+        Dim neu As List(Of String) = WrittenAll(action, kind)
+        Assert.True(neu.Count = 1, String.Join("/", Shown))
+        Return neu(0)
+    End Function
+
+    ''' <summary>Runs an action and returns the texts of the Office items of that kind it wrote.</summary>
+    Private Function WrittenAll(action As Action, kind As String) As List(Of String)
         Dim folder As String = Path.Combine(Path.GetTempPath(), "impress2017-office")
         Directory.CreateDirectory(folder)
         Dim before = Directory.GetFiles(folder, kind & "-*").ToDictionary(Function(f) f, Function(f) File.GetLastWriteTimeUtc(f))
         action()
-        Dim neu = Directory.GetFiles(folder, kind & "-*").Where(Function(f) Not before.ContainsKey(f) OrElse before(f) <> File.GetLastWriteTimeUtc(f)).ToList()
-        Assert.True(neu.Count = 1, String.Join("/", Shown))
-        Return File.ReadAllText(neu(0))
+        Dim neu = Directory.GetFiles(folder, kind & "-*").Where(Function(f) Not before.ContainsKey(f) OrElse before(f) <> File.GetLastWriteTimeUtc(f))
+        Return neu.Select(Function(f) File.ReadAllText(f)).ToList()
     End Function
 
     ''' <summary>The action ends in Process.Start of a document, URL or mailto, called by the given member (Mono can't hand those on).</summary>
