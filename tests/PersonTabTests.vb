@@ -142,7 +142,7 @@ Public Class PersonTabTests
         Answering(Sub() Press(fo.coStw, "coStw_KeyDown", Keys.Enter))
         Assert.Equal(2, fo.grPers.Rows.Count)
         fo.grPers.CurrentCell = fo.grPers.Rows(0).Cells("Name")
-        Run(fo, "grPersGrDelete")
+        Holding("ctrl+alt", Sub() Run(fo, "grPers_CellMouseClick", fo.grPers, New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))))
         Assert.Equal(1, fo.grPers.Rows.Count)
         Assert.Equal("Personen (1)", fo.tabMain.TabPages(2).Text)
         Assert.Equal(1L, Sql(db, "SELECT count(*) FROM PersStwVerw"))
@@ -153,7 +153,7 @@ Public Class PersonTabTests
         Run(fo, "grPers_ClickAction")
         Assert.Equal("Chor (gr)", fo.liPersGruppe.Items(0))
         fo.liPersGruppe.SelectedIndex = 0
-        Answering(Sub() fo.conLiPersGrDelLink.PerformClick())
+        Holding("ctrl+shift", Sub() Answering(Sub() Run(fo, "liPersGruppe_MouseClick", fo.liPersGruppe, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))))
         Assert.Equal(0, fo.liPersGruppe.Items.Count)
         Assert.Equal(0L, Sql(db, "SELECT count(*) FROM PersStwVerw"))
     End Sub
@@ -166,8 +166,25 @@ Public Class PersonTabTests
         Edit(fo.teAnrede1, "Herr")
         Edit(fo.teStrasse, "Hauptstr. 1")
         Edit(fo.tePlz, "3000")
-        Run(fo, "btPersAdrClpb_MouseClick", fo.btPersAdrClpb, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Dim klick As New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)
+        Run(fo, "btPersAdrClpb_MouseClick", fo.btPersAdrClpb, klick)
         Assert.Equal("Herr" & vbCr & "Hans Muster" & vbCr & "Hauptstr. 1" & vbCr & "3000 Bern" & vbCr & "Schweiz", Clipboard.GetText())
+
+        ' Ctrl+click: the couple, once salutations and the partner's first name are there.
+        Holding("ctrl", Sub() Answering(Sub() Run(fo, "btPersAdrClpb_MouseClick", fo.btPersAdrClpb, klick)))
+        Assert.StartsWith("Fehlende Angaben", Shown(0))
+        Edit(fo.tePartnerAnrede, "Frau")
+        Edit(fo.tePartnerVorname, "Anna")
+        Holding("ctrl", Sub() Run(fo, "btPersAdrClpb_MouseClick", fo.btPersAdrClpb, klick))
+        Assert.Equal("Herr und Frau" & vbCr & "Hans und Anna Muster" & vbCr & "Hauptstr. 1" & vbCr & "3000 Bern" & vbCr & "Schweiz", Clipboard.GetText())
+
+        ' Ctrl+Shift+click: the business address.
+        Edit(fo.teKircheFirma, "Kirche Bern")
+        Edit(fo.teBerufAnrede, "Herrn")
+        Edit(fo.teBerufStrasse, "Kirchweg 2")
+        Edit(fo.teBerufPlz, "3011")
+        Holding("ctrl+shift", Sub() Run(fo, "btPersAdrClpb_MouseClick", fo.btPersAdrClpb, klick))
+        Assert.Equal("Herrn" & vbCr & "Kirche Bern" & vbCr & "Hans Muster" & vbCr & "Kirchweg 2" & vbCr & "3011 Bern" & vbCr & "Schweiz", Clipboard.GetText())
     End Sub
 
     <Fact>
@@ -236,7 +253,6 @@ Public Class PersonTabTests
         Edit(fo.teAnrede1, "Frau")
         Edit(fo.teMail1, "eva@example.org")
         AllPersons()
-        Sql(SysDb, "UPDATE Optionen SET optAufgabenOutlookMail = ? WHERE rDbName LIKE '%/Serie'", "ich@example.org")
         Dim konten As String = Path.Combine(Path.GetTempPath(), "impress2017-office", "accounts.txt")
         Dim anhang As String = Path.Combine(NewFolder(), "Programm.txt")
         File.WriteAllText(anhang, "Programm")
@@ -247,6 +263,9 @@ Public Class PersonTabTests
             sm.opAnredeSie.Checked = True
             sm.teBetreff.Text = "Einladung"
             sm.teNachricht.Text = "Hallo" & vbCrLf & "Welt"
+            Assert.Empty(WrittenAll(Sub() Answering(Sub() sm.btSend.PerformClick(), DialogResult.OK, DialogResult.OK), "mail"))
+            Assert.StartsWith("Fehlende Standard-Mailadresse", Shown(1))
+            Sql(SysDb, "UPDATE Optionen SET optAufgabenOutlookMail = ? WHERE rDbName LIKE '%/Serie'", "ich@example.org")
             Dim mails = WrittenAll(Sub() Answering(Sub() sm.btSend.PerformClick(), DialogResult.OK, DialogResult.OK), "mail")
             Assert.StartsWith("Serienmail-Versand erfolgreich", Shown(1))
             Dim alle As String = String.Join("", mails)
@@ -346,6 +365,18 @@ Public Class PersonTabTests
         fo.coRes.Text = "Alle anzeigen"
         Answering(Sub() Run(fo, "coRes_KeyDown", fo.coRes, New KeyEventArgs(Keys.Enter)))
         Pump()
+    End Sub
+
+    ''' <summary>Runs an action while the keys are held down (xdotool, e.g. "ctrl+shift").</summary>
+    Private Sub Holding(keys As String, action As Action)
+        Process.Start(New ProcessStartInfo("xdotool", "keydown " & keys) With {.UseShellExecute = False}).WaitForExit()
+        Pump()
+        Try
+            action()
+        Finally
+            Process.Start(New ProcessStartInfo("xdotool", "keyup " & keys) With {.UseShellExecute = False}).WaitForExit()
+            Pump()
+        End Try
     End Sub
 
     ''' <summary>Runs an action and handles the window of that name when it shows.</summary>
