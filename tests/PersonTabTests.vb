@@ -57,7 +57,8 @@ Public Class PersonTabTests
         Picking(Sub() fo.btGebDate.PerformClick(), #3/14/1985#)
         Assert.Equal("1985", fo.teJahrgang.Text)
         Picking(Sub() fo.btArbeitJetztDatum.PerformClick(), #8/1/2020#)
-        Assert.Equal("1985-03-14|2020-08-01", Sql(db, "SELECT date(GebDate) || '|' || date(ArbeitJetztDatum) FROM Personen"))
+        Assert.Equal("1985", fo.teJahrgang.Text)
+        Assert.Equal("1985-03-14|1985|2020-08-01", Sql(db, "SELECT date(GebDate) || '|' || Jahrgang || '|' || date(ArbeitJetztDatum) FROM Personen"))
     End Sub
 
     <Fact>

@@ -274,6 +274,7 @@ Partial Public Class foStart
             Else
                 drvPers("GebDate") = teGebDate.Text
                 ' Jahrgang follows from the chosen date, so "14.03.1985" gives 1985.
+                drvPers("Jahrgang") = Year(teGebDate.Text)
                 teJahrgang.Text = Year(teGebDate.Text)
             End If
 

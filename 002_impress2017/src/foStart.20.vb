@@ -235,8 +235,6 @@ Partial Public Class foStart
                 teArbeitJetztDatum.Text = "__.__.____"
             Else
                 drvPers("ArbeitJetztDatum") = teArbeitJetztDatum.Text
-                ' teJahrgang is set only for a valid date, for example 15.03.2010 gives 2010.
-                teJahrgang.Text = DateAndTime.Year(teArbeitJetztDatum.Text)
             End If
             ' WriteDate is stamped on every change, including when the date is cleared.
             drvPers("WriteDate") = Now
