@@ -134,6 +134,8 @@ Public Class PersonTabTests
         fo.grPers.ClearSelection()
         fo.grPers.Rows(0).Selected = True
         fo.grPers.Rows(2).Selected = True
+        Typing(Sub() Answering(Sub() fo.conPersNeuGruppe.PerformClick()), "")
+        Assert.StartsWith("Fehlender Gruppennamen", Shown(0))
         Typing(Sub() Answering(Sub() fo.conPersNeuGruppe.PerformClick(), DialogResult.Yes), "Chor")
         Assert.StartsWith("Personen Gruppe zuordnen:  2 Personen sind markiert, um der Gruppe zugeordnet <Chor (gr)>", Shown(0))
         Assert.Equal(2L, Sql(db, "SELECT count(*) FROM PersStwVerw JOIN Stichworte USING (StwId) WHERE Stichwort = 'Chor (gr)'"))
