@@ -85,6 +85,7 @@ Public Class PersonTabTests
         Dim db As String = NewDatabase("Status")
         NewPerson("Muster", "Anna", "Bern")
         NewPerson("Beispiel", "Hans", "Basel")
+        ' Extra ▸ Ansicht: "Passive Adressen" unticked, only the active ones are listed.
         fo.mnExOptPassAdr.Checked = True
         fo.mnExOptAktAdr.Checked = True
         fo.mnExOptPassAdr.PerformClick()
@@ -111,6 +112,8 @@ Public Class PersonTabTests
         fo.coPersGruppe.Text = "Chor"
         Answering(Sub() Press(fo.coPersGruppe, "coPersGruppe_KeyDown", Keys.Enter))
         AllPersons()
+        Dim dritte As DataGridViewRow = fo.grPers.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Name").Value) = "Dritte")
+        fo.grPers.CurrentCell = dritte.Cells("Name")
         Answering(Sub() fo.btPersDel.PerformClick(), DialogResult.No)
         Assert.Equal(3L, Sql(db, "SELECT count(*) FROM Personen"))
         Answering(Sub() fo.btPersDel.PerformClick(), DialogResult.Yes)
