@@ -147,8 +147,10 @@ Public Class PersonTabTests
         fo.coStw.Text = "Chor (gr)"
         Answering(Sub() Press(fo.coStw, "coStw_KeyDown", Keys.Enter))
         Assert.Equal(2, fo.grPers.Rows.Count)
-        fo.grPers.CurrentCell = fo.grPers.Rows(0).Cells("Name")
-        Holding("ctrl+alt", Sub() Run(fo, "grPers_CellMouseClick", fo.grPers, New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))))
+        Holding("ctrl+alt", Sub()
+                                fo.grPers.CurrentCell = fo.grPers.Rows(0).Cells("Name")
+                                Run(fo, "grPers_CellMouseClick", fo.grPers, New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)))
+                            End Sub)
         Assert.Equal(1, fo.grPers.Rows.Count)
         Assert.Equal("Personen (1)", fo.tabMain.TabPages(2).Text)
         Assert.Equal(1L, Sql(db, "SELECT count(*) FROM PersStwVerw"))
