@@ -2205,9 +2205,12 @@ Module ModuleAllg
         ' "C:\Daten\DbBackup\impress-dd-MM-yyyy-NNNN.accdb", with today's date and a random
         ' four-digit number. The "- 7" counts the leading backslash plus ".accdb", so the name
         ' part is cut correctly only for a six-character extension.
-        Dim vDbTemp As String = Left(vDB, InStrRev(vDB, "\", Len(vDB) - 1)) & "DbBackup\" & Mid(vDB, InStrRev(vDB, "\") + 1, Len(Mid(vDB, InStrRev(vDB, "\"))) - 7) & "-" & Strings.Format(Now(), "dd-MM-yyyy") & "-" & ZufallsZahl & ".accdb"
-        ' File.Copy is called without overwrite, so it throws if a backup with the same date and
-        ' random number already exists.
+        Dim vDbTemp As String
+        ' A number that an earlier backup of the same day already has is drawn again, so File.Copy
+        ' (without overwrite) never meets an existing backup.
+        Do
+            vDbTemp = Left(vDB, InStrRev(vDB, "\", Len(vDB) - 1)) & "DbBackup\" & Mid(vDB, InStrRev(vDB, "\") + 1, Len(Mid(vDB, InStrRev(vDB, "\"))) - 7) & "-" & Strings.Format(Now(), "dd-MM-yyyy") & "-" & ZufallsZahl & ".accdb"
+        Loop While File.Exists(vDbTemp)
         File.Copy(vDB, vDbTemp)
     End Sub
 
