@@ -1,0 +1,130 @@
+Imports impress_2017
+
+''' <summary>Searching, filters, views and grids of the main window, and the dialogs they open.</summary>
+Public Class SearchViewTests
+
+    Private Shared Function Tabs(fo As foStart) As String
+        Return String.Join("|", fo.tabMain.TabPages.Cast(Of TabPage)().Select(Function(t) t.Text))
+    End Function
+
+    Private Shared Sub Pick(combo As ComboBox, text As String)
+        combo.SelectedIndex = -1
+        Answering(Sub() combo.SelectedIndex = combo.FindStringExact(text))
+        Pump()
+    End Sub
+
+    Private Shared Sub NewBook(fo As foStart, titel As String)
+        Answering(Sub() fo.mnNeuBuch.PerformClick())
+        fo.teBuchTitel.Text = titel
+        Answering(Sub() fo.btBuchNeuPanel.PerformClick())
+        Pump()
+    End Sub
+
+    <Fact>
+    Public Sub FullTextSearchFindsEveryWordAndPendingResources()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Volltext")
+        NewResource("Predigt", "Gnade allein")
+        NewResource("Andacht", "Glaube und Werke")
+        NewResource("Vortrag", "Hoffnung")
+        NewBook(fo, "Über die Gnade")
+        fo.tabMain.SelectTab(0)
+        Answering(Sub() fo.coRes.SelectedItem = "Volltextsuche")
+        Assert.True(fo.teRes.Enabled)
+        fo.teRes.Text = "gnade OR glaube"
+        Answering(Sub() Press(fo.teRes.Control, "teRes_KeyDown", Keys.Enter))
+        Pump()
+        Assert.Equal("Ressourcen (2)|Bücher (1)|Personen (0)", Tabs(fo))
+        fo.teRes.Text = "gnade allein"
+        Answering(Sub() Press(fo.teRes.Control, "teRes_KeyDown", Keys.Enter))
+        Pump()
+        Assert.Equal("Ressourcen (1)|Bücher (0)|Personen (0)", Tabs(fo))
+        Assert.Equal("Gnade allein", fo.grRes.Rows(0).Cells("Titel").Value)
+
+        Sql(db, "UPDATE Ressourcen SET Dringlichkeit = 2 WHERE Titel = 'Hoffnung'")
+        Answering(Sub() fo.coRes.SelectedItem = "Ressourcen: Pendenzen")
+        Pump()
+        Assert.Equal(1, fo.grRes.Rows.Count)
+        Assert.Equal("Hoffnung", fo.grRes.Rows(0).Cells("Titel").Value)
+        Assert.Empty(Shown)
+    End Sub
+
+    <Fact>
+    Public Sub ShortcutButtonShowsTheSavedView()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Kurzwahl")
+        NewResource("Predigt", "Neu")
+        NewResource("Predigt", "Alt")
+        Sql(db, "UPDATE Ressourcen SET NewDate = '2001-01-01 00:00:00', WriteDate = '2001-01-01 00:00:00' WHERE Titel = 'Alt'")
+        Answering(Sub() fo.conResBtSkNewDate.PerformClick())
+        Assert.Equal("conResBtSkNewDate", Sql(SysDb, "SELECT conResBtSk FROM Optionen WHERE rDbName LIKE '%Kurzwahl%'"))
+        Answering(Sub() fo.btResShortKey.PerformClick())
+        Pump()
+        Assert.Equal("Neuste Einträge", fo.coRes.Text)
+        Assert.Equal(1, fo.grRes.Rows.Count)
+        Assert.Equal("Neu", fo.grRes.Rows(0).Cells("Titel").Value)
+        Answering(Sub() fo.conResBtSkAlle.PerformClick())
+        Answering(Sub() fo.btResShortKey.PerformClick())
+        Pump()
+        Assert.Equal(2, fo.grRes.Rows.Count)
+        Assert.Empty(Shown)
+    End Sub
+
+    <Fact>
+    Public Sub KeywordSearchListsLinkedRecordsAndOffersToDeleteAnUnusedKeyword()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("StwSuche")
+        NewResource("Predigt", "Getauft")
+        fo.coResStw.Text = "Taufe"
+        Answering(Sub() Press(fo.coResStw, "coResStw_KeyDown", Keys.Enter))
+        NewResource("Predigt", "Anderes")
+        Sql(db, "INSERT INTO Stichworte (Stichwort, Gruppe) VALUES ('Leer', False)")
+        Answering(Sub() fo.btComboRefresh.PerformClick())
+        Assert.True(fo.coStw.FindStringExact("Leer") >= 0)
+        Pick(fo.coStw, "Taufe")
+        Assert.Equal(1, fo.grRes.Rows.Count)
+        Assert.Equal("Getauft", fo.grRes.Rows(0).Cells("Titel").Value)
+        Assert.StartsWith("Ressourcen (1)", Tabs(fo))
+        Answering(Sub() fo.coStw.SelectedIndex = fo.coStw.FindStringExact("Leer"), DialogResult.Yes)
+        Pump()
+        Assert.Contains("Das Stichwort <Leer> ist keiner Ressource", String.Join("", Shown))
+        Assert.Equal(0L, Sql(db, "SELECT count(*) FROM Stichworte WHERE Stichwort = 'Leer'"))
+    End Sub
+
+    <Fact>
+    Public Sub BibleReferenceAndPersonSearch()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("BibSuche")
+        NewResource("Predigt", "Gott liebt")
+        fo.coResBib.Text = "Joh 3,16"
+        Answering(Sub() Press(fo.coResBib, "coResBib_KeyDown", Keys.Enter), DialogResult.Yes)
+        NewResource("Predigt", "Ohne Stelle")
+        Answering(Sub() fo.btComboRefresh.PerformClick())
+        Pick(fo.coBib, "Joh 3,16")
+        Assert.Equal(1, fo.grRes.Rows.Count)
+        Assert.Equal("Gott liebt", fo.grRes.Rows(0).Cells("Titel").Value)
+
+        Answering(Sub() fo.mnNeuPerson.PerformClick())
+        fo.teName.Text = "Muster"
+        fo.teVorname1.Text = "Anna"
+        fo.teOrt.Text = "Bern"
+        Answering(Sub() fo.btPersNeuPanel.PerformClick())
+        Pump()
+        Sql(db, "INSERT INTO PersResVerw (PersId, ResId) SELECT PersId, (SELECT ResId FROM Ressourcen WHERE Titel = 'Ohne Stelle') FROM Personen")
+        Answering(Sub() fo.btGrBibChange.PerformClick())
+        Assert.True(fo.btGrBibChange.Checked)
+        Assert.Equal("Person wählen", fo.coBib.Text)
+        Pick(fo.coBib, "Muster Anna, Bern")
+        Assert.Equal(1, fo.grPers.Rows.Count)
+        Assert.Equal(1, fo.grRes.Rows.Count)
+        Assert.Equal("Ohne Stelle", fo.grRes.Rows(0).Cells("Titel").Value)
+        Answering(Sub() fo.mnExOptAnzVNO.PerformClick())
+        Assert.True(fo.coBib.FindStringExact("Anna Muster, Bern") >= 0)
+        Answering(Sub() fo.mnExOptAnzNVO.PerformClick())
+        Assert.True(fo.coBib.FindStringExact("Muster Anna, Bern") >= 0)
+        Answering(Sub() fo.btGrBibChange.PerformClick())
+        Assert.Equal("Bibelstelle wählen", fo.coBib.Text)
+        Assert.Empty(Shown)
+    End Sub
+
+End Class
