@@ -20,6 +20,27 @@ Public Class SearchViewTests
         Pump()
     End Sub
 
+    Private Shared Sub ClickTab(fo As foStart, index As Integer)
+        Answering(Sub()
+                      fo.tabMain.SelectTab(index)
+                      Run(fo, "tabMain_Click", fo.tabMain, EventArgs.Empty)
+                  End Sub)
+        Pump()
+    End Sub
+
+    Private Shared Sub NewPerson(fo As foStart, name As String, vorname As String, ort As String, ParamArray gruppen() As String)
+        Answering(Sub() fo.mnNeuPerson.PerformClick())
+        fo.teName.Text = name
+        fo.teVorname1.Text = vorname
+        fo.teOrt.Text = ort
+        Answering(Sub() fo.btPersNeuPanel.PerformClick())
+        Pump()
+        For Each g In gruppen
+            fo.coPersGruppe.Text = g
+            Answering(Sub() Press(fo.coPersGruppe, "coPersGruppe_KeyDown", Keys.Enter))
+        Next
+    End Sub
+
     <Fact>
     Public Sub FullTextSearchFindsEveryWordAndPendingResources()
         Dim fo As foStart = Start()
@@ -124,6 +145,60 @@ Public Class SearchViewTests
         Assert.True(fo.coBib.FindStringExact("Muster Anna, Bern") >= 0)
         Answering(Sub() fo.btGrBibChange.PerformClick())
         Assert.Equal("Bibelstelle wählen", fo.coBib.Text)
+        Assert.Empty(Shown)
+    End Sub
+
+    <Fact>
+    Public Sub FilterIsBuiltFromGroupsAndFieldsSavedAppliedAndDeleted()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Filter")
+        NewPerson(fo, "Muster", "Anna", "Bern", "Team (gr)", "Vorstand (gr)")
+        NewPerson(fo, "Meier", "Hans", "Basel", "Team (gr)", "Vorstand (gr)")
+        NewPerson(fo, "Keller", "Eva", "Bern", "Team (gr)")
+        ClickTab(fo, 2)
+        Dim ff As foFilter = Global.impress_2017.My.MyProject.Forms.foFilter
+        Answering(Sub() ff.Show())
+        Assert.Equal("Filter für Personen setzen oder löschen", ff.Text)
+        Pick(ff.coGrStw, "Team (gr)")
+        Answering(Sub() ff.btGrInsert.PerformClick())
+        Answering(Sub() ff.btGrOperator.PerformClick())
+        Answering(Sub() ff.btGrOperator.PerformClick())
+        Pick(ff.coGrStw, "Vorstand (gr)")
+        Answering(Sub() ff.btGrInsert.PerformClick())
+        Assert.Equal("Gruppe1 = Team (gr)" & vbCrLf & "{und} Gruppe2 = Vorstand (gr)", ff.teGrSql.Text)
+        ff.coFields.SelectedIndex = ff.coFields.FindStringExact("Ort")
+        Answering(Sub() Run(ff, "coFields_KeyDown", ff.coFields, New KeyEventArgs(Keys.Enter)))
+        Assert.Equal({"Basel", "Bern"}, ff.coFldWert.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray())
+        ff.coFldOperator.Text = "="
+        ff.coFldWert.Text = "Bern"
+        Answering(Sub() ff.btFldInsert.PerformClick())
+        Answering(Sub() ff.btApply.PerformClick())
+        Assert.StartsWith("SELECT * FROM ((Personen INNER JOIN PersStwVerw As Gr1", ff.teSQL.Text)
+        Answering(Sub() ff.btSqlApply.PerformClick())
+        Pump()
+        Assert.Equal(1, fo.grPers.Rows.Count)
+        Assert.Equal("Muster", fo.grPers.Rows(0).Cells("Name").Value)
+        ff.teFilterName.Text = "Bern Team"
+        Answering(Sub() ff.btSave.PerformClick())
+        Answering(Sub() ff.Close())
+        Assert.Equal("Pers", Sql(db, "SELECT FilterArt FROM Filter WHERE FilterName = 'Bern Team'"))
+        Assert.Empty(Shown)
+
+        Answering(Sub() fo.coRes.SelectedItem = "Alle anzeigen")
+        Pump()
+        Assert.Equal(3, fo.grPers.Rows.Count)
+        Pick(fo.coFilter, "Bern Team")
+        Assert.Equal(1, fo.grPers.Rows.Count)
+
+        ff = Global.impress_2017.My.MyProject.Forms.foFilter
+        Answering(Sub() ff.Show())
+        ff.coFilter.Text = "Bern Team"
+        Answering(Sub() Run(ff, "coFilter_KeyDown", ff.coFilter, New KeyEventArgs(Keys.Enter)))
+        Assert.StartsWith("SELECT * FROM ((Personen", ff.teSQL.Text)
+        Answering(Sub() ff.btDelFilter.PerformClick())
+        Assert.Equal(-1, ff.coFilter.FindStringExact("Bern Team"))
+        Answering(Sub() ff.Close())
+        Assert.Equal(0L, Sql(db, "SELECT count(*) FROM Filter"))
         Assert.Empty(Shown)
     End Sub
 
