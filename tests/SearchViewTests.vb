@@ -28,6 +28,12 @@ Public Class SearchViewTests
         Pump()
     End Sub
 
+    ''' <summary>Gives the window the display's keyboard focus, as the user's click would, so that the keys it sends reach it.</summary>
+    Private Shared Sub Activate(fo As foStart)
+        Process.Start("xdotool", "windowfocus --sync " & fo.Handle.ToInt64()).WaitForExit()
+        Pump()
+    End Sub
+
     Private Shared Sub NewPerson(fo As foStart, name As String, vorname As String, ort As String, ParamArray gruppen() As String)
         Answering(Sub() fo.mnNeuPerson.PerformClick())
         fo.teName.Text = name
@@ -199,6 +205,64 @@ Public Class SearchViewTests
         Assert.Equal(-1, ff.coFilter.FindStringExact("Bern Team"))
         Answering(Sub() ff.Close())
         Assert.Equal(0L, Sql(db, "SELECT count(*) FROM Filter"))
+        Assert.Empty(Shown)
+    End Sub
+
+    <Fact>
+    Public Sub HitListFillsTheComboAndTheResourceField()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Trefferliste")
+        NewResource("Predigt", "Ostern")
+        For Each stw In {"Auferstehung", "Taufe", "Glaube"}
+            fo.coResStw.Text = stw
+            Answering(Sub() Press(fo.coResStw, "coResStw_KeyDown", Keys.Enter))
+        Next
+        Sql(db, "UPDATE Ressourcen SET Ort = 'Bern'")
+        NewResource("Predigt", "Pfingsten")
+        Run(fo, "grRes_ClickAction")
+        fo.coResOrt.Text = "er"
+        Answering(Sub() Press(fo.coResOrt, "coResOrt_KeyDown", Keys.Enter Or Keys.Control))
+        fo.liVollTextFilter.SelectedIndex = 0
+        Assert.Equal("Bern", Sql(db, "SELECT Ort FROM Ressourcen WHERE Titel = 'Pfingsten'"))
+        Answering(Sub() fo.btComboRefresh.PerformClick())
+        fo.coStw.Text = "auf"
+        Answering(Sub() Press(fo.coStw, "coStw_KeyDown", Keys.Enter Or Keys.Control))
+        Assert.Equal({"Auferstehung", "Taufe"}, fo.liVollTextFilter.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray())
+        fo.liVollTextFilter.SelectedIndex = 1
+        Assert.Equal("Taufe", fo.coStw.Text)
+        Assert.False(fo.liVollTextFilter.Visible)
+
+        fo.coStw.Text = "xyz"
+        Answering(Sub() Press(fo.coStw, "coStw_KeyDown", Keys.Enter Or Keys.Control))
+        Assert.Contains("Der Begriff <xyz> kann nicht gefunden werden.", Assert.Single(Shown))
+    End Sub
+
+    <Fact>
+    Public Sub KeywordOfTheShownResourceIsFollowed()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Nachverfolgen")
+        NewResource("Predigt", "Erste")
+        fo.coResStw.Text = "Taufe"
+        Answering(Sub() Press(fo.coResStw, "coResStw_KeyDown", Keys.Enter))
+        NewResource("Predigt", "Zweite")
+        fo.coResStw.Text = "Taufe"
+        Answering(Sub() Press(fo.coResStw, "coResStw_KeyDown", Keys.Enter))
+        NewResource("Predigt", "Dritte")
+        Answering(Sub() fo.btComboRefresh.PerformClick())
+        Answering(Sub() fo.coRes.SelectedItem = "Alle anzeigen")
+        Pump()
+        Assert.Equal(3, fo.grRes.Rows.Count)
+        Run(fo, "grRes_ClickAction")
+        Dim zeile As Integer = fo.grRes.CurrentRow.Index
+        Assert.Equal("Taufe", CStr(fo.liResStw.Items(0)))
+        fo.liResStw.SelectedIndex = 0
+        Activate(fo)
+        Answering(Sub()
+                      fo.conResliStwNachverfolgen.PerformClick()
+                      Pump()
+                  End Sub)
+        Assert.Equal("Taufe", fo.coStw.Text)
+        Assert.Equal(2, fo.grRes.Rows.Count)
         Assert.Empty(Shown)
     End Sub
 
