@@ -120,6 +120,69 @@ Public Class SearchViewTests
     End Sub
 
     <Fact>
+    Public Sub ColumnsAreHiddenConfiguredSizedAndSorted()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Spalten")
+        NewResource("Predigt", "Alpha")
+        NewResource("Predigt", "Beta")
+        Dim optionen As String = "FROM Optionen WHERE rDbName LIKE '%Spalten%'"
+        Run(fo, "grRes_CellMouseEnter", fo.grRes, New DataGridViewCellEventArgs(fo.grRes.Columns("Ort").Index, 0))
+        Answering(Sub() fo.conResColKill.PerformClick())
+        Assert.False(fo.grRes.Columns("Ort").Visible)
+        Assert.Equal(False, Sql(SysDb, "SELECT grResOrtJaNein " & optionen))
+        Run(fo, "grRes_CellMouseEnter", fo.grRes, New DataGridViewCellEventArgs(fo.grRes.Columns("Titel").Index, 0))
+        Answering(Sub() fo.conResColKill.PerformClick())
+        Assert.Contains("Die Spalten >Art< und >Titel< können nicht ausgeblendet werden", Assert.Single(Shown))
+
+        Run(fo, "grRes_MouseDown", fo.grRes, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        fo.grRes.Columns("Titel").Width = 300
+        Assert.Equal(300L, Sql(SysDb, "SELECT grResTitelSpalte " & optionen))
+        Dim titel As Integer = fo.grRes.Columns("Titel").Index
+        fo.grRes.Sort(fo.grRes.Columns(titel), System.ComponentModel.ListSortDirection.Descending)
+        Run(fo, "grRes_ColumnHeaderMouseClick", fo.grRes, New DataGridViewCellMouseEventArgs(titel, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+        Assert.Equal("Titel DESC", Sql(SysDb, "SELECT sqlgrResOrder " & optionen))
+        Answering(Sub() fo.coRes.SelectedItem = "Alle anzeigen")
+        Pump()
+        Assert.Equal({"Beta", "Alpha"}, fo.grRes.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("Titel").Value)).ToArray())
+        Assert.False(fo.grRes.Columns("Ort").Visible)
+
+        Dim sk As FoSpalteKonf = Global.impress_2017.My.MyProject.Forms.FoSpalteKonf
+        Answering(Sub() sk.Show())
+        Assert.Contains("Ort", sk.LiColUnVisible.Items.Cast(Of String)())
+        Assert.Equal({"Art", "Titel"}, sk.LiColVisible.Items.Cast(Of String)().Take(2).ToArray())
+        sk.LiColUnVisible.SelectedItem = "Ort"
+        Run(sk, "LiColUnVisible_Click", sk.LiColUnVisible, EventArgs.Empty)
+        Answering(Sub() sk.BtColEnable.PerformClick())
+        Assert.Equal("Ort", sk.LiColVisible.Items(sk.LiColVisible.Items.Count - 1))
+        sk.LiColVisible.SelectedIndex = sk.LiColVisible.Items.Count - 1
+        Run(sk, "LiColVisible_Click", sk.LiColVisible, EventArgs.Empty)
+        Answering(Sub() sk.BtColUp.PerformClick())
+        Assert.Equal("Ort", sk.LiColVisible.Items(sk.LiColVisible.Items.Count - 2))
+        sk.LiColVisible.SelectedIndex = 1
+        Run(sk, "LiColVisible_Click", sk.LiColVisible, EventArgs.Empty)
+        Answering(Sub() sk.BtColDisable.PerformClick())
+        Assert.Contains("Die ersten beiden Spalten können nicht verschoben oder gelöscht werden", Assert.Single(Shown))
+        sk.LiColVisible.SelectedItem = "Notizen"
+        Run(sk, "LiColVisible_Click", sk.LiColVisible, EventArgs.Empty)
+        Answering(Sub() sk.BtColDisable.PerformClick())
+        Dim sichtbar As String() = sk.LiColVisible.Items.Cast(Of String)().ToArray()
+        Answering(Sub() sk.BtSpeichern.PerformClick())
+        Answering(Sub() sk.BtAbbrechen.PerformClick())
+        Assert.Empty(Shown)
+        Assert.StartsWith("Ressourcen.ResId, " & String.Join(", ", sichtbar) & ", ", CStr(Sql(SysDb, "SELECT sqlgrResSelect " & optionen)))
+        Assert.Equal(False, Sql(SysDb, "SELECT grResNotizenJaNein " & optionen))
+        Assert.Equal(True, Sql(SysDb, "SELECT grResOrtJaNein " & optionen))
+        Assert.Equal(sichtbar, fo.grRes.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.HeaderText).ToArray())
+
+        sk = Global.impress_2017.My.MyProject.Forms.FoSpalteKonf
+        Answering(Sub() sk.Show())
+        Answering(Sub() sk.BtStandard.PerformClick())
+        Assert.Equal({"Art", "Titel", "Ort", "Notizen", "Datum", "Autor", "DateiLinks"}, sk.LiColVisible.Items.Cast(Of String)().ToArray())
+        Answering(Sub() sk.BtAbbrechen.PerformClick())
+        Assert.Equal(False, Sql(SysDb, "SELECT grResNotizenJaNein " & optionen))
+    End Sub
+
+    <Fact>
     Public Sub FullTextSearchFindsEveryWordAndPendingResources()
         Dim fo As foStart = Start()
         Dim db As String = NewDatabase("Volltext")
