@@ -34,6 +34,13 @@ Public Class SearchViewTests
         Pump()
     End Sub
 
+    ''' <summary>"Daten suchen" ▸ "Alle anzeigen" and Enter.</summary>
+    Private Shared Sub ShowAll(fo As foStart)
+        fo.coRes.Text = "Alle anzeigen"
+        Answering(Sub() Press(fo.coRes.Control, "coRes_KeyDown", Keys.Enter))
+        Pump()
+    End Sub
+
     Private Shared Sub NewPerson(fo As foStart, name As String, vorname As String, ort As String, ParamArray gruppen() As String)
         Answering(Sub() fo.mnNeuPerson.PerformClick())
         fo.teName.Text = name
@@ -180,6 +187,52 @@ Public Class SearchViewTests
         Assert.Equal({"Art", "Titel", "Ort", "Notizen", "Datum", "Autor", "DateiLinks"}, sk.LiColVisible.Items.Cast(Of String)().ToArray())
         Answering(Sub() sk.BtAbbrechen.PerformClick())
         Assert.Equal(False, Sql(SysDb, "SELECT grResNotizenJaNein " & optionen))
+    End Sub
+
+    <Fact>
+    Public Sub ClickOrEnterInAGridShowsTheRecord()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Zeilen")
+        NewResource("Predigt", "Erste")
+        fo.coResStw.Text = "Gnade"
+        Answering(Sub() Press(fo.coResStw, "coResStw_KeyDown", Keys.Enter))
+        NewResource("Andacht", "Zweite")
+        Sql(db, "UPDATE Ressourcen SET Ort = 'Bern' WHERE Titel = 'Erste'")
+        Answering(Sub() fo.coRes.SelectedItem = "Alle anzeigen")
+        Pump()
+        Dim erste As DataGridViewRow = fo.grRes.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Titel").Value) = "Erste")
+        Dim zweite As DataGridViewRow = fo.grRes.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Titel").Value) = "Zweite")
+        fo.grRes.CurrentCell = erste.Cells("Titel")
+        Answering(Sub() Run(fo, "grRes_CellMouseClick", fo.grRes, New DataGridViewCellMouseEventArgs(fo.grRes.Columns("Titel").Index, erste.Index, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))))
+        Assert.Equal("Erste", fo.teResTitel.Text)
+        Assert.Equal("Bern", fo.coResOrt.Text)
+        Assert.Equal("Gnade", CStr(fo.liResStw.Items(0)))
+        Assert.Equal("Ressource ID " & CStr(erste.Cells("ResId").Value), fo.statStatus.Text)
+        fo.grRes.CurrentCell = zweite.Cells("Titel")
+        Answering(Sub() Press(fo.grRes, "grRes_KeyDown", Keys.Enter))
+        Assert.Equal("Zweite", fo.teResTitel.Text)
+        Assert.Equal("Andacht", fo.coResArt.Text)
+        Assert.Empty(fo.liResStw.Items)
+
+        NewBook(fo, "Buch A")
+        NewBook(fo, "Buch B")
+        ShowAll(fo)
+        ClickTab(fo, 1)
+        Dim b As DataGridViewRow = fo.grBuch.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Titel").Value) = "Buch A")
+        fo.grBuch.CurrentCell = b.Cells("Titel")
+        Answering(Sub() Run(fo, "grBuch_CellMouseClick", fo.grBuch, New DataGridViewCellMouseEventArgs(fo.grBuch.Columns("Titel").Index, b.Index, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))))
+        Assert.Equal("Buch A", fo.teBuchTitel.Text)
+
+        NewPerson(fo, "Muster", "Anna", "Bern")
+        NewPerson(fo, "Meier", "Hans", "Basel")
+        ShowAll(fo)
+        ClickTab(fo, 2)
+        Dim p As DataGridViewRow = fo.grPers.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Name").Value) = "Muster")
+        fo.grPers.CurrentCell = p.Cells("Name")
+        Answering(Sub() Press(fo.grPers, "grPers_KeyDown", Keys.Enter))
+        Assert.Equal("Anna", fo.teVorname1.Text)
+        Assert.Equal("Bern", fo.teOrt.Text)
+        Assert.Empty(Shown)
     End Sub
 
     <Fact>
