@@ -236,6 +236,52 @@ Public Class SearchViewTests
     End Sub
 
     <Fact>
+    Public Sub ViewOptionsForPersonsResourcesNotesAndSplitters()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Ansicht")
+        NewPerson(fo, "Muster", "Anna", "Bern")
+        NewPerson(fo, "Meier", "Hans", "Basel")
+        Sql(db, "UPDATE Personen SET Status = 'P' WHERE Name = 'Meier'")
+        ShowAll(fo)
+        Assert.Equal("Muster", Assert.Single(fo.grPers.Rows.Cast(Of DataGridViewRow)()).Cells("Name").Value)
+        Assert.True(fo.mnExOptAktAdr.Checked)
+        Assert.False(fo.mnExOptPassAdr.Checked)
+        Answering(Sub() fo.mnExOptPassAdr.PerformClick())
+        Assert.Equal("Status alle Personen: aktive und passive", fo.statStatus.Text)
+        Assert.Equal(2, fo.grPers.Rows.Count)
+        Answering(Sub() fo.mnExOptAktAdr.PerformClick())
+        Assert.Equal("Status alle Personen: passive", fo.statStatus.Text)
+        Assert.Equal("Meier", Assert.Single(fo.grPers.Rows.Cast(Of DataGridViewRow)()).Cells("Name").Value)
+        Answering(Sub() fo.mnExOptPassAdr.PerformClick())
+        Assert.True(fo.mnExOptAktAdr.Checked)
+        Assert.Equal("Status alle Personen: aktive", fo.statStatus.Text)
+        Assert.Equal("Muster", Assert.Single(fo.grPers.Rows.Cast(Of DataGridViewRow)()).Cells("Name").Value)
+
+        NewResource("Predigt", "Offen")
+        NewResource("Predigt", "Erledigt")
+        Sql(db, "UPDATE Ressourcen SET Erledigt = True WHERE Titel = 'Erledigt'")
+        ShowAll(fo)
+        Assert.Equal("Offen", Assert.Single(fo.grRes.Rows.Cast(Of DataGridViewRow)()).Cells("Titel").Value)
+        Answering(Sub() fo.mnExAnzErledigteRes.PerformClick())
+        Assert.Equal("Erledigt", Assert.Single(fo.grRes.Rows.Cast(Of DataGridViewRow)()).Cells("Titel").Value)
+        Answering(Sub() fo.mnExAnzErledigteRes.PerformClick())
+        Assert.Equal("Offen", Assert.Single(fo.grRes.Rows.Cast(Of DataGridViewRow)()).Cells("Titel").Value)
+
+        Dim size As Single = fo.teResNotizen.Font.Size
+        fo.mnExAnzFontPlus.PerformClick()
+        fo.mnExAnzFontPlus.PerformClick()
+        fo.mnExAnzFontMinus.PerformClick()
+        Assert.Equal(size + 1, fo.teResNotizen.Font.Size)
+        Assert.Equal(size + 1, fo.tePersNotizen.Font.Size)
+
+        fo.SplitRes.SplitterDistance = 250
+        Answering(Sub() fo.mnDaSchliessen.PerformClick())
+        Assert.Equal(250L, Sql(SysDb, "SELECT optResSplitterDistance FROM Optionen WHERE rDbName LIKE '%Ansicht%'"))
+        Assert.Equal("P", Sql(db, "SELECT Status FROM Personen WHERE Name = 'Meier'"))
+        Assert.Empty(Shown)
+    End Sub
+
+    <Fact>
     Public Sub FullTextSearchFindsEveryWordAndPendingResources()
         Dim fo As foStart = Start()
         Dim db As String = NewDatabase("Volltext")
