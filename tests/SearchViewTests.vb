@@ -282,6 +282,56 @@ Public Class SearchViewTests
     End Sub
 
     <Fact>
+    Public Sub FileNamedInAGridCellIsLookedUpWithItsPath()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Zelle")
+        NewResource("Brief", "Rundbrief")
+        Dim folder As String = NewFolder() & "/"
+        Sql(db, "INSERT INTO File (Datei, Pfad, ResId) SELECT 'Rundbrief.pdf', ?, ResId FROM Ressourcen", folder)
+        Sql(db, "UPDATE Ressourcen SET DateiLinks = 'Rundbrief.pdf'")
+        ShowAll(fo)
+        Dim zelle As DataGridViewCell = fo.grRes.Rows(0).Cells("DateiLinks")
+        Answering(Sub() Run(fo, "grRes_CellContentDoubleClick", fo.grRes, New DataGridViewCellEventArgs(zelle.ColumnIndex, 0)))
+        Assert.Contains("Die Datei: <" & folder & "Rundbrief.pdf<", Assert.Single(Shown))
+    End Sub
+
+    <Fact>
+    Public Sub NotesAreEditedInTheZoomWindowAndWrittenBack()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Zoom")
+        NewResource("Predigt", "Notizen")
+        Run(fo, "grRes_ClickAction")
+        fo.teResNotizen.Text = "Alt"
+        Dim zoom As foZoom = Global.impress_2017.My.MyProject.Forms.foZoom
+        Dim gesehen As String = Nothing, breite As Integer, höhe As Integer, schrift As Single, hoch As Integer
+        Dim t As New Timer() With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               If Not zoom.Visible OrElse gesehen IsNot Nothing Then Return
+                               gesehen = zoom.teZoom.Text
+                               breite = zoom.Width : höhe = zoom.Height : schrift = zoom.teZoom.Font.Size
+                               zoom.btZoomPlus.PerformClick()
+                               zoom.btSchriftPlus.PerformClick()
+                               Run(zoom, "foZoom_KeyDown", zoom, New KeyEventArgs(Keys.D9 Or Keys.Control))
+                               breite = zoom.Width - breite : höhe = zoom.Height - höhe : schrift = zoom.teZoom.Font.Size - schrift
+                               hoch = zoom.Height
+                               zoom.teZoom.Text = "Neu geschrieben"
+                               zoom.btCancel.PerformClick()
+                           End Sub
+        t.Start()
+        Answering(Sub() Press(fo.teResNotizen, "teResNotizen_KeyDown", Keys.Enter Or Keys.Alt))
+        t.Stop()
+        Assert.Equal("Alt", gesehen)
+        Assert.Equal(100, breite)
+        Assert.Equal(100, höhe)
+        Assert.Equal(2.0F, schrift)
+        Assert.Equal("Neu geschrieben", fo.teResNotizen.Text)
+        Assert.Equal("Neu geschrieben", Sql(db, "SELECT Notizen FROM Ressourcen"))
+        Assert.Equal("Neu geschrieben", Clipboard.GetText())
+        Assert.Equal(CStr(hoch), GetSetting("impress2017", "foZoom", "Height", "0"))
+        Assert.Empty(Shown)
+    End Sub
+
+    <Fact>
     Public Sub FullTextSearchFindsEveryWordAndPendingResources()
         Dim fo As foStart = Start()
         Dim db As String = NewDatabase("Volltext")
