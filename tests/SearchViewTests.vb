@@ -332,6 +332,37 @@ Public Class SearchViewTests
     End Sub
 
     <Fact>
+    Public Sub ReplaceOnThePersonTabAsksFirstAndRefillsTheGrid()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("ErsetzenPers")
+        NewPerson(fo, "Muster", "Anna", "Bern")
+        NewPerson(fo, "Keller", "Eva", "Bern")
+        NewPerson(fo, "Meier", "Hans", "Basel")
+        ShowAll(fo)
+        ClickTab(fo, 2)
+        Dim er As foErsetzen = Global.impress_2017.My.MyProject.Forms.foErsetzen
+        Answering(Sub() er.Show())
+        Assert.Contains("Ort", er.coFelder.Items.Cast(Of String)())
+        Assert.Contains("Vorname", er.coFelder.Items.Cast(Of String)())
+        Answering(Sub() er.btErsetzen.PerformClick())
+        Assert.Contains("Bitte füllen Sie zuerst alle Felder aus.", Assert.Single(Shown))
+        er.coFelder.Text = "Ort"
+        er.teSeek.Text = "Bern"
+        er.teReplace.Text = "Thun"
+        Answering(Sub() er.btErsetzen.PerformClick(), DialogResult.No)
+        Assert.Equal("", er.teSeek.Text)
+        Assert.Equal(2L, Sql(db, "SELECT count(*) FROM Personen WHERE Ort = 'Bern'"))
+        er.teSeek.Text = "Bern"
+        er.teReplace.Text = "Thun"
+        Answering(Sub() er.btErsetzen.PerformClick(), DialogResult.Yes, DialogResult.OK)
+        Assert.Contains("2 Einträge im Feld Ort wurden", Shown(1))
+        Assert.Equal(2L, Sql(db, "SELECT count(*) FROM Personen WHERE Ort = 'Thun'"))
+        Assert.Equal(2, fo.grPers.Rows.Cast(Of DataGridViewRow)().Count(Function(r) CStr(r.Cells("Ort").Value) = "Thun"))
+        Answering(Sub() Run(er, "foErsetzen_KeyDown", er, New KeyEventArgs(Keys.Escape)))
+        Assert.False(er.Visible)
+    End Sub
+
+    <Fact>
     Public Sub FullTextSearchFindsEveryWordAndPendingResources()
         Dim fo As foStart = Start()
         Dim db As String = NewDatabase("Volltext")
