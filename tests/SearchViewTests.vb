@@ -363,6 +363,57 @@ Public Class SearchViewTests
     End Sub
 
     <Fact>
+    Public Sub FileFoundTwiceIsChosenInTheSearchList()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Mehrfach")
+        NewResource("Brief", "Gesucht")
+        Dim folder As String = NewFolder()
+        For Each f In {"A", "B"}
+            Directory.CreateDirectory(Path.Combine(folder, f))
+            File.WriteAllText(Path.Combine(folder, f, "Brief.txt"), f)
+        Next
+        Sql(db, "INSERT INTO File (Datei, Pfad, ResId) SELECT 'Brief.txt', '/weg/', ResId FROM Ressourcen")
+        Sql(SysDb, "UPDATE Optionen SET optOrdnerSuche = ? WHERE rDbName LIKE '%Mehrfach%'", folder)
+        Run(fo, "grRes_ClickAction")
+        Dim such As foSearch = Global.impress_2017.My.MyProject.Forms.foSearch
+        Dim schritt As Integer = 0, liste As String() = Nothing, mitte As Boolean
+        Dim t As New Timer() With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               If Not such.Visible Then Return
+                               Dim s As Integer = schritt
+                               schritt += 1
+                               Select Case s
+                                   Case 0
+                                       liste = such.liSearchDateien.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(x) x).ToArray()
+                                       mitte = Math.Abs(such.Left + such.Width / 2 - (fo.Left + fo.Width / 2)) <= 1
+                                       such.btEsc.PerformClick()
+                                   Case 1
+                                       Run(such, "foSearch_KeyDown", such, New KeyEventArgs(Keys.Escape))
+                                   Case 2
+                                       such.btQuit.PerformClick()
+                                       Dim item As ListViewItem = such.liSearchDateien.Items.Cast(Of ListViewItem)().First(Function(i) i.Text.Contains("/B/"))
+                                       item.Selected = True
+                                       Run(such, "liSearchDateien_MouseDoubleClick", such.liSearchDateien, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
+                               End Select
+                           End Sub
+        t.Start()
+        For i As Integer = 1 To 3
+            fo.liResDateiPfad.Items(0).Selected = True
+            Answering(Sub() fo.conResFileStart.PerformClick(), If(i < 3, DialogResult.OK, DialogResult.No), DialogResult.OK)
+            If i < 3 Then
+                Assert.Contains("Die Datei <Brief.txt> wurde nicht gefunden.", Assert.Single(Shown))
+                Assert.Equal("/weg/", Sql(db, "SELECT Pfad FROM File"))
+            End If
+        Next
+        t.Stop()
+        Assert.Equal({Path.Combine(folder, "A", "Brief.txt"), Path.Combine(folder, "B", "Brief.txt")}, liste)
+        Assert.True(mitte)
+        Assert.Contains("impress muss geschlossen werden.", Shown(0))
+        Assert.Equal(Path.Combine(folder, "B") & "/", Sql(db, "SELECT Pfad FROM File"))
+        Assert.Equal(CStr(such.Top), GetSetting("impress2017", "foSearch", "Top", ""))
+    End Sub
+
+    <Fact>
     Public Sub FullTextSearchFindsEveryWordAndPendingResources()
         Dim fo As foStart = Start()
         Dim db As String = NewDatabase("Volltext")
