@@ -414,6 +414,55 @@ Public Class SearchViewTests
     End Sub
 
     <Fact>
+    Public Sub FilterSortsAndLeavesOutEmptyRows()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("FilterSort")
+        For Each titel In {"Eins", "Zwei", "Drei"}
+            NewResource("Predigt", titel)
+            fo.coResStw.Text = "Gnade"
+            Answering(Sub() Press(fo.coResStw, "coResStw_KeyDown", Keys.Enter))
+        Next
+        Sql(db, "UPDATE Ressourcen SET Punkte = 3 WHERE Titel = 'Eins'")
+        Sql(db, "UPDATE Ressourcen SET Punkte = 5 WHERE Titel = 'Zwei'")
+        NewBook(fo, "Mit Jahr")
+        NewBook(fo, "Ohne Jahr")
+        Sql(db, "UPDATE Bücher SET Jahr = 2001 WHERE Titel = 'Mit Jahr'")
+        ShowAll(fo)
+
+        ClickTab(fo, 0)
+        Dim ff As foFilter = Global.impress_2017.My.MyProject.Forms.foFilter
+        Answering(Sub() ff.Show())
+        Pick(ff.coGrStw, "Gnade")
+        Answering(Sub() ff.btGrInsert.PerformClick())
+        ff.opResNote.Checked = True
+        ff.chEmpty.Checked = True
+        Answering(Sub()
+                      ff.btApply.PerformClick()
+                      ff.btSqlApply.PerformClick()
+                  End Sub)
+        Answering(Sub() ff.Close())
+        Assert.Equal({"Eins", "Zwei"}, fo.grRes.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("Titel").Value)).ToArray())
+
+        ClickTab(fo, 1)
+        ff = Global.impress_2017.My.MyProject.Forms.foFilter
+        Answering(Sub() ff.Show())
+        ff.coFields.SelectedIndex = ff.coFields.FindStringExact("Titel")
+        Answering(Sub() Run(ff, "coFields_KeyDown", ff.coFields, New KeyEventArgs(Keys.Enter)))
+        ff.coFldOperator.Text = "LIKE"
+        ff.coFldWert.Text = "ahr"
+        Answering(Sub() ff.btFldInsert.PerformClick())
+        ff.opBuchJahr.Checked = True
+        ff.chEmpty.Checked = True
+        Answering(Sub()
+                      ff.btApply.PerformClick()
+                      ff.btSqlApply.PerformClick()
+                  End Sub)
+        Answering(Sub() ff.Close())
+        Assert.Equal("Mit Jahr", Assert.Single(fo.grBuch.Rows.Cast(Of DataGridViewRow)()).Cells("Titel").Value)
+        Assert.Empty(Shown)
+    End Sub
+
+    <Fact>
     Public Sub FullTextSearchFindsEveryWordAndPendingResources()
         Dim fo As foStart = Start()
         Dim db As String = NewDatabase("Volltext")

@@ -834,9 +834,9 @@ Public Class foFilter
             If opPersGebDate.Checked Or opPersGebDateMonth.Checked Then
                 sqlWhere = sqlWhere & " And (GebDate<>0)"
             Else
-                ' sqlOrder is reused as the tested column, which is why this check comes before
-                ' DESC is appended below.
-                sqlWhere = sqlWhere & " And ( " & sqlOrder & "<>'')"
+                ' The first column of sqlOrder is the tested column, which is why this check comes
+                ' before DESC is appended below.
+                sqlWhere = sqlWhere & " And ( " & Split(sqlOrder, ",")(0) & "<>'')"
             End If
         End If
 
@@ -983,7 +983,7 @@ Public Class foFilter
             sqlOrder = "Ort, Titel"
         End If
         If opResNote.Checked Then
-            sqlOrder = "Wertung, Art, Titel"
+            sqlOrder = "Punkte, Art, Titel"
         End If
         If opResAblNr.Checked Then
             sqlOrder = "Kategorie, Wert"
@@ -994,8 +994,8 @@ Public Class foFilter
             If opResDatum.Checked Then
                 sqlWhere = sqlWhere & " AND (Datum<>0)"
             Else
-                ' As in ApplyPersSQL, sqlOrder is used here before DESC is appended.
-                sqlWhere = sqlWhere & " AND ( " & sqlOrder & "<>'')"
+                ' As in ApplyPersSQL, the first column of sqlOrder is used here before DESC is appended.
+                sqlWhere = sqlWhere & " AND ( " & Split(sqlOrder, ",")(0) & "<>'')"
             End If
         End If
 
@@ -1163,9 +1163,9 @@ Public Class foFilter
         'Leere Werte ausblenden, aber nicht einblenden wenn schon da.
         If chEmpty.Checked Then
             If opBuchJahr.Checked Then
-                sqlWhere = sqlWhere & " AND (Datum<>0)"
+                sqlWhere = sqlWhere & " AND (Jahr<>0)"
             Else
-                sqlWhere = sqlWhere & " AND ( " & sqlOrder & "<>'')"
+                sqlWhere = sqlWhere & " AND ( " & Split(sqlOrder, ",")(0) & "<>'')"
             End If
         End If
 
