@@ -187,6 +187,14 @@ Public Class SearchViewTests
         Assert.Equal({"Art", "Titel", "Ort", "Notizen", "Datum", "Autor", "DateiLinks"}, sk.LiColVisible.Items.Cast(Of String)().ToArray())
         Answering(Sub() sk.BtAbbrechen.PerformClick())
         Assert.Equal(False, Sql(SysDb, "SELECT grResNotizenJaNein " & optionen))
+
+        NewBook(fo, "Buch")
+        Run(fo.grRes, "OnCellMouseEnter", New DataGridViewCellEventArgs(fo.grRes.Columns("Art").Index, 0))
+        Run(fo.grBuch, "OnCellMouseEnter", New DataGridViewCellEventArgs(fo.grBuch.Columns("Autor").Index, 0))
+        Answering(Sub() fo.conBuchColKill.PerformClick())
+        Assert.False(fo.grBuch.Columns("Autor").Visible)
+        Assert.Equal(False, Sql(SysDb, "SELECT grBuchAutorJaNein " & optionen))
+        Assert.Empty(Shown)
     End Sub
 
     <Fact>

@@ -310,7 +310,7 @@ Partial Public Class foStart
     End Sub
 
 
-    Private Sub grRes_CellMouseEnter(ByVal sender As Object, ByVal location As DataGridViewCellEventArgs) Handles grRes.CellMouseEnter
+    Private Sub grRes_CellMouseEnter(ByVal sender As Object, ByVal location As DataGridViewCellEventArgs) Handles grRes.CellMouseEnter, grBuch.CellMouseEnter
         mouseLocation = location
     End Sub
 
