@@ -29,6 +29,18 @@ Namespace Global.JetSqlite
         End Function
     End Class
 
+    ''' <summary>Jet reads a Date as text in the user's date (and time) format wherever it joins (&amp;) or compares (LIKE) it as text.</summary>
+    <SqliteFunction(Name:="JETTEXT", Arguments:=1, FuncType:=FunctionType.Scalar)>
+    Friend Class JetText
+        Inherits SqliteFunction
+        Public Overrides Function Invoke(args() As Object) As Object
+            Dim d As Date
+            If TypeOf args(0) Is Date Then Return CStr(CType(args(0), Date))
+            If TypeOf args(0) Is String AndAlso Date.TryParseExact(CStr(args(0)), Jet.DateFormat, CultureInfo.InvariantCulture, DateTimeStyles.None, d) Then Return CStr(d)
+            Return args(0)
+        End Function
+    End Class
+
     Friend Module Jet
 
         Private registered As Boolean
@@ -54,6 +66,7 @@ Namespace Global.JetSqlite
             If Not registered Then
                 SqliteFunction.RegisterFunction(GetType(JetYear))
                 SqliteFunction.RegisterFunction(GetType(JetMonth))
+                SqliteFunction.RegisterFunction(GetType(JetText))
                 registered = True
             End If
             Dim file As String = FilePath(path)
@@ -289,7 +302,8 @@ Namespace Global.JetSqlite
                     outSb.Append(TranslateCode(parts(p)))
                 End If
             Next
-            Return Regex.Replace(ConcatChains(outSb.ToString()), ChrW(1) & "(\d+)" & ChrW(2), Function(m) literals(CInt(m.Groups(1).Value)))
+            Dim code As String = Regex.Replace(ConcatChains(outSb.ToString()), "(?<![\w.])(?!NOT\s)(" & Operand & ")(\s+LIKE\b)", "JETTEXT($1)$2", RegexOptions.IgnoreCase)
+            Return Regex.Replace(code, ChrW(1) & "(\d+)" & ChrW(2), Function(m) literals(CInt(m.Groups(1).Value)))
         End Function
 
         Private Function TranslateCode(code As String) As String
@@ -310,7 +324,7 @@ Namespace Global.JetSqlite
             If Not sql.Contains("&") Then Return sql
             Return Chain.Replace(sql, Function(m)
                                           Dim ops As String() = Regex.Split(m.Value, "\s*&\s*")
-                                          Return "(" & String.Join("||", ops.Select(Function(o) "ifnull(" & o & ",'')")) & ")"
+                                          Return "(" & String.Join("||", ops.Select(Function(o) "ifnull(JETTEXT(" & o & "),'')")) & ")"
                                       End Function)
         End Function
 

@@ -490,6 +490,20 @@ Public Class SearchViewTests
         Pump()
         Assert.Equal("Ressourcen (1)|Bücher (0)|Personen (0)", Tabs(fo))
         Assert.Equal("Gnade allein", fo.grRes.Rows(0).Cells("Titel").Value)
+        Sql(db, "UPDATE Ressourcen SET NewDate = '2020-05-01 10:00:00' WHERE Titel = 'Glaube und Werke'")
+        fo.teRes.Text = "01.05.2020"
+        Answering(Sub() Press(fo.teRes.Control, "teRes_KeyDown", Keys.Enter))
+        Pump()
+        Assert.Equal("Glaube und Werke", Assert.Single(fo.grRes.Rows.Cast(Of DataGridViewRow)()).Cells("Titel").Value)
+        Sql(db, "UPDATE Bücher SET AusgeliehenDate = '2020-05-03 00:00:00'")
+        fo.coRes.Text = "Buch: Ausgeliehen Datum/Jahr/Monat"
+        Answering(Sub() Press(fo.coRes.Control, "coRes_KeyDown", Keys.Enter))
+        fo.teRes.Text = "05.2020"
+        Answering(Sub() Press(fo.teRes.Control, "teRes_KeyDown", Keys.Enter))
+        Pump()
+        Assert.Equal(1, fo.tabMain.SelectedIndex)
+        Assert.Equal("Über die Gnade", Assert.Single(fo.grBuch.Rows.Cast(Of DataGridViewRow)()).Cells("Titel").Value)
+        ClickTab(fo, 0)
 
         Sql(db, "UPDATE Ressourcen SET Dringlichkeit = 2 WHERE Titel = 'Hoffnung'")
         Answering(Sub() fo.coRes.SelectedItem = "Ressourcen: Pendenzen")
