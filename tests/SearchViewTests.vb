@@ -189,12 +189,21 @@ Public Class SearchViewTests
         Assert.Equal(False, Sql(SysDb, "SELECT grResNotizenJaNein " & optionen))
 
         NewBook(fo, "Buch")
+        ClickTab(fo, 1)
+        sk = Global.impress_2017.My.MyProject.Forms.FoSpalteKonf
+        Answering(Sub() sk.Show())
+        Assert.Equal({"Titel", "Autor"}, sk.LiColVisible.Items.Cast(Of String)().Take(2).ToArray())
+        Answering(Sub() sk.BtSpeichern.PerformClick())
+        Answering(Sub() sk.BtAbbrechen.PerformClick())
+        Assert.True(fo.grBuch.Columns("Autor").Visible)
+        Assert.Equal(False, Sql(SysDb, "SELECT grBuchUntertitelJaNein " & optionen))
         Run(fo.grRes, "OnCellMouseEnter", New DataGridViewCellEventArgs(fo.grRes.Columns("Art").Index, 0))
         Run(fo.grBuch, "OnCellMouseEnter", New DataGridViewCellEventArgs(fo.grBuch.Columns("Autor").Index, 0))
         Answering(Sub() fo.conBuchColKill.PerformClick())
         Assert.False(fo.grBuch.Columns("Autor").Visible)
         Assert.Equal(False, Sql(SysDb, "SELECT grBuchAutorJaNein " & optionen))
         Assert.Empty(Shown)
+
     End Sub
 
     <Fact>

@@ -350,9 +350,9 @@ Public Class FoSpalteKonf
 
             Case 1
                 'Spalteneinstellung bei Büchern
-                sqlgrBuchSelect = "Bücher.BuchId, Titel, Untertitel"
-                ' Indices 0 and 1 are Titel and Untertitel, already in the prefix.
-                i = 2 'Kein BuchId, kein Titel, kein Untertitel
+                sqlgrBuchSelect = "Bücher.BuchId, Titel"
+                ' Index 0 is Titel, already in the prefix; Untertitel, often hidden, comes from the lists.
+                i = 1 'Kein BuchId, kein Titel
                 While i <= LiColVisible.Items.Count - 1
                     sqlgrBuchSelect = sqlgrBuchSelect & ", " & LiColVisible.Items(i).ToString
                     dbSysDao.Execute("UPDATE Optionen SET grBuch" & LiColVisible.Items(i).ToString & "JaNein = True WHERE rdbName = '" & SqlText(rDbName) & "'")
