@@ -152,6 +152,7 @@ Public Class SearchViewTests
         Pump()
         Assert.Equal({"Beta", "Alpha"}, fo.grRes.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("Titel").Value)).ToArray())
         Assert.False(fo.grRes.Columns("Ort").Visible)
+        Assert.Equal(300, fo.grRes.Columns("Titel").Width)
 
         Dim sk As FoSpalteKonf = Global.impress_2017.My.MyProject.Forms.FoSpalteKonf
         Answering(Sub() sk.Show())
