@@ -284,6 +284,13 @@ Public Class SearchViewTests
         Assert.Equal("Erledigt", Assert.Single(fo.grRes.Rows.Cast(Of DataGridViewRow)()).Cells("Titel").Value)
         Answering(Sub() fo.mnExAnzErledigteRes.PerformClick())
         Assert.Equal("Offen", Assert.Single(fo.grRes.Rows.Cast(Of DataGridViewRow)()).Cells("Titel").Value)
+        Sql(db, "UPDATE Ressourcen SET Dringlichkeit = 1")
+        fo.coRes.Text = "Ressourcen: Pendenzen"
+        Answering(Sub() Press(fo.coRes.Control, "coRes_KeyDown", Keys.Enter))
+        Assert.Equal("Offen", Assert.Single(fo.grRes.Rows.Cast(Of DataGridViewRow)()).Cells("Titel").Value)
+        Answering(Sub() fo.mnExAnzErledigteRes.PerformClick())
+        Assert.Equal("Erledigt", Assert.Single(fo.grRes.Rows.Cast(Of DataGridViewRow)()).Cells("Titel").Value)
+        Answering(Sub() fo.mnExAnzErledigteRes.PerformClick())
 
         Dim size As Single = fo.teResNotizen.Font.Size
         fo.mnExAnzFontPlus.PerformClick()

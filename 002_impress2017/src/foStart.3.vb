@@ -259,7 +259,7 @@ Partial Public Class foStart
 
             Case "Ressourcen: Pendenzen"
                 sqlgrResFrom = "Ressourcen"
-                sqlgrResWhere = "Dringlichkeit <> 0 AND Erledigt = " & optResErledigt
+                sqlgrResWhere = "Dringlichkeit <> 0 AND Erledigt=" & optResErledigt
                 sqlgrResOrder = "Datum ASC, Dringlichkeit ASC"
                 ' Pending items exist only for resources, so the resource tab is brought to the
                 ' front first.
