@@ -584,6 +584,14 @@ Public Class SearchViewTests
         Pump()
         Assert.Contains("Das Stichwort <Leer> ist keiner Ressource", String.Join("", Shown))
         Assert.Equal(0L, Sql(db, "SELECT count(*) FROM Stichworte WHERE Stichwort = 'Leer'"))
+
+        NewPerson(fo, "Muster", "Anna", "Bern", "Chor (gr)")
+        NewPerson(fo, "Meier", "Hans", "Basel")
+        Answering(Sub() fo.btComboRefresh.PerformClick())
+        Pick(fo.coStw, "Chor (gr)")
+        Assert.Equal(2, fo.tabMain.SelectedIndex)
+        Assert.Equal("Muster", Assert.Single(fo.grPers.Rows.Cast(Of DataGridViewRow)()).Cells("Name").Value)
+        Assert.Equal("(Gruppen-Nummer: " & CStr(Sql(db, "SELECT StwId FROM Stichworte WHERE Stichwort = 'Chor (gr)'")) & ")", fo.statGrNr.Text)
     End Sub
 
     <Fact>
