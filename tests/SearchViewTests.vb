@@ -7,6 +7,7 @@ Public Class SearchViewTests
         Return String.Join("|", fo.tabMain.TabPages.Cast(Of TabPage)().Select(Function(t) t.Text))
     End Function
 
+    ''' <summary>Picks a list entry with the mouse; the entry that is already selected (under the placeholder text) is picked anew.</summary>
     Private Shared Sub Pick(combo As ComboBox, text As String)
         combo.SelectedIndex = -1
         Answering(Sub() combo.SelectedIndex = combo.FindStringExact(text))
