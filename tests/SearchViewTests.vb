@@ -454,6 +454,30 @@ Public Class SearchViewTests
     End Sub
 
     <Fact>
+    Public Sub FilterDialogOpensFromTheMenuAndTheSearchList()
+        Dim fo As foStart = Start()
+        NewDatabase("FilterOeffnen")
+        Dim titel As New List(Of String)
+        Dim t As New Timer() With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim ff = Application.OpenForms.OfType(Of foFilter)().FirstOrDefault(Function(f) f.Visible)
+                               If ff Is Nothing Then Return
+                               titel.Add(ff.Text)
+                               Run(ff, "foFilter_KeyDown", ff, New KeyEventArgs(Keys.Escape))
+                           End Sub
+        t.Start()
+        ClickTab(fo, 1)
+        Answering(Sub() fo.mnBeaFilter.PerformClick())
+        ClickTab(fo, 0)
+        fo.coRes.Text = "Weitere Filterbefehle..."
+        Answering(Sub() Press(fo.coRes.Control, "coRes_KeyDown", Keys.Enter))
+        t.Stop()
+        Assert.Equal({"Filter für Bücher setzen oder löschen", "Filter für Ressourcen setzen oder löschen"}, titel.ToArray())
+        Assert.Equal("", fo.coRes.Text)
+        Assert.Empty(Shown)
+    End Sub
+
+    <Fact>
     Public Sub FilterSortsAndLeavesOutEmptyRows()
         Dim fo As foStart = Start()
         Dim db As String = NewDatabase("FilterSort")
