@@ -284,7 +284,8 @@ Partial Public Class foOption
         'testen, ob überhaupt eine Mailadresse eingegeben worden ist
         If chAufgabenOutlookJaNein.Checked = True And Len(teAufgabenOutlookMail.Text) = 0 Then
             MessageBox.Show("Die Eingabe einer Mailadresse ist zwingend nötig. Sonst kann impress die Aufgabe nicht nach outlook senden.", "Fehlende Mailangabe", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
-            chAufgabenOutlookJaNein.Checked = False
+            ' Set through CheckState: Mono raises CheckStateChanged (which stores the value) only then.
+            chAufgabenOutlookJaNein.CheckState = CheckState.Unchecked
         End If
         dbSysDao.Execute("UPDATE Optionen SET optAufgabenOutlookMail = '" & Replace(teAufgabenOutlookMail.Text, "'", "''") & "' WHERE rdbName = '" & Replace(rDbName, "'", "''") & "'")
     End Sub

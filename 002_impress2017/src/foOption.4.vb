@@ -6,6 +6,9 @@ Partial Public Class foOption
     Inherits System.Windows.Forms.Form
 
     Private Sub coPlz_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles coPlz.SelectedIndexChanged
+        ' Mono also raises this event when the chosen entry is removed or the prompt text is set
+        ' (index -1); there is no "Plz, Ort" to look up then.
+        If coPlz.SelectedIndex < 0 Then Exit Sub
         With rsPlzOrt
             ' The combo text has the form "Plz, Ort". For example, "12345, Musterstadt" becomes
             ' the filter Plz=12345 And Ort='Musterstadt'. Apostrophes are doubled so a town name
@@ -318,7 +321,7 @@ Partial Public Class foOption
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' Stored in the registry under impress2017\System\DataBaseStandardOrdner.
                 SaveSetting(appname:="impress2017", section:="System", key:="DataBaseStandardOrdner", setting:=.SelectedPath)
-                TeDatabase.Text = V_DataBaseStandardOrdner
+                TeDatabase.Text = .SelectedPath
             End If
         End With
     End Sub

@@ -1031,6 +1031,7 @@ Partial Class foOption
         'tabDatei
         '
         Me.tabDatei.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.tabDatei.Controls.Add(Me.chOptDateiWordVorlage)
         Me.tabDatei.Controls.Add(Me.GroupBox1)
         Me.tabDatei.Controls.Add(Me.ProgressBar)
         Me.tabDatei.Controls.Add(Me.GroupBox3)
@@ -1235,7 +1236,6 @@ Partial Class foOption
         Me.grBoxAutoVerknüpfung.Controls.Add(Me.btOptDateiWordVorlage)
         Me.grBoxAutoVerknüpfung.Controls.Add(Me.teOptDateiWordVorlage)
         Me.grBoxAutoVerknüpfung.Controls.Add(Me.chAutoDaten)
-        Me.grBoxAutoVerknüpfung.Controls.Add(Me.chOptDateiWordVorlage)
         Me.grBoxAutoVerknüpfung.Controls.Add(Me.teOptOrdnerWord)
         Me.grBoxAutoVerknüpfung.Controls.Add(Me.btOptOrdnerWord)
         Me.grBoxAutoVerknüpfung.FlatStyle = System.Windows.Forms.FlatStyle.Flat
@@ -1308,7 +1308,7 @@ Partial Class foOption
         Me.chOptDateiWordVorlage.AutoSize = True
         Me.chOptDateiWordVorlage.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.chOptDateiWordVorlage.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.chOptDateiWordVorlage.Location = New System.Drawing.Point(15, 170)
+        Me.chOptDateiWordVorlage.Location = New System.Drawing.Point(27, 175)
         Me.chOptDateiWordVorlage.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
         Me.chOptDateiWordVorlage.Name = "chOptDateiWordVorlage"
         Me.chOptDateiWordVorlage.Size = New System.Drawing.Size(549, 29)
