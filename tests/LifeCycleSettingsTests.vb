@@ -260,7 +260,8 @@ Public Class LifeCycleSettingsTests
         Assert.True(CBool(Opt(db, "optRes2Boolean")))
         Assert.Equal("True", GetSetting("impress2017", "System", "optPersGrTransfer"))
 
-        ' O2: Esc closes as well; the next opening shows what was kept.
+        ' O2: Esc closes as well; the next opening (after a new start) shows what was kept.
+        Global.impress_2017.My.MyProject.Forms.foOption = Nothing
         InDialog(Of foOption)(Sub() fo.mnExEinstellungen.PerformClick(),
                               Sub(op)
                                   Assert.Equal("30", op.teAllgNeu.Text)

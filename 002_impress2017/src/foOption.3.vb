@@ -17,9 +17,10 @@ Partial Public Class foOption
         V_DataBaseStandardOrdner = GetSetting(appName:="impress2017", section:="System", key:="DataBaseStandardOrdner", _
         [Default]:=My.Computer.FileSystem.SpecialDirectories.MyDocuments)
 
-        ' GetSetting returns a string, so the default False arrives as "False".
+        ' GetSetting returns a string, so the default False arrives as "False"; the box shows it.
         optPersGrTransfer = GetSetting(appName:="impress2017", section:="System", key:="optPersGrTransfer", _
         [Default]:=False)
+        chPersGrTransfer.Checked = optPersGrTransfer
 
         TeDatabase.Text = V_DataBaseStandardOrdner
 
