@@ -380,4 +380,32 @@ Public Class LifeCycleSettingsTests
         Assert.True(CBool(Opt(db, "optRes1Boolean")))
     End Sub
 
+    <Fact>
+    Public Sub HelpSupportAboutAndDonations()
+        Dim fo As foStart = Start()
+        ' J95: each help page goes to the desktop through Process.Start, which Mono cannot do.
+        For Each item In {fo.mnHiTipps, fo.mnHiAbkAusn, fo.mnHiChangeImpress2017, fo.mnHiFeedback}
+            Assert.Throws(Of ComponentModel.Win32Exception)(Sub() item.PerformClick())
+        Next
+
+        ' J96: support (closed with Esc), about with its version and the bank details, donations.
+        InDialog(Of foSupport)(Sub() fo.mnHiSupport.PerformClick(),
+                               Sub(f)
+                                   Assert.Equal("impress / Support", f.Text)
+                                   Run(f, "foSupport_KeyDown", f, New KeyEventArgs(Keys.Escape))
+                               End Sub)
+        InDialog(Of foImpress)(Sub() fo.mnHiImpressum.PerformClick(),
+                               Sub(f)
+                                   Assert.Equal("Aktuelle Version: " & GetType(foStart).Assembly.GetName().Version.ToString(), f.laVersion.Text)
+                                   InDialog(Of foBankDaten)(Sub() Run(f, "Label6_Click", f.Label6, EventArgs.Empty),
+                                                            Sub(b) Run(b, "foBankDaten_KeyDown", b, New KeyEventArgs(Keys.Escape)))
+                                   f.btEnd.PerformClick()
+                               End Sub)
+        InDialog(Of foBankDaten)(Sub() fo.mnHiSpenden.PerformClick(),
+                                 Sub(b)
+                                     Assert.Equal("Bankverbindung", b.Text)
+                                     b.btEnd.PerformClick()
+                                 End Sub)
+    End Sub
+
 End Class
