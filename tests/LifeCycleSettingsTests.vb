@@ -54,6 +54,24 @@ Public Class LifeCycleSettingsTests
         End Try
     End Sub
 
+    ''' <summary>Runs an action and cancels its file dialog.</summary>
+    Private Sub Cancelling(open As Action)
+        Dim t As New Timer() With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               Dim f = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm")
+                               If f Is Nothing Then Return
+                               t.Stop()
+                               f.CancelButton.PerformClick()
+                           End Sub
+        t.Start()
+        Try
+            open()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>Opens Extra ▸ Einstellungen and runs work in the dialog, which then closes it with Beenden.</summary>
     Private Sub InSettings(work As Action(Of foOption))
         InDialog(Of foOption)(Sub() Start().mnExEinstellungen.PerformClick(),
@@ -127,6 +145,9 @@ Public Class LifeCycleSettingsTests
         Assert.True(fo.mnDaNeu.Enabled)
         Assert.Equal(CLng(distance), Opt(db, "optResSplitterDistance"))
         Assert.Equal("Buch", Opt(db, "coStartAktiv"))
+        ' Öffnen, cancelled, opens nothing.
+        Cancelling(Sub() fo.mnDaÖffnen.PerformClick())
+        Assert.Equal("impress 2022", fo.Text)
 
         ' Another database has its own options; the closed one comes back with its own.
         NewDatabase("Anders")

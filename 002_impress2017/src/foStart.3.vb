@@ -319,6 +319,9 @@ Partial Public Class foStart
                     vdbPath = .FileName
                     ' optLastDir always ends with a backslash.
                     optLastDir = System.IO.Path.GetDirectoryName(OpenFileDialog.FileName) & "\"
+                Else
+                    ' Cancelled: vdbPath still names the last database, which must not be opened again.
+                    Exit Sub
                 End If
             End With
         Catch ex As Exception
