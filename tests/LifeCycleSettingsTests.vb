@@ -260,6 +260,10 @@ Public Class LifeCycleSettingsTests
                        op.opWriteDate.PerformClick()
                        Tick(op.chAlleAnzeigen, True)
                        ' O6
+                       Tick(op.chLetzteDB, True)
+                       Assert.True(fo.mnDaLetzteDB.Checked)
+                       Tick(op.chLetzteDB, False)
+                       Assert.False(fo.mnDaLetzteDB.Checked)
                        Tick(op.chLöschWarnung, False)
                        Tick(op.chOptObnerelCH, True)
                        ' O9
@@ -275,6 +279,8 @@ Public Class LifeCycleSettingsTests
         Assert.True(CBool(Opt(db, "optWriteNewDate")))
         Assert.Equal(1L, CLng(Opt(db, "optAlleAnzeigen")))
         Assert.False(CBool(Sql(SysDb, "SELECT LöschWarnung FROM FileOpen")))
+        Assert.False(vLöschWarnung)
+        Assert.False(CBool(Sql(SysDb, "SELECT LetzteDatenbankJaNein FROM FileOpen")))
         Assert.True(CBool(Opt(db, "optObnerelCH")))
         Assert.True(fo.mnExImObnerel.Enabled)
         Assert.True(CBool(Opt(db, "teAblageNrAuto")))
@@ -303,6 +309,20 @@ Public Class LifeCycleSettingsTests
         Dim db As String = NewDatabase("Personen")
         Sql(db, "INSERT INTO Personen (Name, Vorname, Ort, AnzeigeName, AnzeigeName2) VALUES ('Muster', 'Anna', 'Bern', 'Anna Muster, Bern', 'Muster Anna, Bern')")
         Dim plz As String = Path.Combine(UserFolder, "impressPlzChDA.accdb")
+
+        ' J08: a database without a country opens the settings by itself, after a message.
+        NewDatabase("Land")
+        Sql(SysDb, "UPDATE Optionen SET optLand = NULL WHERE rDbName LIKE ?", "%Personen")
+        InDialog(Of foOption)(Sub() Answering(Sub() fo.mnDaOpenFile2.PerformClick()),
+                              Sub(op)
+                                  op.tabOption.SelectedTab = op.tabPersonen
+                                  op.coLand.SelectedItem = "Deutschland"
+                                  op.btEnd.PerformClick()
+                              End Sub)
+        Pump()
+        Assert.StartsWith("Fehlende Länderangabe:", Shown.Single())
+        Assert.EndsWith("Personen.accdb", fo.Text)
+        Assert.Equal("Deutschland", Opt(db, "optLand"))
 
         InSettings(Sub(op)
                        op.tabOption.SelectedTab = op.tabPersonen
