@@ -140,6 +140,8 @@ Public Class LifeCycleSettingsTests
         Assert.Equal("impress 2022", fo.Text)
         Assert.Equal("Ressourcen (0)", fo.tabRes.Text)
         Assert.Null(fo.grRes.DataSource)
+        Assert.Equal("", fo.statRes.Text)
+        Assert.Equal("", fo.statPers.Text)
         Assert.False(fo.mnDaSchliessen.Enabled)
         Assert.False(fo.mnNeuRes.Enabled)
         Assert.True(fo.mnDaNeu.Enabled)

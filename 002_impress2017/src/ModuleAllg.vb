@@ -140,6 +140,7 @@ Module ModuleAllg
         foStart.statBuch.Text = ""
         foStart.statErfasst.Text = ""
         foStart.statRes.Text = ""
+        foStart.statPers.Text = ""
         foStart.mnBeaFilter.Enabled = False
         foStart.mnBeaReplace.Enabled = False
         foStart.mnDaLetzteDB.Enabled = False
