@@ -163,6 +163,20 @@ Public Class LifeCycleSettingsTests
     End Sub
 
     <Fact>
+    Public Sub RecentEntryOfAMissingFileIsRemoved()
+        Dim fo As foStart = Start()
+        Dim a As String = NewDatabase("Weg")
+        Dim b As String = NewDatabase("Da")
+        File.Delete(a)
+        Answering(Sub() fo.mnDaOpenFile2.PerformClick())
+        Assert.Equal("Fehlende Datei:  Die Datei <" & a & "> kann nicht gefunden werden und wird aus der Dateiliste gelöscht.", Shown.Single())
+        Assert.Equal(b, Sql(SysDb, "SELECT FileOpen1 FROM FileOpen"))
+        Assert.Equal(0L, Sql(SysDb, "SELECT count(*) FROM FileOpen WHERE ? IN (FileOpen1, FileOpen2, FileOpen3, FileOpen4, FileOpen5, FileOpen6, FileOpen7, FileOpen8)", a))
+        Assert.EndsWith("Da.accdb", fo.mnDaOpenFile1.Text)
+        Assert.DoesNotContain("Weg.accdb", fo.mnDaOpenFile2.Text)
+    End Sub
+
+    <Fact>
     Public Sub ImportClosesTheDatabaseAndStartsTheConverter()
         Dim fo As foStart = Start()
         NewDatabase("Konvert")
