@@ -86,10 +86,12 @@ Public Class LifeCycleSettingsTests
         If box.Checked <> value Then Run(box, "OnClick", EventArgs.Empty)
     End Sub
 
+    ''' <summary>Leaves a box of the settings dialog: its LostFocus handler runs.</summary>
     Private Sub Leave(op As foOption, box As Control)
         Run(op, box.Name & "_LostFocus", box, EventArgs.Empty)
     End Sub
 
+    ''' <summary>A column of the options row of the given database.</summary>
     Private Function Opt(db As String, column As String) As Object
         Return Sql(SysDb, "SELECT " & column & " FROM Optionen WHERE rDbName LIKE ?", "%" & Path.GetFileNameWithoutExtension(db))
     End Function
