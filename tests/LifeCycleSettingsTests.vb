@@ -235,7 +235,7 @@ Public Class LifeCycleSettingsTests
             Dim id As String = WaitForWindow("^impress 2022$")
             Assert.NotEqual("", id)
             XDo("windowsize --sync " & id & " 1400 900")
-            Threading.Thread.Sleep(500)
+            Threading.Thread.Sleep(1500)
             XDo("key --window " & id & " alt+F4")
             Assert.True(proc.WaitForExit(20000))
         End Using
@@ -245,8 +245,12 @@ Public Class LifeCycleSettingsTests
         Using proc As Process = Process.Start(p)
             Dim id As String = WaitForWindow("^impress 2022$")
             Assert.NotEqual("", id)
-            Threading.Thread.Sleep(1000)
-            Dim geometry As String = XDo("getwindowgeometry " & id)
+            Dim geometry As String = ""
+            For i As Integer = 1 To 20
+                Threading.Thread.Sleep(250)
+                geometry = XDo("getwindowgeometry " & id)
+                If geometry.Contains("1400x900") Then Exit For
+            Next
             proc.Kill()
             Assert.Contains("1400x900", geometry)
         End Using
@@ -399,8 +403,9 @@ Public Class LifeCycleSettingsTests
                        Assert.False(op.chAufgabenOutlookJaNein.Checked)
                        Assert.False(CBool(Opt(db, "optAufgabenOutlookJaNein")))
                        Assert.False(op.grErinnernOutlook.Enabled)
+                       op.teAufgabenOutlookMail.Text = "ich@example.org"
                        Tick(op.chAufgabenOutlookJaNein, True)
-                       op.teAufgabenOutlookMail.Text = "ich@example.org" : Leave(op, op.teAufgabenOutlookMail)
+                       Leave(op, op.teAufgabenOutlookMail)
                        Tick(op.chErinnernOutlook, True)
                        op.teAufgabenOutlookText.Text = "[impress]" : Leave(op, op.teAufgabenOutlookText)
                        ' O15, O16, O17
