@@ -17,9 +17,10 @@ Partial Public Class foOption
         V_DataBaseStandardOrdner = GetSetting(appName:="impress2017", section:="System", key:="DataBaseStandardOrdner", _
         [Default]:=My.Computer.FileSystem.SpecialDirectories.MyDocuments)
 
-        ' GetSetting returns a string, so the default False arrives as "False".
+        ' GetSetting returns a string, so the default False arrives as "False"; the box shows it.
         optPersGrTransfer = GetSetting(appName:="impress2017", section:="System", key:="optPersGrTransfer", _
         [Default]:=False)
+        chPersGrTransfer.Checked = optPersGrTransfer
 
         TeDatabase.Text = V_DataBaseStandardOrdner
 
@@ -284,7 +285,8 @@ Partial Public Class foOption
         'testen, ob überhaupt eine Mailadresse eingegeben worden ist
         If chAufgabenOutlookJaNein.Checked = True And Len(teAufgabenOutlookMail.Text) = 0 Then
             MessageBox.Show("Die Eingabe einer Mailadresse ist zwingend nötig. Sonst kann impress die Aufgabe nicht nach outlook senden.", "Fehlende Mailangabe", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
-            chAufgabenOutlookJaNein.Checked = False
+            ' Set through CheckState: Mono raises CheckStateChanged (which stores the value) only then.
+            chAufgabenOutlookJaNein.CheckState = CheckState.Unchecked
         End If
         dbSysDao.Execute("UPDATE Optionen SET optAufgabenOutlookMail = '" & Replace(teAufgabenOutlookMail.Text, "'", "''") & "' WHERE rdbName = '" & Replace(rDbName, "'", "''") & "'")
     End Sub
