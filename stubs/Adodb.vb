@@ -44,7 +44,8 @@ Namespace Global.ADODB
         Public Sub Open(Optional ConnectionString As String = "", Optional UserID As String = "", Optional Password As String = "", Optional Options As Integer = -1)
             If ConnectionString <> "" Then Me.ConnectionString = ConnectionString
             Dim file As String = Jet.DataSource(Me.ConnectionString)
-            If Me.ConnectionString.IndexOf("Excel", StringComparison.OrdinalIgnoreCase) >= 0 Then
+            ' Excel is named in the Extended Properties; a database path may hold the word too.
+            If Me.ConnectionString.Replace(file, "").IndexOf("Excel", StringComparison.OrdinalIgnoreCase) >= 0 Then
                 Inner = New SqliteConnection("Data Source=:memory:;Version=3")
                 Inner.Open()
                 LoadWorkbook(Jet.FilePath(file))
