@@ -16,6 +16,67 @@ Public Class ImportExportTests
         Return File.ReadAllLines(Directory.GetFiles(Office, "workbook-*.txt").Single())
     End Function
 
+    ''' <summary>Opens the Import/Export dialog through a menu item and runs the body while it is shown; closes it after.</summary>
+    Private Sub Dialog(item As ToolStripMenuItem, body As Action(Of foImportExport))
+        Dim failure As Exception = Nothing
+        Dim t As New Timer() With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               Dim d As foImportExport = Global.impress_2017.My.MyProject.Forms.foImportExport
+                               If Not d.Visible Then Return
+                               t.Stop()
+                               Try
+                                   body(d)
+                               Catch ex As Exception
+                                   failure = ex
+                               End Try
+                               If d.Visible Then d.Close()
+                           End Sub
+        t.Start()
+        item.PerformClick()
+        t.Dispose()
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>A minimal .xlsx workbook: each sheet's rows as tab-separated text, every cell an inline string.</summary>
+    Private Sub Xlsx(file As String, sheets As Dictionary(Of String, String()))
+        Const main As String = "http://schemas.openxmlformats.org/spreadsheetml/2006/main"
+        Const rel As String = "http://schemas.openxmlformats.org/officeDocument/2006/relationships"
+        Const pkg As String = "http://schemas.openxmlformats.org/package/2006/relationships"
+        Dim parts As New Dictionary(Of String, String)
+        Dim types As String = "<Default Extension=""rels"" ContentType=""application/vnd.openxmlformats-package.relationships+xml""/><Default Extension=""xml"" ContentType=""application/xml""/><Override PartName=""/xl/workbook.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.sheet.main+xml""/>"
+        Dim list As String = ""
+        Dim rels As String = ""
+        Dim n As Integer = 0
+        For Each sheet In sheets
+            n += 1
+            types &= "<Override PartName=""/xl/worksheets/sheet" & n & ".xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.worksheet+xml""/>"
+            list &= "<sheet name=""" & sheet.Key & """ sheetId=""" & n & """ r:id=""rId" & n & """/>"
+            rels &= "<Relationship Id=""rId" & n & """ Type=""" & rel & "/worksheet"" Target=""worksheets/sheet" & n & ".xml""/>"
+            Dim data As String = ""
+            For r As Integer = 0 To sheet.Value.Length - 1
+                data &= "<row r=""" & (r + 1) & """>"
+                Dim cells() As String = sheet.Value(r).Split(CChar(vbTab))
+                For c As Integer = 0 To cells.Length - 1
+                    Dim col As String = If(c >= 26, ChrW(64 + c \ 26).ToString(), "") & ChrW(65 + c Mod 26)
+                    If cells(c) <> "" Then data &= "<c r=""" & col & (r + 1) & """ t=""inlineStr""><is><t>" & Security.SecurityElement.Escape(cells(c)) & "</t></is></c>"
+                Next
+                data &= "</row>"
+            Next
+            parts.Add("xl/worksheets/sheet" & n & ".xml", "<worksheet xmlns=""" & main & """><sheetData>" & data & "</sheetData></worksheet>")
+        Next
+        parts.Add("[Content_Types].xml", "<Types xmlns=""http://schemas.openxmlformats.org/package/2006/content-types"">" & types & "</Types>")
+        parts.Add("_rels/.rels", "<Relationships xmlns=""" & pkg & """><Relationship Id=""rId1"" Type=""" & rel & "/officeDocument"" Target=""xl/workbook.xml""/></Relationships>")
+        parts.Add("xl/workbook.xml", "<workbook xmlns=""" & main & """ xmlns:r=""" & rel & """><sheets>" & list & "</sheets></workbook>")
+        parts.Add("xl/_rels/workbook.xml.rels", "<Relationships xmlns=""" & pkg & """>" & rels & "</Relationships>")
+        Using zip As New Compression.ZipArchive(IO.File.Create(file), Compression.ZipArchiveMode.Create)
+            For Each p In parts
+                Using w As New StreamWriter(zip.CreateEntry(p.Key).Open())
+                    w.Write("<?xml version=""1.0"" encoding=""UTF-8"" standalone=""yes""?>" & p.Value)
+                End Using
+            Next
+        End Using
+    End Sub
+
     <Fact>
     Public Sub TablesAreExportedToExcel()
         Dim fo As foStart = Start()
@@ -57,6 +118,61 @@ Public Class ImportExportTests
         Assert.EndsWith("Frau", all(1))
         fo.mnExExcelAnrede1.Checked = False
         Assert.Empty(Shown)
+    End Sub
+
+    <Fact>
+    Public Sub PersonsAndGroupsAreImportedFromExcel()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Import")
+        Sql(db, "INSERT INTO Personen (ImpPersId, Name, Vorname, Ort) VALUES (3, 'Alt', 'Eva', 'Thun')")
+        Dim xlsxFile As String = Path.Combine(NewFolder(), "Personen.xlsx")
+        Dim columns As String = "PersId Name Vorname GebDate Strasse Plz Ort Anrede1 Anrede2 Zivilstand KircheFirma BerufStrasse BerufPlz BerufOrt Telefon Handy BerufTelefon BerufMail1 BerufAnrede PartnerNachname Notizen Land AdrZusatz PartnerVorname PartnerAnrede Nationalität Mail1 Mail2 Webseite1 SocialMedia1 SocialMedia2 BerufMail2 BerufWebseite1 BerufWebseite2 BerufSocialMedia Weiterbildung1 Weiterbildung2 Weiterbildung3 Weiterbildung4 Ausbildung1 Ausbildung2 Tätigkeit Status NewDate WriteDate Adressgruppen".Replace(" ", vbTab)
+        Xlsx(xlsxFile, New Dictionary(Of String, String()) From {
+            {"Tabelle1", {columns, "1" & vbTab & "Muster" & vbTab & "Anna" & vbTab & "12.06.1986" & vbTab & vbTab & "3000" & vbTab & "Bern",
+                          "2" & vbTab & "Meier" & vbTab & "Hans" & vbTab & vbTab & vbTab & "3000" & vbTab & "Bern",
+                          "3" & vbTab & "Keller" & vbTab & "Eva" & vbTab & vbTab & vbTab & "3600" & vbTab & "Thun"}},
+            {"Export PROFFIX", {"AdressNr" & vbTab & "Adressgruppen" & vbTab & "Ort", "1" & vbTab & ",RNZH," & vbTab & "Bern", "2" & vbTab & ",RNOS,RNZH," & vbTab & "Bern", "3" & vbTab & ",RNOS," & vbTab & "Thun"}}})
+
+        Dialog(fo.mnExImExcel, Sub(d)
+                                   Assert.Equal(0, d.tabImportExport.SelectedIndex)
+                                   Answering(Sub() d.btImpExcelDatei.PerformClick(), xlsxFile)
+                                   Assert.Equal(xlsxFile, d.laImportDatei.Text)
+                                   Assert.True(d.btImpStarten.Enabled)
+                                   Assert.False(d.chAdcAdrAkt.Enabled)
+                                   Answering(Sub() d.btImpStarten.PerformClick(), DialogResult.Yes, DialogResult.OK)
+                               End Sub)
+        Assert.Contains("3 Personen wurden aus der Excel-Tabelle in die impress-Datenbank importiert", Shown.Last())
+        Assert.Equal(3L, Sql(db, "SELECT count(*) FROM Personen"))
+        Assert.Equal("Anna Muster, Bern", Sql(db, "SELECT AnzeigeName FROM Personen WHERE ImpPersId = 1"))
+        Assert.Equal(1986L, Sql(db, "SELECT Jahrgang FROM Personen WHERE ImpPersId = 1"))
+        Assert.Equal("Keller", Sql(db, "SELECT Name FROM Personen WHERE ImpPersId = 3"))
+        Assert.NotEmpty(Directory.GetFiles(Path.Combine(Path.GetDirectoryName(db), "DbBackup")))
+
+        ' The import closes the database; it is opened again, the dialog keeps the workbook.
+        Answering(Sub() fo.mnDaÖffnen.PerformClick(), db)
+        Pump()
+        Dialog(fo.mnExImExcel, Sub(d)
+                                   d.coImpExcel.SelectedItem = "Adressgruppen"
+                                   Assert.Contains("RNZH", d.coImpExFeldInhalt.Items.Cast(Of Object).Select(Function(x) CStr(x)))
+                                   d.coImpExFeldInhalt.Text = "RNZH"
+                                   d.teImpImpress.Text = "Region Zürich"
+                                   Answering(Sub() d.btPersGr.PerformClick())
+                                   Assert.EndsWith(" 2 Personen wurden der Gruppe <Region Zürich (gr)> zugeordnet.", Shown.Single())
+                                   Dim row As ListViewItem = d.liImportGruppen.Items.Cast(Of ListViewItem).Single()
+                                   Assert.Equal({"Adressgruppen", "RNZH", "Region Zürich (gr)"}, row.SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(3).Select(Function(x) x.Text))
+
+                                   d.coImpExcel.SelectedItem = "Ort"
+                                   d.coImpExFeldInhalt.Text = "Thun"
+                                   d.coImpImpress.SelectedItem = "Region Zürich (gr)"
+                                   Answering(Sub() d.btPersGr.PerformClick())
+                                   Assert.Contains("1 Personen wurden der Gruppe <Region Zürich (gr)>", Shown.Single())
+                                   Assert.Equal(2, d.liImportGruppen.Items.Count)
+
+                                   Answering(Sub() d.btEnd.PerformClick())
+                                   Assert.Contains("Die importierten Daten stehen erst zur Verfügung", Shown.Single())
+                               End Sub)
+        Assert.Equal(3L, Sql(db, "SELECT count(*) FROM PersStwVerw v JOIN Stichworte s ON s.StwId = v.StwId WHERE s.Stichwort = 'Region Zürich (gr)' AND s.Gruppe"))
+        Assert.Equal(2L, Sql(db, "SELECT count(*) FROM ImportFields"))
     End Sub
 
 End Class

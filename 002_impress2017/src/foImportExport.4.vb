@@ -184,6 +184,8 @@ Partial Public Class foImportExport
         Dim persId As Integer = 0
         Dim anz As Integer = 0
         Me.Cursor = Cursors.WaitCursor
+        ' The import and every opening of the database leave dbDao closed; a click opens it.
+        If Not vAutoGr Then dbDao = dbEn.OpenDatabase(vdbPath, Nothing, False)
         If coImpExcel.Text <> "Adressgruppen" Then
             rsEx2.Open("SELECT * FROM [Export PROFFIX$] WHERE " & coImpExcel.Text & " = '" & Replace(coImpExFeldInhalt.Text, "'", "''") & "' ORDER BY " & coImpExcel.Text, connExFile, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic, ADODB.CommandTypeEnum.adCmdText)
         Else
