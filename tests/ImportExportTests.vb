@@ -175,4 +175,86 @@ Public Class ImportExportTests
         Assert.Equal(2L, Sql(db, "SELECT count(*) FROM ImportFields"))
     End Sub
 
+    ''' <summary>Runs an export and returns the Outlook items of one kind that it saved, each as its text.</summary>
+    Private Function Items(kind As String, export As Action) As String()
+        If Directory.Exists(Office) Then
+            For Each f In Directory.GetFiles(Office, kind & "-*.txt")
+                File.Delete(f)
+            Next
+        End If
+        Answering(export)
+        If Not Directory.Exists(Office) Then Return {}
+        Return Directory.GetFiles(Office, kind & "-*.txt").OrderBy(Function(f) f).Select(Function(f) File.ReadAllText(f)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub PersonsAndBirthdaysAreExportedToOutlook()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Outlook")
+        Sql(db, "INSERT INTO Personen (Name, Vorname, Ort, AnzeigeName, AnzeigeName2, Status, GebDate, WriteDate) VALUES ('Muster', 'Anna', 'Bern', 'Anna Muster, Bern', 'Muster Anna, Bern', 'A', '1986-06-12 00:00:00', datetime('now', 'localtime')), ('Meier', 'Hans', 'Thun', 'Hans Meier, Thun', 'Meier Hans, Thun', 'A', NULL, datetime('now', 'localtime'))")
+        Answering(Sub() fo.mnDaÖffnen.PerformClick(), db)
+        Pump()
+
+        Dialog(fo.mnExExOutlook, Sub(d)
+            Assert.Equal(1, d.tabImportExport.SelectedIndex)
+            Run(d, "tabImportExport_Click", d.tabImportExport, EventArgs.Empty)
+            For Each k In {"Familie", "impress"}
+                d.teKategorie.Text = k
+                d.btSaveKategorie.PerformClick()
+            Next
+            Assert.Equal({"impress", "Familie"}, d.liCheckBoxKategorien.Items.Cast(Of Object).Select(Function(x) CStr(x)))
+            Assert.Equal("impress|Familie", Sql(SysDb, "SELECT OutlKat1 || '|' || OutlKat2 FROM Optionen WHERE rDbName LIKE '%Outlook%'"))
+
+            Assert.Empty(Items("contact", Sub() d.btExOutlKontakte.PerformClick()))
+            Assert.Contains("mindestens eine Kategorie", Shown.Single())
+            d.liCheckBoxKategorien.SetItemChecked(0, True)
+            d.liCheckBoxKategorien.SetItemChecked(1, True)
+            Assert.Empty(Items("contact", Sub() d.btExOutlKontakte.PerformClick()))
+            Assert.Contains("Sie können nur eine Kategorie markieren", Shown.Single())
+            d.liCheckBoxKategorien.SetItemChecked(1, False)
+            Dim contacts = Items("contact", Sub() d.btExOutlKontakte.PerformClick())
+            Assert.Contains("Es wurden 2 Kontakte nach Outlook exportiert", Shown.Single())
+            Assert.Equal(2, contacts.Length)
+            Assert.All(contacts, Sub(c) Assert.Contains("Categories: impress" & vbLf, c.Replace(vbCr, "")))
+            Assert.Contains(contacts, Function(c) c.Contains("LastName: Muster") AndAlso c.Contains("HomeAddressCity: Bern"))
+
+            ' Calendar, every year, with a prefix.
+            d.opExOutlKalender.Checked = True
+            d.chExOutlJedesJahr.Checked = True
+            Run(d, "chExOutlJedesJahr_Click", d.chExOutlJedesJahr, EventArgs.Empty)
+            d.teExOutlGebDateVor.Text = "Geburtstag:"
+            Run(d, "teExOutlGebDateVor_LostFocus", d.teExOutlGebDateVor, EventArgs.Empty)
+            Assert.Equal("Geburtstag: Erika Muster, Musterhausen (12.06.1986)", d.laExOutlBeispiel.Text)
+            Dim yearly = Items("appointment", Sub() d.btExOutlGebDate.PerformClick())
+            Assert.Contains("Sie finden die Geburtstage in der Kategorie <impress<", Shown.Single())
+            Dim item As String = yearly.Single()
+            Assert.Contains("Subject: Geburtstag: Muster Anna, Bern (12.06.1986)", item)
+            Assert.Contains("-06-12 00:00:00", item)
+            Assert.Contains("Recurrence: olRecursYearly, Occurrences 10", item)
+
+            ' Calendar, round birthdays: the prefix box is disabled, every fifth and tenth year an entry.
+            d.chExOutlGebDate05.Checked = True
+            Run(d, "chExOutlGebDate05_Click", d.chExOutlGebDate05, EventArgs.Empty)
+            Assert.False(d.chExOutlJedesJahr.Checked)
+            Assert.False(d.teExOutlGebDateVor.Enabled)
+            Dim round = Items("appointment", Sub() d.btExOutlGebDate.PerformClick())
+            Dim fifth As Integer = Enumerable.Range(Now.Year, 12).First(Function(y) (y - 1986) Mod 10 = 5 AndAlso New Date(y, 6, 12) >= Today)
+            Assert.Contains(round, Function(a) a.Contains("Subject: 5erGeb: Muster Anna, Bern (12.06.1986)") AndAlso a.Contains("Start: " & fifth & "-06-12"))
+            Assert.Contains(round, Function(a) a.Contains("Subject: 10erGeb: Muster Anna, Bern (12.06.1986)") AndAlso a.Contains("Start: " & (fifth + 5) & "-06-12"))
+
+            ' Tasks, every year.
+            d.opExOutlAufgaben.Checked = True
+            Assert.False(d.chExOutlGebDate05.Enabled)
+            d.chExOutlGebDate05.Checked = False
+            d.chExOutlJedesJahr.Checked = True
+            Run(d, "chExOutlJedesJahr_Click", d.chExOutlJedesJahr, EventArgs.Empty)
+            Dim tasks = Items("task", Sub() d.btExOutlGebDate.PerformClick())
+            Assert.Contains("Es wurden 2 Aufgaben nach Outlook exportiert", Shown.Single())
+            item = tasks.Single()
+            Assert.Contains("Subject: Geburtstag: Muster Anna, Bern (12.06.1986)", item)
+            Assert.Contains("Categories: impress", item)
+            Assert.Contains("-06-12 00:00:00", item)
+        End Sub)
+    End Sub
+
 End Class

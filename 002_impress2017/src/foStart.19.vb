@@ -185,13 +185,13 @@ Partial Public Class foStart
 
 
     Private Sub mnExExOutlook_Click(sender As Object, e As EventArgs) Handles mnExExOutlook.Click
-        foImportExport.ShowDialog()
         foImportExport.tabImportExport.SelectTab(1)
+        foImportExport.ShowDialog()
     End Sub
 
     Private Sub mnExImExcel_Click(sender As Object, e As EventArgs) Handles mnExImExcel.Click
-        foImportExport.ShowDialog()
         foImportExport.tabImportExport.SelectTab(0)
+        foImportExport.ShowDialog()
     End Sub
 
 #End Region
