@@ -257,4 +257,32 @@ Public Class ImportExportTests
         End Sub)
     End Sub
 
+    <Fact>
+    Public Sub PersonsAndGroupsAreImportedFromAdcase()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Adcase")
+        Dim adc As String = Path.Combine(NewFolder(), "Adressen.adc")
+        Sql(adc, "CREATE TABLE Adressen (ID INTEGER, Status TEXT, Vorname TEXT, Name TEXT, Ort TEXT, GebDate DATETIME, Strasse TEXT, Plz TEXT, Anrede1 TEXT, Anrede2 TEXT, Zivilstand TEXT, Arbeitgeber TEXT, StrasseG TEXT, PlzG TEXT, OrtG TEXT, Telefon1 TEXT, Handy TEXT, TelefonG1 TEXT, MailG TEXT, FrauNachname TEXT, Bemerkung TEXT, Land TEXT, AdrZusatz TEXT, PartnerVorname TEXT, Nationalität TEXT, Mail1 TEXT, Mail2 TEXT, Website TEXT, Foto TEXT, WebsiteG TEXT, Ausbildung TEXT, Beruf TEXT, NewDate DATETIME, WriteDate DATETIME)")
+        Sql(adc, "INSERT INTO Adressen (ID, Status, Vorname, Name, Ort, GebDate, Arbeitgeber) VALUES (1, 'A', 'Anna', 'Muster', 'Bern', '1986-06-12 00:00:00', 'Kirche Bern'), (2, 'A', 'Hans', 'Meier', 'Thun', NULL, NULL), (3, 'P', 'Eva', 'Keller', 'Biel', NULL, NULL)")
+        Sql(adc, "CREATE TABLE GrDef (GrNr INTEGER, Gruppe TEXT)")
+        Sql(adc, "CREATE INDEX GrNr ON GrDef (GrNr)")
+        Sql(adc, "CREATE TABLE GrVerw (Id INTEGER, GrNr INTEGER)")
+        Sql(adc, "INSERT INTO GrDef VALUES (7, 'Chor'), (8, 'Vorstand')")
+        Sql(adc, "INSERT INTO GrVerw VALUES (1, 7), (2, 7), (3, 8), (2, 9)")
+
+        Dialog(fo.mnExImExcel, Sub(d)
+                                   Answering(Sub() d.btImpExcelDatei.PerformClick(), adc)
+                                   Assert.True(d.chAdcAdrAkt.Enabled)
+                                   d.chAdcAdrAkt.Checked = False
+                                   d.chAdvAdrPas.Checked = False
+                                   Answering(Sub() d.btImpStarten.PerformClick())
+                                   Assert.StartsWith("Fehlende Importangaben", Shown.Single())
+                                   d.chAdcAdrAkt.Checked = True
+                                   Answering(Sub() d.btImpStarten.PerformClick())
+                               End Sub)
+        Assert.Contains("2 Personen wurden aus der adcase-Datenbank in die impress-Datenbank importiert", Shown.Single())
+        Assert.Equal("Anna Muster, Bern|Kirche Bern|1986,Hans Meier, Thun||", Sql(db, "SELECT group_concat(AnzeigeName || '|' || ifnull(KircheFirma, '') || '|' || ifnull(Jahrgang, ''), ',') FROM (SELECT * FROM Personen ORDER BY ImpPersId)"))
+        Assert.Equal("Chor (gr):Anna,Chor (gr):Hans", Sql(db, "SELECT group_concat(s.Stichwort || ':' || p.Vorname) FROM (SELECT * FROM PersStwVerw ORDER BY PersId) v JOIN Stichworte s ON s.StwId = v.StwId JOIN Personen p ON p.PersId = v.PersId"))
+    End Sub
+
 End Class
