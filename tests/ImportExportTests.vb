@@ -168,11 +168,26 @@ Public Class ImportExportTests
                                    Assert.Contains("1 Personen wurden der Gruppe <Region Zürich (gr)>", Shown.Single())
                                    Assert.Equal(2, d.liImportGruppen.Items.Count)
 
+                                   d.liImportGruppen.Items(0).Selected = True
+                                   Run(d, "liImportGruppen_Click", d.liImportGruppen, EventArgs.Empty)
+                                   Assert.Equal({"Adressgruppen", "RNZH", "Region Zürich (gr)"}, {d.coImpExcel.Text, d.coImpExFeldInhalt.Text, d.teImpImpress.Text})
+                                   ' Shift+Ctrl+left click deletes the chosen mapping after the warning.
+                                   Process.Start("xdotool", "keydown shift ctrl").WaitForExit()
+                                   Pump()
+                                   Try
+                                       Answering(Sub() Run(d, "liImportGruppen_MouseDown", d.liImportGruppen, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)), DialogResult.Yes)
+                                   Finally
+                                       Process.Start("xdotool", "keyup shift ctrl").WaitForExit()
+                                       Pump()
+                                   End Try
+                                   Assert.StartsWith("Vorsicht: Löschvorgang", Shown.Single())
+                                   Assert.Equal("Ort", d.liImportGruppen.Items.Cast(Of ListViewItem).Single().Text)
+
                                    Answering(Sub() d.btEnd.PerformClick())
                                    Assert.Contains("Die importierten Daten stehen erst zur Verfügung", Shown.Single())
                                End Sub)
         Assert.Equal(3L, Sql(db, "SELECT count(*) FROM PersStwVerw v JOIN Stichworte s ON s.StwId = v.StwId WHERE s.Stichwort = 'Region Zürich (gr)' AND s.Gruppe"))
-        Assert.Equal(2L, Sql(db, "SELECT count(*) FROM ImportFields"))
+        Assert.Equal("Thun", Sql(db, "SELECT group_concat(ExcelField) FROM ImportFields"))
     End Sub
 
     ''' <summary>Runs an export and returns the Outlook items of one kind that it saved, each as its text.</summary>
