@@ -300,4 +300,30 @@ Public Class ImportExportTests
         Assert.Equal("Chor (gr):Anna,Chor (gr):Hans", Sql(db, "SELECT group_concat(s.Stichwort || ':' || p.Vorname) FROM (SELECT * FROM PersStwVerw ORDER BY PersId) v JOIN Stichworte s ON s.StwId = v.StwId JOIN Personen p ON p.PersId = v.PersId"))
     End Sub
 
+    <Fact>
+    Public Sub ObnerelAddressesAndGroupsAreImported()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Obnerel")
+        Dim op As foOption = Global.impress_2017.My.MyProject.Forms.foOption
+        Answering(Sub() op.Show())
+        op.chOptObnerelCH.Checked = True
+        Answering(Sub() op.Close())
+        Assert.True(fo.mnExImObnerel.Enabled)
+        Dim mdb As String = Path.Combine(NewFolder(), "Export.mdb")
+        Sql(mdb, "CREATE TABLE Export (AdressNrADR INTEGER, Adressgruppen TEXT, Anstellungsart_Bezeichnung TEXT, Z_Partner_ist_MA BOOLEAN, Z_Verheiratet INTEGER, Z_Gemeinde INTEGER, Name TEXT, Vorname TEXT, Ort TEXT, Strasse TEXT, Plz TEXT, GeburtsDatum DATETIME, Anrede TEXT, TelPrivat TEXT, Natel TEXT, TelZentrale TEXT, TelDir TEXT, EMail TEXT, Briefanrede TEXT, ErstelltAm DATETIME, GeaendertAm DATETIME)")
+        Sql(mdb, "INSERT INTO Export (AdressNrADR, Adressgruppen, Anstellungsart_Bezeichnung, Z_Partner_ist_MA, Z_Verheiratet, Z_Gemeinde, Name, Vorname, Ort, Strasse, Plz, GeburtsDatum, Anrede, Natel, TelZentrale) VALUES " &
+            "(100, ',GMDE,', NULL, 0, 0, 0, 'Viva Kirche', NULL, 'Bern', 'Hauptgasse 1', '3000', NULL, NULL, NULL, '031 111 11 11'), " &
+            "(123, ',RNZH,', 'Pastor HV', 0, 1, 100, 'Muster', 'Anna', 'Thun', 'Seeweg 2', '3600', '1986-06-12 00:00:00', 'Frau', '079 222 22 22', NULL), " &
+            "(124, ',X,', 'Sonstige', 1, 1, 0, 'Muster', 'Hans', 'Thun', 'Seeweg 2', '3600', NULL, 'Herr', NULL, NULL), " &
+            "(200, ',X,', 'Sonstige', 0, 0, 0, 'Fremd', 'Max', 'Biel', NULL, NULL, NULL, 'Herr', NULL, NULL)")
+
+        Answering(Sub() fo.mnExImObnerel.PerformClick(), mdb, DialogResult.OK, DialogResult.OK)
+        Assert.StartsWith("Viva Kirche-Import aus Proffix-Datenbank", Shown.First())
+        Assert.StartsWith("Erfolgreicher Import aus proffix", Shown.Last())
+        Assert.Equal("100,123,124", Sql(db, "SELECT group_concat(ImpPersId) FROM (SELECT ImpPersId FROM Personen ORDER BY ImpPersId)"))
+        Assert.Equal("w|verheiratet|Bern Viva Kirche|Bern|079 222 22 22|1986", Sql(db, "SELECT Geschlecht || '|' || Zivilstand || '|' || KircheFirma || '|' || BerufOrt || '|' || Handy || '|' || Jahrgang FROM Personen WHERE ImpPersId = 123"))
+        Assert.Equal("Obnerel Gemeinde (gr):100,Partner von MA (gr):124,Pastor HV (gr):123,Region Zürich (gr):123", Sql(db, "SELECT group_concat(x) FROM (SELECT s.Stichwort || ':' || p.ImpPersId AS x FROM PersStwVerw v JOIN Stichworte s ON s.StwId = v.StwId JOIN Personen p ON p.PersId = v.PersId ORDER BY s.Stichwort)"))
+        Assert.Equal(29L, Sql(db, "SELECT count(*) FROM Stichworte WHERE Gruppe AND Stichwort LIKE '%(gr)'"))
+    End Sub
+
 End Class

@@ -48,9 +48,6 @@ Partial Public Class foImportExport
         rsImpGdeAdr = dbDaoImp.OpenRecordset("SELECT * FROM Export ORDER BY Z_Gemeinde", Missing.Value, Missing.Value, Missing.Value)
 
         With rsTemp
-            ' Personen must hold at least one row, because MoveFirst on an empty recordset raises
-            ' a DAO error.
-            .MoveFirst()
             ' Seek only searches the current index, so the index must be set before the loop. The
             ' key is the numeric AdressNrADR stored in ImpPersId.
             .Index = "impPersId" 'sonst geht die Suche nicht!
