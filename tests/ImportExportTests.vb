@@ -188,6 +188,17 @@ Public Class ImportExportTests
                                End Sub)
         Assert.Equal(3L, Sql(db, "SELECT count(*) FROM PersStwVerw v JOIN Stichworte s ON s.StwId = v.StwId WHERE s.Stichwort = 'Region Zürich (gr)' AND s.Gruppe"))
         Assert.Equal("Thun", Sql(db, "SELECT group_concat(ExcelField) FROM ImportFields"))
+
+        ' A new import with automatic group assignment applies the saved mapping (Ort = Thun).
+        Sql(db, "DELETE FROM PersStwVerw")
+        Dialog(fo.mnExImExcel, Sub(d)
+                                   Answering(Sub() d.btImpExcelDatei.PerformClick(), xlsxFile)
+                                   d.chAutoImportGruppe.Checked = True
+                                   Answering(Sub() d.btImpStarten.PerformClick(), DialogResult.Yes, DialogResult.Yes)
+                                   d.chAutoImportGruppe.Checked = False
+                               End Sub)
+        Assert.StartsWith("Erfolgreicher Daten-Import", Shown.Last())
+        Assert.Equal("Keller", Sql(db, "SELECT group_concat(p.Name) FROM PersStwVerw v JOIN Personen p ON p.PersId = v.PersId"))
     End Sub
 
     ''' <summary>Runs an export and returns the Outlook items of one kind that it saved, each as its text.</summary>
