@@ -229,6 +229,8 @@ Public Class ImportExportTests
                 d.btSaveKategorie.PerformClick()
             Next
             Assert.Equal({"impress", "Familie"}, d.liCheckBoxKategorien.Items.Cast(Of Object).Select(Function(x) CStr(x)))
+            Run(d, "tabImportExport_Click", d.tabImportExport, EventArgs.Empty)
+            Assert.Equal({"impress", "Familie"}, d.liCheckBoxKategorien.Items.Cast(Of Object).Select(Function(x) CStr(x)))
             Assert.Equal("impress|Familie", Sql(SysDb, "SELECT OutlKat1 || '|' || OutlKat2 FROM Optionen WHERE rDbName LIKE '%Outlook%'"))
 
             Assert.Empty(Items("contact", Sub() d.btExOutlKontakte.PerformClick()))

@@ -321,6 +321,8 @@ Partial Public Class foImportExport
                 ' Up to six category slots are read from the options row for rDbName. Empty slots
                 ' are skipped.
                 rsSysTemp = dbSysDao.OpenRecordset("Select * FROM Optionen WHERE rdbName = '" & Replace(rDbName, "'", "''") & "'")
+                ' Every click reads the slots again, so the list is emptied first.
+                liCheckBoxKategorien.Items.Clear()
                 With rsSysTemp
                     If Not IsDBNull(.Fields("OutlKat1").Value) Then liCheckBoxKategorien.Items.Add(.Fields("OutlKat1").Value)
                     If Not IsDBNull(.Fields("OutlKat2").Value) Then liCheckBoxKategorien.Items.Add(.Fields("OutlKat2").Value)
