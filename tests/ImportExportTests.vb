@@ -116,6 +116,16 @@ Public Class ImportExportTests
         all = Workbook(Sub() fo.mnExExcelTabelleKomplett.PerformClick())
         Assert.EndsWith("Anrede1", all(0))
         Assert.EndsWith("Frau", all(1))
+
+        ' A saved filter of the persons: its rows, the sort column added to the columns.
+        Sql(db, "INSERT INTO Personen (Name, Vorname, Ort, AnzeigeName, Status) VALUES ('Meier', 'Hans', 'Thun', 'Hans Meier, Thun', 'A')")
+        Sql(db, "INSERT INTO Filter (FilterName, FilterSQL, FilterArt) VALUES ('Bern', 'SELECT * FROM Personen WHERE Ort = ''Bern'' ORDER BY AnzeigeName', 'Pers')")
+        fo.coFilter.Text = "Bern"
+        Answering(Sub() Press(fo.coFilter, "coFilter_KeyDown", Keys.Enter))
+        all = Workbook(Sub() fo.mnExExcelTabelleAkt.PerformClick())
+        Assert.EndsWith("Anrede1" & vbTab & "AnzeigeName", all(0))
+        Assert.Equal(2, all.Length)
+        Assert.EndsWith("Frau" & vbTab & "Anna Muster, Bern", all(1))
         fo.mnExExcelAnrede1.Checked = False
         Assert.Empty(Shown)
     End Sub
@@ -282,6 +292,10 @@ Public Class ImportExportTests
             Assert.Contains("Subject: Geburtstag: Muster Anna, Bern (12.06.1986)", item)
             Assert.Contains("Categories: impress", item)
             Assert.Contains("-06-12 00:00:00", item)
+
+            Assert.True(d.KeyPreview)
+            Run(d, "foImportExport_KeyDown", d, New KeyEventArgs(Keys.Escape))
+            Assert.False(d.Visible)
         End Sub)
     End Sub
 
