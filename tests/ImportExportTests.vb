@@ -231,13 +231,14 @@ Public Class ImportExportTests
         Answering(Sub() fo.mnDaÖffnen.PerformClick(), db)
         Pump()
 
+        Sql(SysDb, "UPDATE Optionen SET OutlKat1 = 'Familie' WHERE rDbName LIKE '%Outlook%'")
+        Dialog(fo.mnExImExcel, Sub(d) Assert.Equal(0, d.tabImportExport.SelectedIndex))
         Dialog(fo.mnExExOutlook, Sub(d)
+            ' Opened on its tab, the dialog lists the saved categories.
             Assert.Equal(1, d.tabImportExport.SelectedIndex)
-            Run(d, "tabImportExport_Click", d.tabImportExport, EventArgs.Empty)
-            For Each k In {"Familie", "impress"}
-                d.teKategorie.Text = k
-                d.btSaveKategorie.PerformClick()
-            Next
+            Assert.Equal({"Familie"}, d.liCheckBoxKategorien.Items.Cast(Of Object).Select(Function(x) CStr(x)))
+            d.teKategorie.Text = "impress"
+            d.btSaveKategorie.PerformClick()
             Assert.Equal({"impress", "Familie"}, d.liCheckBoxKategorien.Items.Cast(Of Object).Select(Function(x) CStr(x)))
             Run(d, "tabImportExport_Click", d.tabImportExport, EventArgs.Empty)
             Assert.Equal({"impress", "Familie"}, d.liCheckBoxKategorien.Items.Cast(Of Object).Select(Function(x) CStr(x)))

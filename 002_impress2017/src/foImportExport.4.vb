@@ -314,7 +314,7 @@ Partial Public Class foImportExport
         End If
     End Sub
 
-    Private Sub tabImportExport_Click(sender As Object, e As System.EventArgs) Handles tabImportExport.Click
+    Friend Sub tabImportExport_Click(sender As Object, e As System.EventArgs) Handles tabImportExport.Click
         Select Case tabImportExport.SelectedIndex
             Case 0
             Case 1

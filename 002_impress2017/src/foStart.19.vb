@@ -186,6 +186,8 @@ Partial Public Class foStart
 
     Private Sub mnExExOutlook_Click(sender As Object, e As EventArgs) Handles mnExExOutlook.Click
         foImportExport.tabImportExport.SelectTab(1)
+        ' Choosing the tab in code is no click on it, which lists the saved categories.
+        foImportExport.tabImportExport_Click(Nothing, Nothing)
         foImportExport.ShowDialog()
     End Sub
 
