@@ -231,7 +231,7 @@ Public Class ImportExportTests
         Answering(Sub() fo.mnDaÖffnen.PerformClick(), db)
         Pump()
 
-        Sql(SysDb, "UPDATE Optionen SET OutlKat1 = 'Familie' WHERE rDbName LIKE '%Outlook%'")
+        Sql(SysDb, "UPDATE Optionen SET OutlKat1 = 'Familie', optErinnernOutlookJaNein = 1 WHERE rDbName LIKE '%Outlook%'")
         Dialog(fo.mnExImExcel, Sub(d) Assert.Equal(0, d.tabImportExport.SelectedIndex))
         Dialog(fo.mnExExOutlook, Sub(d)
             ' Opened on its tab, the dialog lists the saved categories.
@@ -270,6 +270,7 @@ Public Class ImportExportTests
             Assert.Contains("Subject: Geburtstag: Muster Anna, Bern (12.06.1986)", item)
             Assert.Contains("-06-12 00:00:00", item)
             Assert.Contains("Recurrence: olRecursYearly, Occurrences 10", item)
+            Assert.Contains("ReminderMinutesBeforeStart: 1440", item)
 
             ' Calendar, round birthdays: the prefix box is disabled, every fifth and tenth year an entry.
             d.chExOutlGebDate05.Checked = True
@@ -292,6 +293,7 @@ Public Class ImportExportTests
             item = tasks.Single()
             Assert.Contains("Subject: Geburtstag: Muster Anna, Bern (12.06.1986)", item)
             Assert.Contains("Categories: impress", item)
+            Assert.Contains("ReminderSet: True", item)
             Assert.Contains("-06-12 00:00:00", item)
 
             Assert.True(d.KeyPreview)
