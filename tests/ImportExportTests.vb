@@ -5,6 +5,13 @@ Public Class ImportExportTests
 
     Private Shared ReadOnly Office As String = Path.Combine(Path.GetTempPath(), "impress2017-office")
 
+    ''' <summary>Chooses a list in the search box ("Alle anzeigen", …) as the user does.</summary>
+    Private Sub Show(fo As foStart, list As String)
+        Run(fo, "coRes_GotFocus", fo.coRes, EventArgs.Empty)
+        fo.coRes.Text = list
+        Answering(Sub() Run(fo, "coRes_LostFocus", fo.coRes, EventArgs.Empty))
+    End Sub
+
     ''' <summary>Runs an export and returns the lines of the one workbook it showed.</summary>
     Private Function Workbook(export As Action) As String()
         If Directory.Exists(Office) Then
@@ -126,6 +133,8 @@ Public Class ImportExportTests
         Assert.EndsWith("Anrede1" & vbTab & "AnzeigeName", all(0))
         Assert.Equal(2, all.Length)
         Assert.EndsWith("Frau" & vbTab & "Anna Muster, Bern", all(1))
+        ' Back to the recently edited records: the filter ends.
+        Show(fo, "Zuletzt bearbeitet")
         fo.mnExExcelAnrede1.Checked = False
         Assert.Empty(Shown)
     End Sub
@@ -229,6 +238,7 @@ Public Class ImportExportTests
         Dim db As String = NewDatabase("Outlook")
         Sql(db, "INSERT INTO Personen (Name, Vorname, Ort, AnzeigeName, AnzeigeName2, Status, GebDate, WriteDate) VALUES ('Muster', 'Anna', 'Bern', 'Anna Muster, Bern', 'Muster Anna, Bern', 'A', '1986-06-12 00:00:00', datetime('now', 'localtime')), ('Meier', 'Hans', 'Thun', 'Hans Meier, Thun', 'Meier Hans, Thun', 'A', NULL, datetime('now', 'localtime'))")
         Answering(Sub() fo.mnDaÖffnen.PerformClick(), db)
+        Show(fo, "Alle anzeigen")
         Pump()
 
         Sql(SysDb, "UPDATE Optionen SET OutlKat1 = 'Familie', optErinnernOutlookJaNein = 1 WHERE rDbName LIKE '%Outlook%'")
