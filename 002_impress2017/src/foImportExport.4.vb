@@ -184,6 +184,8 @@ Partial Public Class foImportExport
         Dim persId As Integer = 0
         Dim anz As Integer = 0
         Me.Cursor = Cursors.WaitCursor
+        ' The import and every opening of the database leave dbDao closed; a click opens it.
+        If Not vAutoGr Then dbDao = dbEn.OpenDatabase(vdbPath, Nothing, False)
         If coImpExcel.Text <> "Adressgruppen" Then
             rsEx2.Open("SELECT * FROM [Export PROFFIX$] WHERE " & coImpExcel.Text & " = '" & Replace(coImpExFeldInhalt.Text, "'", "''") & "' ORDER BY " & coImpExcel.Text, connExFile, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic, ADODB.CommandTypeEnum.adCmdText)
         Else
@@ -312,13 +314,15 @@ Partial Public Class foImportExport
         End If
     End Sub
 
-    Private Sub tabImportExport_Click(sender As Object, e As System.EventArgs) Handles tabImportExport.Click
+    Friend Sub tabImportExport_Click(sender As Object, e As System.EventArgs) Handles tabImportExport.Click
         Select Case tabImportExport.SelectedIndex
             Case 0
             Case 1
                 ' Up to six category slots are read from the options row for rDbName. Empty slots
                 ' are skipped.
                 rsSysTemp = dbSysDao.OpenRecordset("Select * FROM Optionen WHERE rdbName = '" & Replace(rDbName, "'", "''") & "'")
+                ' Every click reads the slots again, so the list is emptied first.
+                liCheckBoxKategorien.Items.Clear()
                 With rsSysTemp
                     If Not IsDBNull(.Fields("OutlKat1").Value) Then liCheckBoxKategorien.Items.Add(.Fields("OutlKat1").Value)
                     If Not IsDBNull(.Fields("OutlKat2").Value) Then liCheckBoxKategorien.Items.Add(.Fields("OutlKat2").Value)

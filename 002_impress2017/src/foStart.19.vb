@@ -185,13 +185,15 @@ Partial Public Class foStart
 
 
     Private Sub mnExExOutlook_Click(sender As Object, e As EventArgs) Handles mnExExOutlook.Click
-        foImportExport.ShowDialog()
         foImportExport.tabImportExport.SelectTab(1)
+        ' Choosing the tab in code is no click on it, which lists the saved categories.
+        foImportExport.tabImportExport_Click(Nothing, Nothing)
+        foImportExport.ShowDialog()
     End Sub
 
     Private Sub mnExImExcel_Click(sender As Object, e As EventArgs) Handles mnExImExcel.Click
-        foImportExport.ShowDialog()
         foImportExport.tabImportExport.SelectTab(0)
+        foImportExport.ShowDialog()
     End Sub
 
 #End Region
