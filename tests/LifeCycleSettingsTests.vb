@@ -328,6 +328,9 @@ Public Class LifeCycleSettingsTests
                                   Run(op, "foOption_KeyDown", op, New KeyEventArgs(Keys.Escape))
                               End Sub)
         Assert.Equal("False", GetSetting("impress2017", "System", "optPersGrTransfer"))
+        ' The delete warning holds for every database: it is switched on again for the other tests.
+        Sql(SysDb, "UPDATE FileOpen SET LöschWarnung = 1")
+        vLöschWarnung = True
     End Sub
 
     <Fact>
