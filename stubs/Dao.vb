@@ -206,10 +206,39 @@ Namespace Global.Microsoft.Office.Interop.Access.Dao
         End Function
     End Class
 
-    Public Class TableDefs
+    ''' <summary>A DAO collection: its items by position or by name, in any case.</summary>
+    Public MustInherit Class NamedCollection(Of T)
         Implements IEnumerable
+        Friend Items As New List(Of T)
+
+        Friend MustOverride Function ItemName(x As T) As String
+
+        Default Public ReadOnly Property Item(Index As Object) As T
+            Get
+                If TypeOf Index Is String Then
+                    For Each x As T In Items
+                        If String.Equals(ItemName(x), CStr(Index), StringComparison.OrdinalIgnoreCase) Then Return x
+                    Next
+                    Throw New Exception("Element in dieser Auflistung nicht gefunden.")
+                End If
+                Return Items(CInt(Index))
+            End Get
+        End Property
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Items.Count
+            End Get
+        End Property
+
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return Items.ToList().GetEnumerator()
+        End Function
+    End Class
+
+    Public Class TableDefs
+        Inherits NamedCollection(Of TableDef)
         Private ReadOnly db As Database
-        Private items As List(Of TableDef)
 
         Friend Sub New(d As Database)
             db = d
@@ -225,31 +254,18 @@ Namespace Global.Microsoft.Office.Interop.Access.Dao
                     End While
                 End Using
             End Using
-            Dim old As List(Of TableDef) = items
-            items = New List(Of TableDef)
+            Dim old As List(Of TableDef) = Items
+            Items = New List(Of TableDef)
             For Each n As String In names
-                Dim t As TableDef = If(old?.FirstOrDefault(Function(x) String.Equals(x.Name, n, StringComparison.OrdinalIgnoreCase)), New TableDef(n))
+                Dim t As TableDef = If(old.FirstOrDefault(Function(x) String.Equals(x.Name, n, StringComparison.OrdinalIgnoreCase)), New TableDef(n))
                 t.Attach(db)
-                items.Add(t)
+                Items.Add(t)
             Next
         End Sub
 
-        Default Public ReadOnly Property Item(Index As Object) As TableDef
-            Get
-                If TypeOf Index Is String Then
-                    Dim t As TableDef = items.FirstOrDefault(Function(x) String.Equals(x.Name, CStr(Index), StringComparison.OrdinalIgnoreCase))
-                    If t Is Nothing Then Throw New Exception("Element in dieser Auflistung nicht gefunden.")
-                    Return t
-                End If
-                Return items(CInt(Index))
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return items.Count
-            End Get
-        End Property
+        Friend Overrides Function ItemName(x As TableDef) As String
+            Return x.Name
+        End Function
 
         Public Sub Append([Object] As TableDef)
             If db.TableExists([Object].Name) Then Throw New Exception("Tabelle '" & [Object].Name & "' ist bereits vorhanden.")
@@ -262,9 +278,6 @@ Namespace Global.Microsoft.Office.Interop.Access.Dao
             Refresh()
         End Sub
 
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return items.ToList().GetEnumerator()
-        End Function
     End Class
 
     Public Class TableDef
@@ -480,26 +493,12 @@ Namespace Global.Microsoft.Office.Interop.Access.Dao
     End Class
 
     Public Class Fields
-        Implements IEnumerable
-        Friend Items As New List(Of Field)
+        Inherits NamedCollection(Of Field)
         Friend Owner As Object
 
-        Default Public ReadOnly Property Item(Index As Object) As Field
-            Get
-                If TypeOf Index Is String Then
-                    Dim f As Field = Items.FirstOrDefault(Function(x) String.Equals(x.Name, CStr(Index), StringComparison.OrdinalIgnoreCase))
-                    If f Is Nothing Then Throw New Exception("Element in dieser Auflistung nicht gefunden.")
-                    Return f
-                End If
-                Return Items(CInt(Index))
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Items.Count
-            End Get
-        End Property
+        Friend Overrides Function ItemName(x As Field) As String
+            Return x.Name
+        End Function
 
         ''' <summary>On a table that exists, the field is added to it at once.</summary>
         Public Sub Append([Object] As Object)
@@ -527,10 +526,6 @@ Namespace Global.Microsoft.Office.Interop.Access.Dao
 
         Public Sub Refresh()
         End Sub
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Items.ToList().GetEnumerator()
-        End Function
     End Class
 
     Public Class Index
@@ -573,26 +568,12 @@ Namespace Global.Microsoft.Office.Interop.Access.Dao
     End Class
 
     Public Class Indexes
-        Implements IEnumerable
-        Friend Items As New List(Of Index)
+        Inherits NamedCollection(Of Index)
         Friend Owner As TableDef
 
-        Default Public ReadOnly Property Item(Index As Object) As Index
-            Get
-                If TypeOf Index Is String Then
-                    Dim x As Index = Items.FirstOrDefault(Function(i) String.Equals(i.Name, CStr(Index), StringComparison.OrdinalIgnoreCase))
-                    If x Is Nothing Then Throw New Exception("Element in dieser Auflistung nicht gefunden.")
-                    Return x
-                End If
-                Return Items(CInt(Index))
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Items.Count
-            End Get
-        End Property
+        Friend Overrides Function ItemName(x As Index) As String
+            Return x.Name
+        End Function
 
         Public Sub Append([Object] As Object)
             Dim ind As Index = CType([Object], Index)
@@ -614,10 +595,6 @@ Namespace Global.Microsoft.Office.Interop.Access.Dao
 
         Public Sub Refresh()
         End Sub
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Items.ToList().GetEnumerator()
-        End Function
     End Class
 
     ''' <summary>
