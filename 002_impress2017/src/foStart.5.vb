@@ -27,9 +27,9 @@ Partial Public Class foStart
                 End With
                 SetResNewOnOff(True)
                 panelRes.Enabled = False
-                vNeuRB = False
                 ResetResFelder()
                 coStw.Focus()
+                vNeuRB = False
                 Exit Sub
             End If
             Me.Cursor = Cursors.AppStarting
