@@ -10,11 +10,15 @@ Public Class ResourceTabTests
         Answering(Sub() Run(fo, field.Name & "_LostFocus", field, EventArgs.Empty), answers)
     End Sub
 
+    ''' <summary>Gives the window the input focus of the display, as the user's click would (keys sent go to it).</summary>
+    Private Sub Activate(fo As foStart)
+        Process.Start("xdotool", "windowfocus --sync " & fo.Handle.ToInt64()).WaitForExit()
+        Pump()
+    End Sub
+
     ''' <summary>Holds a modifier key down on the display while the action runs.</summary>
     Private Sub Holding(key As String, action As Action)
-        Dim fo As foStart = Start()
-        fo.Activate()
-        Pump()
+        Activate(Start())
         Process.Start("xdotool", "keydown " & key).WaitForExit()
         Pump()
         Try
@@ -135,6 +139,67 @@ Public Class ResourceTabTests
         fo.chErledigt.Checked = True
         Answering(Sub() Run(fo, "chErledigt_Click", fo.chErledigt, EventArgs.Empty))
         Assert.Equal(True, Sql(db, "SELECT Erledigt FROM Ressourcen WHERE Titel = 'Römer 12'"))
+    End Sub
+
+    ''' <summary>Runs the action and types the text into the input box with this title, then OK.</summary>
+    Private Sub Typing(title As String, text As String, action As Action)
+        Dim t As New Timer() With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If f.Visible AndAlso f.Text = title Then
+                                       f.Controls.OfType(Of TextBox)().First().Text = text
+                                       f.AcceptButton.PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+    End Sub
+
+    Private Sub AddKeyword(fo As foStart, stw As String)
+        fo.coResStw.Text = stw
+        Answering(Sub() Press(fo.coResStw, "coResStw_KeyDown", Keys.Enter))
+    End Sub
+
+    <Fact>
+    Public Sub KeywordsAreRemovedRenamedMergedAndDeletedEverywhere()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("StwVerw")
+        NewResource("Predigt", "B")
+        AddKeyword(fo, "Taufe")
+        NewResource("Predigt", "A")
+        AddKeyword(fo, "Taufe")
+        AddKeyword(fo, "Ostern")
+        Assert.Equal(3L, Sql(db, "SELECT count(*) FROM StwResVerw"))
+
+        fo.liResStw.SelectedItem = "Ostern"
+        Holding("Control_L Shift_L", Sub() Answering(Sub() Run(fo, "liResStw_MouseClick", fo.liResStw, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))))
+        Assert.Equal("Taufe", String.Join(",", fo.liResStw.Items.Cast(Of String)()))
+        Assert.Equal(0L, Sql(db, "SELECT count(*) FROM StwResVerw JOIN Stichworte USING (StwId) WHERE Stichwort = 'Ostern'"))
+        Assert.Equal(2L, Sql(db, "SELECT count(*) FROM Stichworte"))
+
+        fo.liResStw.SelectedItem = "Taufe"
+        Typing("Umbenennen Stichwort oder Gruppe", "Tauffeier", Sub() Answering(Sub() fo.conResliStwUmbenennen.PerformClick()))
+        Assert.Equal("Tauffeier|0|2", Sql(db, "SELECT Stichwort || '|' || Gruppe || '|' || (SELECT count(*) FROM StwResVerw v WHERE v.StwId = s.StwId) FROM Stichworte s WHERE Stichwort LIKE 'Tauf%'"))
+        Assert.StartsWith("Das Stichwort / die Gruppe wurde erfolgreich umbenannt", Shown(0))
+
+        Run(fo, "grRes_ClickAction")
+        fo.liResStw.SelectedItem = "Tauffeier"
+        Typing("Umbenennen Stichwort oder Gruppe", "Ostern", Sub() Answering(Sub() fo.conResliStwUmbenennen.PerformClick(), DialogResult.Yes, DialogResult.OK))
+        Assert.Equal("Ostern|2", Sql(db, "SELECT group_concat(Stichwort || '|' || (SELECT count(*) FROM StwResVerw v WHERE v.StwId = s.StwId)) FROM Stichworte s"))
+
+        Run(fo, "grRes_ClickAction")
+        fo.liResStw.SelectedItem = "Ostern"
+        Activate(fo)
+        Answering(Sub() fo.conResliStwDelAll.PerformClick(), DialogResult.Yes)
+        Assert.Contains("Stichwort <Ostern>", Shown(0))
+        Assert.Equal(0L, Sql(db, "SELECT count(*) FROM Stichworte"))
+        Assert.Equal(0L, Sql(db, "SELECT count(*) FROM StwResVerw"))
     End Sub
 
 End Class
