@@ -202,4 +202,64 @@ Public Class ResourceTabTests
         Assert.Equal(0L, Sql(db, "SELECT count(*) FROM StwResVerw"))
     End Sub
 
+    Private Sub CtrlShiftClick(fo As foStart, list As Control, handler As String)
+        Holding("Control_L Shift_L", Sub() Answering(Sub() Run(fo, handler, list, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))))
+    End Sub
+
+    <Fact>
+    Public Sub PersonsAndBibleReferencesAreLinkedAndUnlinked()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Personen")
+        Answering(Sub() fo.mnNeuPerson.PerformClick())
+        fo.teName.Text = "Muster"
+        fo.teVorname1.Text = "Anna"
+        fo.teOrt.Text = "Bern"
+        Answering(Sub() fo.btPersNeuPanel.PerformClick())
+        Pump()
+        fo.tabMain.SelectTab(0)
+        NewResource("Chorprobe", "Mai")
+        fo.coResBib.Text = "Röm 8,28"
+        Answering(Sub() Press(fo.coResBib, "coResBib_KeyDown", Keys.Enter), DialogResult.Yes)
+
+        Answering(Sub() fo.btGrBibChange.PerformClick())
+        ' A typed name that matches no entry leaves no selection on .NET; Mono keeps the old one.
+        fo.coResBib.SelectedIndex = -1
+        fo.coResBib.Text = "Niemand"
+        Answering(Sub() Press(fo.coResBib, "coResBib_KeyDown", Keys.Enter), DialogResult.No)
+        Assert.StartsWith("Hinweis: Nicht erfasste Person", Shown(0))
+        fo.coResBib.Text = "Muster Anna, Bern"
+        Answering(Sub() Press(fo.coResBib, "coResBib_KeyDown", Keys.Enter))
+        Assert.Equal(1L, Sql(db, "SELECT count(*) FROM PersResVerw"))
+        Assert.Equal("Muster Anna, Bern", fo.liResBib.Items(0))
+
+        AddKeyword(fo, "Chor (gr)")
+        fo.chResGruppe.Checked = True
+        Answering(Sub() Run(fo, "chResGruppe_Click", fo.chResGruppe, EventArgs.Empty))
+        Run(fo, "grRes_ClickAction")
+        fo.coResBib.Text = "Muster Anna, Bern"
+        Answering(Sub() Press(fo.coResBib, "coResBib_KeyDown", Keys.Enter))
+        Assert.Equal(1L, Sql(db, "SELECT count(*) FROM PersStwVerw JOIN Stichworte USING (StwId) WHERE Stichwort = 'Chor (gr)'"))
+        fo.liResBib.SelectedIndex = 0
+        CtrlShiftClick(fo, fo.liResBib, "liResBib_MouseClick")
+        Assert.Equal(0L, Sql(db, "SELECT count(*) FROM PersStwVerw"))
+        Assert.Equal(1L, Sql(db, "SELECT count(*) FROM PersResVerw"))
+
+        fo.chResGruppe.Checked = False
+        Answering(Sub() Run(fo, "chResGruppe_Click", fo.chResGruppe, EventArgs.Empty))
+        Run(fo, "grRes_ClickAction")
+        fo.liResBib.SelectedIndex = 0
+        CtrlShiftClick(fo, fo.liResBib, "liResBib_MouseClick")
+        Assert.Equal(0L, Sql(db, "SELECT count(*) FROM PersResVerw"))
+        Assert.Empty(fo.liResBib.Items)
+
+        Answering(Sub() fo.btGrBibChange.PerformClick())
+        Run(fo, "grRes_ClickAction")
+        Assert.Equal("Röm 8,28", fo.liResBib.Items(0))
+        fo.liResBib.SelectedIndex = 0
+        CtrlShiftClick(fo, fo.liResBib, "liResBib_MouseClick")
+        Assert.Equal(0L, Sql(db, "SELECT count(*) FROM BibResVerw"))
+        Assert.Equal(1L, Sql(db, "SELECT count(*) FROM Bibelstellen"))
+        Assert.Empty(fo.liResBib.Items)
+    End Sub
+
 End Class
