@@ -10,6 +10,15 @@ Public Class ResourceTabTests
         Answering(Sub() Run(fo, field.Name & "_LostFocus", field, EventArgs.Empty), answers)
     End Sub
 
+    ''' <summary>The user clicks into a field, types and clicks into Art (the focus really moves).</summary>
+    Private Sub Typed(fo As foStart, field As Control, text As String, ParamArray answers() As Object)
+        Activate(fo)
+        field.Focus()
+        field.Text = text
+        Answering(Sub() fo.coResArt.Focus(), answers)
+        Pump()
+    End Sub
+
     ''' <summary>Gives the window the input focus of the display, as the user's click would (keys sent go to it).</summary>
     Private Sub Activate(fo As foStart)
         Process.Start("xdotool", "windowfocus --sync " & fo.Handle.ToInt64()).WaitForExit()
@@ -260,6 +269,48 @@ Public Class ResourceTabTests
         Assert.Equal(0L, Sql(db, "SELECT count(*) FROM BibResVerw"))
         Assert.Equal(1L, Sql(db, "SELECT count(*) FROM Bibelstellen"))
         Assert.Empty(fo.liResBib.Items)
+    End Sub
+
+    <Fact>
+    Public Sub WebLinksAreAddedFromTheClipboardEditedAndDeleted()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Links")
+        NewResource("Predigt", "Römer 8")
+        Run(fo, "btResLinkNeu_Click", fo.btResLinkNeu, EventArgs.Empty)
+        Typed(fo, fo.teResLink, "https://example.org/a")
+        Typed(fo, fo.teResLinkNotiz, "Beispiel")
+        Assert.Equal("https://example.org/a|Beispiel|1", Sql(db, "SELECT Internet || '|' || Beschreibung || '|' || ResId FROM Internet"))
+
+        Run(fo, "grRes_ClickAction")
+        fo.liResLinks.Items(0).Selected = True
+        Run(fo, "liResLinks_MouseClick", fo.liResLinks, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Typed(fo, fo.teResLink, "https://example.org/b")
+        Assert.Equal("https://example.org/b|Beispiel", Sql(db, "SELECT Internet || '|' || Beschreibung FROM Internet"))
+
+        Dim listener As New Net.HttpListener()
+        Dim port As Integer = New Random().Next(20000, 60000)
+        listener.Prefixes.Add("http://localhost:" & port & "/")
+        listener.Start()
+        listener.BeginGetContext(Sub(r)
+                                     Dim c = listener.EndGetContext(r)
+                                     c.Response.StatusCode = 200
+                                     c.Response.Close()
+                                 End Sub, Nothing)
+        Clipboard.SetText("http://localhost:" & port & "/seite")
+        Answering(Sub() fo.conResLinkClipboard.PerformClick())
+        listener.Close()
+        Assert.Equal(2L, Sql(db, "SELECT count(*) FROM Internet WHERE ResId = 1"))
+        Assert.Equal(2, fo.liResLinks.Items.Count)
+        Clipboard.SetText("http://localhost:" & port & "/weg")
+        Answering(Sub() fo.conResLinkClipboard.PerformClick())
+        Assert.StartsWith("Fehler bei Internet-Adresse", Shown(0))
+
+        fo.liResLinks.Items.Cast(Of ListViewItem)().First(Function(i) i.Text.EndsWith("/b")).Selected = True
+        Answering(Sub() fo.conResLinkDel.PerformClick(), DialogResult.Yes)
+        Assert.Equal("http://localhost:" & port & "/seite", Sql(db, "SELECT group_concat(Internet) FROM Internet"))
+        Assert.Equal(1, fo.liResLinks.Items.Count)
+        Run(fo, "grRes_ClickAction")
+        Assert.Equal(1, fo.grRes.Rows.Count)
     End Sub
 
 End Class
