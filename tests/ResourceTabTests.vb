@@ -313,4 +313,39 @@ Public Class ResourceTabTests
         Assert.Equal(1, fo.grRes.Rows.Count)
     End Sub
 
+    <Fact>
+    Public Sub FilesAreAttachedOpenedAndRemoved()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Dateien")
+        NewResource("Brief", "Rundbrief")
+        Dim folder As String = NewFolder()
+        Dim a As String = Path.Combine(folder, "a.pdf"), b As String = Path.Combine(folder, "b.txt"), c As String = Path.Combine(folder, "c.txt")
+        For Each f In {a, b, c}
+            File.WriteAllText(f, "x")
+        Next
+        Answering(Sub() Run(fo, "btResDateiNeu_MouseDown", fo.btResDateiNeu, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)), a)
+        Dim drop As New DataObject(DataFormats.FileDrop, New String() {b, c})
+        Answering(Sub() Run(fo, "liResDateiPfad_DragDrop", fo.liResDateiPfad, New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)))
+        Assert.Empty(Shown)
+        Assert.Equal(String.Join("|", a, b, c), Sql(db, "SELECT group_concat(Pfad || Datei, '|') FROM (SELECT * FROM File WHERE ResId = 1 ORDER BY FileId)"))
+        Assert.Equal(3, fo.liResDateiPfad.Items.Count)
+        Assert.Contains("b.txt", CStr(Sql(db, "SELECT DateiLinks FROM Ressourcen")))
+
+        Dim item As Func(Of String, ListViewItem) = Function(n) fo.liResDateiPfad.Items.Cast(Of ListViewItem)().First(Function(i) i.Text.EndsWith(n))
+        item("a.pdf").Selected = True
+        Answering(Sub() Run(fo, "liResDateiPfad_MouseDoubleClick", fo.liResDateiPfad, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))
+        Assert.DoesNotContain(Shown, Function(m) m.StartsWith("Datei nicht gefunden"))
+
+        fo.liResDateiPfad.SelectedItems.Clear()
+        item("b.txt").Selected = True
+        Answering(Sub() fo.conResFileDelDb.PerformClick())
+        item("c.txt").Selected = True
+        Answering(Sub() fo.conResFileDelDbHd.PerformClick())
+        Assert.True(File.Exists(b))
+        Assert.False(File.Exists(c))
+        Assert.Equal(a, Sql(db, "SELECT group_concat(Pfad || Datei) FROM File"))
+        Assert.Equal(1, fo.liResDateiPfad.Items.Count)
+        Assert.DoesNotContain("b.txt", CStr(Sql(db, "SELECT DateiLinks FROM Ressourcen")))
+    End Sub
+
 End Class
