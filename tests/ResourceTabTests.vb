@@ -348,4 +348,51 @@ Public Class ResourceTabTests
         Assert.DoesNotContain("b.txt", CStr(Sql(db, "SELECT DateiLinks FROM Ressourcen")))
     End Sub
 
+    ''' <summary>The newest file of the Office stand-ins whose name starts so.</summary>
+    Private Function Office(prefix As String) As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "impress2017-office")
+        Return File.ReadAllText(New DirectoryInfo(folder).GetFiles(prefix & "*.txt").OrderBy(Function(f) f.LastWriteTimeUtc).Last().FullName)
+    End Function
+
+    <Fact>
+    Public Sub NewWordDocumentIsNumberedSavedAndLinked()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Word54")
+        NewResource("Predigt", "Römer 8")
+        Answering(Sub() fo.btResWord.PerformClick())
+        Assert.StartsWith("Fehler automatische Dateiverknüpfung", Shown(0))
+
+        Dim folder As String = NewFolder()
+        File.WriteAllText(Path.Combine(folder, "w00012.docx"), "belegt")
+        Sql(SysDb, "UPDATE Optionen SET optDateiWordVorlageCheck = 1, optDateiWordVorlage = 'Vorlage.dotx', optOrdnerWord = ?, optWordFileNr = 12, optAutoDaten = 1 WHERE rDbName LIKE '%Word54'", folder)
+        Answering(Sub() fo.mnNeuWordDokument.PerformClick())
+        Assert.Empty(Shown)
+        Assert.Equal("w00013.docx", Sql(db, "SELECT Datei FROM File WHERE ResId = 1"))
+        Assert.StartsWith("Römer 8" & Environment.NewLine & "Predigt, ", File.ReadAllText(Path.Combine(folder, "w00013.docx")))
+        Assert.Equal(13L, Sql(SysDb, "SELECT optWordFileNr FROM Optionen WHERE rDbName LIKE '%Word54'"))
+        Assert.Equal("w00013.docx", fo.liResDateiPfad.Items(0).Text)
+    End Sub
+
+    <Fact>
+    Public Sub ResourceIsSentAsOutlookTask()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Aufgabe")
+        NewResource("Besuch", "Familie Muster")
+        Edit(fo, fo.teResDatum, "01.06.2025")
+        Edit(fo, fo.teResNotizen, "Blumen mitnehmen")
+        Answering(Sub() fo.btErinnernOutlook.PerformClick())
+        Assert.StartsWith("Exportfehler der Ressource nach Outlook-Aufgaben", Shown(0))
+
+        Sql(SysDb, "UPDATE Optionen SET optAufgabenOutlookJaNein = 1, optAufgabenOutlookText = 'impress', optAufgabenOutlookMail = 'ich@example.org', optErinnernOutlookJaNein = 1 WHERE rDbName LIKE '%Aufgabe'")
+        Answering(Sub() fo.btErinnernOutlook.PerformClick())
+        Assert.Contains("ich@example.org> gesendet!", Shown(0))
+        Dim task As String = Office("task-")
+        Assert.Contains("Subject: Besuch (impress)", task)
+        Assert.Contains("DueDate: 2025-06-01", task)
+        Assert.Contains("Recipients: ich@example.org", task)
+        Assert.Contains("Assigned: True", task)
+        Assert.Contains("ReminderSet: True", task)
+        Assert.Matches("Body: Familie Muster\s+Blumen mitnehmen", task)
+    End Sub
+
 End Class
