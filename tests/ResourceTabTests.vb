@@ -395,4 +395,49 @@ Public Class ResourceTabTests
         Assert.Matches("Body: Familie Muster\s+Blumen mitnehmen", task)
     End Sub
 
+    <Fact>
+    Public Sub CurrentResourceIsWrittenToWord()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("WordRes")
+        NewResource("Predigt", "Römer 8")
+        Edit(fo, fo.coResOrt, "Bern")
+        Edit(fo, fo.teResNotizen, "Gnade allein")
+        AddKeyword(fo, "Gnade")
+        AddKeyword(fo, "Ostern")
+        Dim bild As String = Path.Combine(NewFolder(), "bild.png")
+        Using b As New System.Drawing.Bitmap(4, 4)
+            b.Save(bild, System.Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Sql(db, "INSERT INTO File (Datei, Pfad, ResId) VALUES ('bild.png', ?, 1)", Path.GetDirectoryName(bild) & "/")
+        Run(fo, "grRes_ClickAction")
+        Answering(Sub() fo.mnExWordRes.PerformClick())
+        Assert.Empty(Shown)
+        Dim doc As String = Office("document-")
+        Assert.StartsWith("Predigt, Bern, ", doc)
+        Assert.Contains(Environment.NewLine & "Römer 8" & Environment.NewLine & "Unter folgenden Stichworten abgelegt: Ostern, Gnade" & Environment.NewLine & "Unter folgenden Bibelstellen abgelegt:  keine Bibelstellen zugeordnet", doc)
+        Assert.Contains("Notizen:" & Environment.NewLine & "Gnade allein", doc)
+        Assert.Contains("bild.png", doc)
+    End Sub
+
+    <Fact>
+    Public Sub ResourceIsCopiedIntoAnotherDatabaseOnce()
+        Dim fo As foStart = Start()
+        Dim ziel As String = NewDatabase("Ziel")
+        Dim db As String = NewDatabase("Quelle")
+        NewResource("Predigt", "Römer 8")
+        AddKeyword(fo, "Gnade")
+        Sql(db, "INSERT INTO File (Datei, Pfad, ResId) VALUES ('a.pdf', '/x/', 1)")
+        Sql(db, "INSERT INTO Internet (Internet, ResId) VALUES ('https://example.org', 1)")
+        Run(fo, "grRes_ClickAction")
+        Answering(Sub() fo.mnBeaCopyDB.PerformClick(), ziel)
+        Assert.Contains("Der Datensatz wurde in folgende Datei kopiert", Shown.Last())
+        Assert.Equal("Predigt|Römer 8", Sql(ziel, "SELECT Art || '|' || Titel FROM Ressourcen"))
+        Assert.Equal("Gnade", Sql(ziel, "SELECT Stichwort FROM Stichworte JOIN StwResVerw USING (StwId)"))
+        Assert.Equal("a.pdf", Sql(ziel, "SELECT Datei FROM File"))
+        Assert.Equal("https://example.org", Sql(ziel, "SELECT Internet FROM Internet"))
+        Answering(Sub() fo.mnBeaCopyDB.PerformClick(), ziel)
+        Assert.StartsWith("Doppelte Kopie", Shown.Last())
+        Assert.Equal(1L, Sql(ziel, "SELECT count(*) FROM Ressourcen"))
+    End Sub
+
 End Class
