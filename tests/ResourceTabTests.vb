@@ -440,4 +440,66 @@ Public Class ResourceTabTests
         Assert.Equal(1L, Sql(ziel, "SELECT count(*) FROM Ressourcen"))
     End Sub
 
+    <Fact>
+    Public Sub LibraryBookIsLinkedAndUnlinked()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Buchtitel")
+        Answering(Sub() fo.mnNeuBuch.PerformClick())
+        fo.teBuchTitel.Text = "Der Römerbrief"
+        fo.coBuchAutor.Text = "Barth"
+        fo.teBuchNr1.Text = "GES"
+        fo.teBuchNr2.Text = "3"
+        fo.teBuchNr3.Text = "12"
+        Answering(Sub() fo.btBuchNeuPanel.PerformClick())
+        Pump()
+        fo.tabMain.SelectTab(0)
+        NewResource("Predigt", "Römer 8")
+        Run(fo, "coResBuchtitel_GotFocus", fo.coResBuchTitel, EventArgs.Empty)
+        ' The emptied combo has no selection on .NET; Mono keeps the first entry selected.
+        fo.coResBuchTitel.SelectedIndex = -1
+        fo.coResBuchTitel.SelectedIndex = fo.coResBuchTitel.FindStringExact("Der Römerbrief")
+        Assert.Equal("GES.3.12", fo.teResBuchNr.Text)
+        Assert.Equal("Barth", fo.coResAutor.Text)
+        Answering(Sub() Run(fo, "coResBuchtitel_LostFocus", fo.coResBuchTitel, EventArgs.Empty))
+        Assert.Equal("Der Römerbrief|GES.3.12", Sql(db, "SELECT BuchTitel || '|' || BuchNr FROM Ressourcen"))
+
+        Edit(fo, fo.teResBuchSeite, "S. 12")
+        Edit(fo, fo.coResBuchTitel, "")
+        Assert.Equal("||", Sql(db, "SELECT BuchTitel || '|' || BuchNr || '|' || BuchSeite FROM Ressourcen"))
+        Assert.Empty(Shown)
+    End Sub
+
+    ''' <summary>Runs the action and picks this day in the calendar (foDatum), then OK.</summary>
+    Private Sub Picking(day As Date, action As Action)
+        Dim t As New Timer() With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If f.Visible AndAlso TypeOf f Is foDatum Then
+                                       f.Controls.OfType(Of MonthCalendar)().First().SetDate(day)
+                                       CType(f.AcceptButton, Button).PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DateIsChosenFromTheCalendar()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Kalender")
+        NewResource("Predigt", "Römer 8")
+        Picking(New Date(2024, 5, 12), Sub() Answering(Sub() fo.btResDatum.PerformClick()))
+        Assert.StartsWith("12.05.2024", fo.teResDatum.Text)
+        Assert.StartsWith("2024-05-12", Sql(db, "SELECT substr(Datum, 1, 10) FROM Ressourcen"))
+        Picking(New Date(2023, 1, 2), Sub() Answering(Sub() Press(fo.teResDatum, "teResDatum_KeyDown", Keys.Enter)))
+        Assert.StartsWith("2023-01-02", Sql(db, "SELECT substr(Datum, 1, 10) FROM Ressourcen"))
+        Assert.Empty(Shown)
+    End Sub
+
 End Class
