@@ -502,4 +502,33 @@ Public Class ResourceTabTests
         Assert.Empty(Shown)
     End Sub
 
+    <Fact>
+    Public Sub PictureIsAddedShownAndDeleted()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Bilder")
+        NewResource("Gemeinde", "Gemeindebrief Mai")
+        Dim bild As String = Path.Combine(NewFolder(), "foto.png")
+        Using b As New System.Drawing.Bitmap(8, 8)
+            b.Save(bild, System.Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Answering(Sub() fo.mnNeuBild.PerformClick(), bild)
+        Assert.StartsWith("Fehler beim Speichern der Bild-Datei", Shown(0))
+
+        Dim folder As String = NewFolder()
+        Sql(SysDb, "UPDATE Optionen SET optOrdnerBilder = ? WHERE rDbName LIKE '%Bilder'", folder)
+        Answering(Sub() fo.mnNeuBild.PerformClick(), bild)
+        Dim saved As String = Directory.GetFiles(folder).Single()
+        Assert.Matches("Gemeindebr_\d+\.jpeg$", saved)
+        Assert.Equal(saved, Sql(db, "SELECT group_concat(Pfad || Datei) FROM File"))
+        Assert.NotNull(fo.picResBox.Image)
+
+        Run(fo, "grRes_ClickAction")
+        Assert.NotNull(fo.picResBox.Image)
+        Answering(Sub() fo.conResPicDelDbHd.PerformClick(), DialogResult.Yes)
+        Assert.StartsWith("Löschen der Bild-Datei", Shown(0))
+        Assert.Equal(0L, Sql(db, "SELECT count(*) FROM File"))
+        Assert.False(File.Exists(saved))
+        Assert.Null(fo.picResBox.Image)
+    End Sub
+
 End Class

@@ -266,7 +266,7 @@ Partial Public Class foStart
                     ' gives "Gemeindebr_" followed by the number. A title shorter than 10
                     ' characters is used whole. Characters such as ":" make the path invalid,
                     ' which is handled in the Catch block.
-                    Dim vFileName As String = .Fields("optOrdnerBilder").Value & "\" & Strings.Left(teResTitel.Text, 10) & "_" & ZufallsZahl() & ".jpeg"
+                    Dim vFileName As String = .Fields("optOrdnerBilder").Value & IO.Path.DirectorySeparatorChar & Strings.Left(teResTitel.Text, 10) & "_" & ZufallsZahl() & ".jpeg"
 
                     ' Tabs are told apart by the selected page's TabIndex: 0 is resources and 2 is
                     ' people. Any other value saves nothing and shows no message.
@@ -279,7 +279,7 @@ Partial Public Class foStart
                         picResBox.ImageLocation = vFileName
 
                         picResBox.Load()
-                        SaveFilesRes(vFileName)
+                        SaveFilesRes({vFileName})
                     ElseIf tabMain.SelectedTab.TabIndex = 2 Then
 
                         drvPers.BeginEdit()
