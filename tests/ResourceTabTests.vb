@@ -524,6 +524,11 @@ Public Class ResourceTabTests
 
         Run(fo, "grRes_ClickAction")
         Assert.NotNull(fo.picResBox.Image)
+        Holding("Alt_L", Sub() Answering(Sub() Run(fo, "picResBox_MouseClick", fo.picResBox, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))))
+        Dim zoom As Form = Global.impress_2017.My.MyProject.Forms.foZoom
+        Assert.True(zoom.Visible)
+        Assert.Equal(saved, CType(zoom.Controls.Find("picZoom", True).Single(), PictureBox).ImageLocation)
+        zoom.Close()
         Answering(Sub() fo.conResPicDelDbHd.PerformClick(), DialogResult.Yes)
         Assert.StartsWith("Löschen der Bild-Datei", Shown(0))
         Assert.Equal(0L, Sql(db, "SELECT count(*) FROM File"))
