@@ -536,4 +536,43 @@ Public Class ResourceTabTests
         Assert.Null(fo.picResBox.Image)
     End Sub
 
+    <Fact>
+    Public Sub RecordAndFilesGoThroughTheClipboard()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Ablage")
+        NewResource("Predigt", "Römer 8")
+        Edit(fo, fo.coResOrt, "Bern")
+        Edit(fo, fo.teResDatum, "12.05.2024")
+        Edit(fo, fo.teResNotizen, "Gnade")
+        Answering(Sub() fo.mnBeaKopie.PerformClick())
+        Assert.Equal("Römer 8 / Predigt / Bern / 12.05.2024 / Gnade", Clipboard.GetText())
+
+        Dim quelle As String = NewFolder(), ablage As String = NewFolder()
+        Dim brief As String = Path.Combine(quelle, "Brief.txt")
+        File.WriteAllText(brief, "Brief")
+        Dim liste As New Specialized.StringCollection()
+        liste.Add(brief)
+        Clipboard.SetFileDropList(liste)
+        Answering(Sub() fo.conResFileLoadClipboard.PerformClick())
+        Assert.Equal(brief, Sql(db, "SELECT Pfad || Datei FROM File"))
+
+        Sql(SysDb, "UPDATE Optionen SET optOrdnerWord = ? WHERE rDbName LIKE '%Ablage'", ablage)
+        Clipboard.SetFileDropList(liste)
+        Answering(Sub() fo.conResFileFromClipboard.PerformClick())
+        Dim kopie As String = Path.Combine(ablage, Format(Today, "yyyy-MM-dd") & "_Brief.txt")
+        Assert.True(File.Exists(kopie))
+        Assert.Equal(1L, Sql(db, "SELECT count(*) FROM File WHERE Datei = ?", Path.GetFileName(kopie)))
+        Clipboard.SetFileDropList(liste)
+        Answering(Sub() fo.conResFileFromClipboard.PerformClick(), DialogResult.Yes)
+        Assert.StartsWith("impress gibt der Datei einen erweiterten Namen", Shown(0))
+        Assert.Equal(2, Directory.GetFiles(ablage).Length)
+        Assert.Equal(3, fo.liResDateiPfad.Items.Count)
+
+        fo.liResDateiPfad.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text & i.Text = brief).Selected = True
+        Clipboard.Clear()
+        Answering(Sub() fo.conResFileToClipboard.PerformClick())
+        Assert.Equal(brief, CType(Clipboard.GetData(DataFormats.FileDrop), String()).Single())
+        Assert.Empty(Shown)
+    End Sub
+
 End Class

@@ -71,11 +71,9 @@ Partial Public Class foStart
             End If
             For Each vFile In vFiles
                 If IsNothing(vFile) Then Exit For
-                ' The target is folder, date as yyyy-MM-dd, "_" and the name after the last
-                ' backslash. For example "D:\in\Brief.docx" becomes vDir &
-                ' "<yyyy-MM-dd>_Brief.docx". With no backslash, InStrRev gives 0 and the whole
-                ' string is kept.
-                vAttFile = vDir & Format(Today, "yyyy-MM-dd") & "_" & Mid(vFile, InStrRev(vFile, "\") + 1)
+                ' The target is folder, date as yyyy-MM-dd, "_" and the file's name. For example
+                ' "D:\in\Brief.docx" becomes vDir & "<yyyy-MM-dd>_Brief.docx".
+                vAttFile = vDir & Format(Today, "yyyy-MM-dd") & "_" & Path.GetFileName(vFile)
                 If File.Exists(vAttFile) Then
                     ' No ends the whole sub. Files copied in earlier passes stay in the folder,
                     ' but SaveFilesRes is not called for them.
@@ -83,7 +81,7 @@ Partial Public Class foStart
                         Exit Sub
                     Else
                         ' The extended name is not tested with File.Exists again before the copy.
-                        vAttFile = vDir & Format(Today, "yyyy-MM-dd") & "_" & ZufallsZahl() & "_" & Mid(vFile, InStrRev(vFile, "\") + 1)
+                        vAttFile = vDir & Format(Today, "yyyy-MM-dd") & "_" & ZufallsZahl() & "_" & Path.GetFileName(vFile)
                     End If
                 End If
                 FileCopy(vFile, vAttFile)   'Kopie Word Dokument oder Bild in den entsprechenden Datenordner
