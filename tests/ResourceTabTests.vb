@@ -575,4 +575,31 @@ Public Class ResourceTabTests
         Assert.Empty(Shown)
     End Sub
 
+    <Fact>
+    Public Sub AttachmentsOfTheSelectedMailAreSavedAndLinked()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Outlook")
+        NewResource("Sitzung", "Bauplan")
+        Answering(Sub() fo.mnNeuOutlookAtt.PerformClick())
+        Assert.StartsWith("Fehlender Ordner für Datenspeicherung", Shown(0))
+
+        Dim ablage As String = NewFolder()
+        Sql(SysDb, "UPDATE Optionen SET optOrdnerWord = ? WHERE rDbName LIKE '%Outlook'", ablage)
+        Dim selection As String = Path.Combine(Path.GetTempPath(), "impress2017-office", "selection")
+        Dim mail As String = Path.Combine(selection, "mail-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(mail)
+        File.WriteAllText(Path.Combine(mail, "Plan.pdf"), "PDF")
+        File.WriteAllText(Path.Combine(mail, "image001.png"), "PNG")
+        Try
+            Answering(Sub() fo.mnNeuOutlookAtt.PerformClick())
+        Finally
+            Directory.Delete(mail, True)
+        End Try
+        Assert.Empty(Shown)
+        Dim name As String = Format(Today, "yyyy-MM-dd") & "_Plan.pdf"
+        Assert.Equal(name, Path.GetFileName(Directory.GetFiles(ablage).Single()))
+        Assert.Equal(name, Sql(db, "SELECT group_concat(Datei) FROM File"))
+        Assert.Equal(name, fo.liResDateiPfad.Items(0).Text)
+    End Sub
+
 End Class
