@@ -602,4 +602,33 @@ Public Class ResourceTabTests
         Assert.Equal(name, fo.liResDateiPfad.Items(0).Text)
     End Sub
 
+    <Fact>
+    Public Sub FilesArePreviewed()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Vorschau")
+        NewResource("Brief", "Vorschau")
+        Dim folder As String = NewFolder() & "/"
+        Using b As New System.Drawing.Bitmap(4, 4)
+            b.Save(folder & "b.png", System.Drawing.Imaging.ImageFormat.Png)
+        End Using
+        File.WriteAllText(folder & "Brief.docx", "Brief")
+        Sql(db, "INSERT INTO File (Datei, Pfad, ResId) VALUES ('b.png', ?, 1), ('Brief.docx', ?, 1)", folder, folder)
+        Run(fo, "grRes_ClickAction")
+        Dim item As Func(Of String, ListViewItem) = Function(n) fo.liResDateiPfad.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = n)
+        item("b.png").Selected = True
+        Answering(Sub() Run(fo, "liResDateiPfad_MouseClick", fo.liResDateiPfad, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+        Assert.Equal(folder & "b.png", fo.picResBox.ImageLocation)
+        Assert.Equal(folder & "b.png", ModuleAllg.vResImage)
+
+        fo.liResDateiPfad.SelectedItems.Clear()
+        item("Brief.docx").Selected = True
+        Dim pdfs As String() = {Path.Combine(Path.GetTempPath(), "impress1.pdf"), Path.Combine(Path.GetTempPath(), "impress2.pdf")}
+        Dim before As Date = Now.AddSeconds(-1)
+        Holding("Control_L", Sub() Answering(Sub() Run(fo, "liResDateiPfad_MouseUp", fo.liResDateiPfad, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))))
+        Assert.Empty(Shown)
+        Assert.Contains(pdfs, Function(p) File.Exists(p) AndAlso File.GetLastWriteTime(p) >= before)
+        Assert.True(fo.ResWebBrowser.Visible)
+        Assert.False(fo.picResBox.Visible)
+    End Sub
+
 End Class

@@ -1156,7 +1156,7 @@ ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer)
                     If File.Exists(vResImage) Then
                         Dim fs As New FileStream(vResImage, FileMode.Open, FileAccess.Read)
                         foStart.picResBox.Image = New Bitmap(fs)
-                        foStart.picResBox.ImageLocation = vResImage
+                        foStart.picPersBox.ImageLocation = vResImage
                         fs.Close()
                     Else
                         ' When the image file is missing, the first list row is selected. If that
@@ -1176,8 +1176,8 @@ ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer)
                     End If
                 Else
                     'Def von Reload neu setzen
-                    If foStart.picResBox.ImageLocation = "" Then
-                        ' vResImage is cleared only while picResBox shows no file location.
+                    If foStart.picPersBox.ImageLocation = "" Then
+                        ' vResImage is cleared only while picPersBox shows no file location.
                         vResImage = ""
                     End If
                 End If

@@ -401,10 +401,9 @@ Partial Public Class foStart
             Select Case tabMain.SelectedTab.TabIndex
                 Case 0
                     If Not IsNothing(picResBox.Image) Then
-                        If MessageBox.Show("Wollen Sie die Datei <" & picResBox.ImageLocation & "> aus der Datenbank und der Festplatte löschen?", "Löschen der Bild-Datei", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
-                        ' The path must be saved before the next call, which sets ImageLocation to
-                        ' Nothing.
-                        vBild = picResBox.ImageLocation
+                        If MessageBox.Show("Wollen Sie die Datei <" & vResImage & "> aus der Datenbank und der Festplatte löschen?", "Löschen der Bild-Datei", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
+                        ' vResImage is the picture shown (LiResDateiPfad_fill sets it, not ImageLocation).
+                        vBild = vResImage
                         conResPicDelDb_Click(Nothing, Nothing)
                     End If
                 Case 2
