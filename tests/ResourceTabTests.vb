@@ -631,4 +631,24 @@ Public Class ResourceTabTests
         Assert.False(fo.picResBox.Visible)
     End Sub
 
+    <Fact>
+    Public Sub SelectedResourcesBecomeEbooksWithTheirFilesAndKeywords()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("eBooks")
+        NewResource("Buch", "Erstes")
+        NewResource("Buch", "Zweites")
+        AddKeyword(fo, "Gnade")
+        Sql(db, "INSERT INTO File (Datei, Pfad, ResId) VALUES ('zwei.epub', '/b/', 2)")
+        Sql(db, "INSERT INTO Internet (Internet, ResId) VALUES ('https://example.org/2', 2)")
+        ShowAll(fo)
+        fo.grRes.SelectAll()
+        Answering(Sub() fo.conResCol_eBook_Bibliothek.PerformClick())
+        Pump()
+        Assert.Contains("2 eBooks", Shown.Last())
+        Assert.Equal("Erstes,Zweites", Sql(db, "SELECT group_concat(Titel) FROM (SELECT Titel FROM Bücher ORDER BY Titel)"))
+        Assert.Equal("zwei.epub|Zweites", Sql(db, "SELECT Datei || '|' || Titel FROM FileBuch JOIN Bücher USING (BuchId)"))
+        Assert.Equal("https://example.org/2", Sql(db, "SELECT Weblink FROM Bücher WHERE Titel = 'Zweites'"))
+        Assert.Equal("Gnade|Zweites", Sql(db, "SELECT Stichwort || '|' || Titel FROM StwBuchVerw JOIN Stichworte USING (StwId) JOIN Bücher USING (BuchId)"))
+    End Sub
+
 End Class
