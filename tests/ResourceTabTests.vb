@@ -651,4 +651,25 @@ Public Class ResourceTabTests
         Assert.Equal("Gnade|Zweites", Sql(db, "SELECT Stichwort || '|' || Titel FROM StwBuchVerw JOIN Stichworte USING (StwId) JOIN Bücher USING (BuchId)"))
     End Sub
 
+    <Fact>
+    Public Sub HiddenVersionsAreListedOnlyWhenVersionsAreNotCombined()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("VersionenAnzeigen")
+        NewResource("Predigt", "Römer 8")
+        Assert.True(fo.chResVersionen.Checked)
+        Answering(Sub() fo.btResVersionNeu.PerformClick())
+        Pump()
+        ShowAll(fo)
+        Assert.Equal(2L, Sql(db, "SELECT count(*) FROM Ressourcen"))
+        Assert.Equal(1, fo.grRes.Rows.Count)
+        fo.chResVersionen.Checked = False
+        Answering(Sub() Run(fo, "chResVersionen_Click", fo.chResVersionen, EventArgs.Empty))
+        Assert.Equal(2, fo.grRes.Rows.Count)
+        Assert.False(fo.btResVersionNeu.Enabled)
+        fo.chResVersionen.Checked = True
+        Answering(Sub() Run(fo, "chResVersionen_Click", fo.chResVersionen, EventArgs.Empty))
+        Assert.Equal(1, fo.grRes.Rows.Count)
+        Assert.Empty(Shown)
+    End Sub
+
 End Class
