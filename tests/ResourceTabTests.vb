@@ -672,4 +672,25 @@ Public Class ResourceTabTests
         Assert.Empty(Shown)
     End Sub
 
+    <Fact>
+    Public Sub MailToTheLinkedPersonsGetsAsFarAsTheMailProgram()
+        Dim fo As foStart = Start()
+        Dim db As String = NewDatabase("Mail")
+        Answering(Sub() fo.mnNeuPerson.PerformClick())
+        fo.teName.Text = "Muster"
+        fo.teVorname1.Text = "Anna"
+        fo.teOrt.Text = "Bern"
+        Answering(Sub() fo.btPersNeuPanel.PerformClick())
+        Pump()
+        Sql(db, "UPDATE Personen SET Mail1 = 'anna@example.org'")
+        fo.tabMain.SelectTab(0)
+        NewResource("Sitzung", "Vorstand")
+        Sql(db, "INSERT INTO PersResVerw (PersId, ResId) VALUES (1, 1)")
+        ' Mono can't hand a mailto: to the desktop: Process.Start throws after the addresses were read.
+        Dim ex As Exception = Assert.ThrowsAny(Of Exception)(Sub() Run(fo, "btResMail_MouseClick", fo.btResMail, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+        Assert.IsType(Of ComponentModel.Win32Exception)(ex.InnerException)
+        Assert.Contains("SendMail", ex.InnerException.StackTrace)
+        Assert.Contains("Process.Start", ex.InnerException.StackTrace)
+    End Sub
+
 End Class
