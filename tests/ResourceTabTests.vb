@@ -608,12 +608,15 @@ Public Class ResourceTabTests
         Dim db As String = NewDatabase("Vorschau")
         NewResource("Brief", "Vorschau")
         Dim folder As String = NewFolder() & "/"
-        Using b As New System.Drawing.Bitmap(4, 4)
-            b.Save(folder & "b.png", System.Drawing.Imaging.ImageFormat.Png)
-        End Using
+        For Each n In {"a.png", "b.png"}
+            Using b As New System.Drawing.Bitmap(4, 4)
+                b.Save(folder & n, System.Drawing.Imaging.ImageFormat.Png)
+            End Using
+        Next
         File.WriteAllText(folder & "Brief.docx", "Brief")
-        Sql(db, "INSERT INTO File (Datei, Pfad, ResId) VALUES ('b.png', ?, 1), ('Brief.docx', ?, 1)", folder, folder)
-        Run(fo, "grRes_ClickAction")
+        Sql(db, "INSERT INTO File (Datei, Pfad, ResId) VALUES ('a.png', ?, 1), ('b.png', ?, 1), ('Brief.docx', ?, 1)", folder, folder, folder)
+        Answering(Sub() Run(fo, "grRes_ClickAction"))
+        Assert.Empty(Shown)
         Dim item As Func(Of String, ListViewItem) = Function(n) fo.liResDateiPfad.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = n)
         item("b.png").Selected = True
         Answering(Sub() Run(fo, "liResDateiPfad_MouseClick", fo.liResDateiPfad, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))

@@ -1097,6 +1097,7 @@ Partial Class foStart
         Me.picPersBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.picPersBox.TabIndex = 70
         Me.picPersBox.TabStop = False
+        Me.picPersBox.WaitOnLoad = True
         Me.ToolTip.SetToolTip(Me.picPersBox, "Rechtsklick für verschiedene Funktionen")
         '
         'PanelPers
