@@ -133,8 +133,6 @@ Public Class ImportExportTests
         Assert.EndsWith("Anrede1" & vbTab & "AnzeigeName", all(0))
         Assert.Equal(2, all.Length)
         Assert.EndsWith("Frau" & vbTab & "Anna Muster, Bern", all(1))
-        ' Back to the recently edited records: the filter ends.
-        Show(fo, "Zuletzt bearbeitet")
         fo.mnExExcelAnrede1.Checked = False
         Assert.Empty(Shown)
     End Sub

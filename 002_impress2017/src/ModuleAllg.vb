@@ -160,6 +160,8 @@ Module ModuleAllg
 
         OptVarSave()
 
+        ' A filter applied in this database is not carried into the next one opened.
+        sqlFilter = ""
         vPersSetCombo = False
         vResSetCombo = False
         vBuchSetCombo = False
