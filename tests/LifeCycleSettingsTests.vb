@@ -239,8 +239,13 @@ Public Class LifeCycleSettingsTests
         Using proc As Process = Process.Start(p)
             Dim id As String = WaitForWindow("^impress 2022$")
             Assert.NotEqual("", id)
-            XDo("windowsize --sync " & id & " 1400 900")
-            Threading.Thread.Sleep(1500)
+            ' The window shows before the program's start is over, which sets its size once more: resized until the size holds.
+            For i As Integer = 1 To 20
+                XDo("windowsize --sync " & id & " 1400 900")
+                Threading.Thread.Sleep(500)
+                If XDo("getwindowgeometry " & id).Contains("1400x900") Then Exit For
+            Next
+            Threading.Thread.Sleep(1000)
             XDo("key --window " & id & " alt+F4")
             Assert.True(proc.WaitForExit(20000))
         End Using
