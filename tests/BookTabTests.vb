@@ -230,7 +230,7 @@ Public Class BookTabTests
         Clipboard.SetFileDropList(list)
         fo.ConBuchFileLoadClipboard.PerformClick()
         Dim store As String = NewFolder()
-        Sql(SysDb, "UPDATE Optionen SET optOrdnerWord = ? WHERE rDbName LIKE '%EBooks'", store)
+        Sql(SysDb, "UPDATE Optionen SET optOrdnerWord = ? WHERE rDbName = ?", store, DbKey(db))
         list(0) = books(3)
         Clipboard.SetFileDropList(list)
         Answering(Sub() fo.ConBuchFileFromClipboard.PerformClick())
@@ -349,7 +349,7 @@ Public Class BookTabTests
         Sql(db, "UPDATE Bücher SET Hauptgebiet = 'Geschichte', Fachgebiet = 'Kirche', BuchNr = 'GES.1.' || (4 - BuchId)")
         Sql(db, "UPDATE Bücher SET NewDate = datetime('now', 'localtime', '-30 days') WHERE BuchId <> 2")
         Sql(db, "UPDATE Bücher SET WriteDate = datetime('now', 'localtime', '-30 days') WHERE BuchId = 3")
-        Sql(SysDb, "UPDATE Optionen SET TageNeueEinträge = 7, TageLetzteEinträge = 7 WHERE rDbName LIKE '%Excelliste'")
+        Sql(SysDb, "UPDATE Optionen SET TageNeueEinträge = 7, TageLetzteEinträge = 7 WHERE rDbName = ?", DbKey(db))
         Assert.Equal({"Kirchengeschichte neu" & vbTab & "Geschichte" & vbTab & "Kirche" & vbTab & "GES.1.2"},
                      Workbook(Sub() fo.mnExExcelBuchNeu.PerformClick(), "Kirchengeschichte"))
         Assert.Equal({"Kirchengeschichte neu" & vbTab & "Geschichte" & vbTab & "Kirche" & vbTab & "GES.1.2", "Kirchengeschichte alt" & vbTab & "Geschichte" & vbTab & "Kirche" & vbTab & "GES.1.3"},

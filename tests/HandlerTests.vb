@@ -40,7 +40,7 @@ Public Class HandlerTests
         File.WriteAllText(Path.Combine(folder, "Rundbrief.pdf"), "PDF")
         Sql(db, "INSERT INTO File (Datei, Pfad, ResId) VALUES ('Rundbrief.pdf', '/weg/', 1)")
         Sql(db, "INSERT INTO FileBuch (Datei, Pfad, BuchId) VALUES ('Nirgends.pdf', '/weg/', 1)")
-        Sql(SysDb, "UPDATE Optionen SET optOrdnerSuche = ? WHERE rDbName LIKE '%Suche'", folder)
+        Sql(SysDb, "UPDATE Optionen SET optOrdnerSuche = ? WHERE rDbName = ?", folder, DbKey(db))
 
         Dim op As foOption = Options()
         op.tabOption.SelectedTab = op.tabDatei

@@ -239,7 +239,7 @@ Public Class ImportExportTests
         Show(fo, "Alle anzeigen")
         Pump()
 
-        Sql(SysDb, "UPDATE Optionen SET OutlKat1 = 'Familie', optErinnernOutlookJaNein = 1 WHERE rDbName LIKE '%Outlook%'")
+        Sql(SysDb, "UPDATE Optionen SET OutlKat1 = 'Familie', optErinnernOutlookJaNein = 1 WHERE rDbName = ?", DbKey(db))
         Dialog(fo.mnExImExcel, Sub(d) Assert.Equal(0, d.tabImportExport.SelectedIndex))
         Dialog(fo.mnExExOutlook, Sub(d)
             ' Opened on its tab, the dialog lists the saved categories.
@@ -250,7 +250,7 @@ Public Class ImportExportTests
             Assert.Equal({"impress", "Familie"}, d.liCheckBoxKategorien.Items.Cast(Of Object).Select(Function(x) CStr(x)))
             Run(d, "tabImportExport_Click", d.tabImportExport, EventArgs.Empty)
             Assert.Equal({"impress", "Familie"}, d.liCheckBoxKategorien.Items.Cast(Of Object).Select(Function(x) CStr(x)))
-            Assert.Equal("impress|Familie", Sql(SysDb, "SELECT OutlKat1 || '|' || OutlKat2 FROM Optionen WHERE rDbName LIKE '%Outlook%'"))
+            Assert.Equal("impress|Familie", Sql(SysDb, "SELECT OutlKat1 || '|' || OutlKat2 FROM Optionen WHERE rDbName = ?", DbKey(db)))
 
             Assert.Empty(Items("contact", Sub() d.btExOutlKontakte.PerformClick()))
             Assert.Contains("mindestens eine Kategorie", Shown.Single())

@@ -91,14 +91,9 @@ Public Class LifeCycleSettingsTests
         Run(op, box.Name & "_LostFocus", box, EventArgs.Empty)
     End Sub
 
-    ''' <summary>The key of a database's options row: "Im_" and its path without ".accdb".</summary>
-    Private Function Key(db As String) As String
-        Return "Im_" & db.Substring(0, db.Length - 6)
-    End Function
-
     ''' <summary>A column of the options row of the given database.</summary>
     Private Function Opt(db As String, column As String) As Object
-        Return Sql(SysDb, "SELECT " & column & " FROM Optionen WHERE rDbName = ?", Key(db))
+        Return Sql(SysDb, "SELECT " & column & " FROM Optionen WHERE rDbName = ?", DbKey(db))
     End Function
 
     <Fact>
@@ -270,7 +265,7 @@ Public Class LifeCycleSettingsTests
     Public Sub SettingsShowTheStoredValuesAndKeepTheChanges()
         Dim fo As foStart = Start()
         Dim db As String = NewDatabase("Einstellungen")
-        Sql(SysDb, "UPDATE Optionen SET TageNeueEinträge = 21, optAufgabenOutlookMail = 'ich@example.org', optAufgabenOutlookJaNein = 1 WHERE rDbName = ?", Key(db))
+        Sql(SysDb, "UPDATE Optionen SET TageNeueEinträge = 21, optAufgabenOutlookMail = 'ich@example.org', optAufgabenOutlookJaNein = 1 WHERE rDbName = ?", DbKey(db))
         Sql(SysDb, "UPDATE FileOpen SET LöschWarnung = 1")
         Dim folder As String = NewFolder()
 
@@ -347,7 +342,7 @@ Public Class LifeCycleSettingsTests
 
         ' J08: a database without a country opens the settings by itself, after a message.
         NewDatabase("Land")
-        Sql(SysDb, "UPDATE Optionen SET optLand = NULL WHERE rDbName = ?", Key(db))
+        Sql(SysDb, "UPDATE Optionen SET optLand = NULL WHERE rDbName = ?", DbKey(db))
         InDialog(Of foOption)(Sub() Answering(Sub() fo.mnDaOpenFile2.PerformClick()),
                               Sub(op)
                                   op.tabOption.SelectedTab = op.tabPersonen

@@ -56,6 +56,11 @@ Public Module MainProgram
         Next
     End Sub
 
+    ''' <summary>The key of a database's options row, as the program makes it: "Im_" and its path without ".accdb".</summary>
+    Public Function DbKey(db As String) As String
+        Return "Im_" & db.Substring(0, db.Length - 6)
+    End Function
+
     Public ReadOnly Property SysDb As String
         Get
             Return Path.Combine(UserFolder, "impress2017Sys.accdb")

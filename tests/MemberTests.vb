@@ -90,7 +90,7 @@ Public Class MemberTests
         Directory.CreateDirectory(Path.Combine(folder, "Archiv"))
         File.WriteAllText(Path.Combine(folder, "Archiv", "Brief.txt"), "Text")
         Sql(db, "INSERT INTO File (Datei, Pfad, ResId) SELECT 'Brief.txt', '/nicht/mehr/da/', ResId FROM Ressourcen")
-        Sql(SysDb, "UPDATE Optionen SET optOrdnerSuche = ? WHERE rDbName LIKE '%Dateien'", folder)
+        Sql(SysDb, "UPDATE Optionen SET optOrdnerSuche = ? WHERE rDbName = ?", folder, DbKey(db))
         Run(fo, "grRes_ClickAction")
         fo.liResDateiPfad.Items(0).Selected = True
         Answering(Sub() Run(fo, "liResDateiPfad_MouseDoubleClick", fo.liResDateiPfad, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))

@@ -228,7 +228,7 @@ Public Class PersonTabTests
     <Fact>
     Public Sub EnvelopeAndLabelGetSenderAndAddressInWord()
         Dim fo As foStart = Start()
-        NewDatabase("Brief")
+        Dim db As String = NewDatabase("Brief")
         NewPerson("Muster", "Anna", "")
         Edit(fo.teAnrede1, "Frau")
         Edit(fo.teStrasse, "Hauptstr. 1")
@@ -236,7 +236,7 @@ Public Class PersonTabTests
         Answering(Sub() fo.mnExWordBriefC5.PerformClick())
         Assert.StartsWith("Fehlender Absender", Shown(0))
 
-        Sql(SysDb, "UPDATE Optionen SET optResText2 = ? WHERE rDbName LIKE '%/Brief'", "Muster & Co, Bern")
+        Sql(SysDb, "UPDATE Optionen SET optResText2 = ? WHERE rDbName = ?", "Muster & Co, Bern", DbKey(db))
         Dim adresse As String = "Frau|Anna Muster|Hauptstr. 1|3000 Bern|Schweiz".Replace("|", Environment.NewLine)
         Dim doc As String = Written(Sub() Answering(Sub() fo.mnExWordBriefC5.PerformClick()), "document")
         Assert.Empty(Shown)
@@ -253,7 +253,7 @@ Public Class PersonTabTests
     <Fact>
     Public Sub SerialMailIsSentThroughOutlookWithAccountAndAttachments()
         Dim fo As foStart = Start()
-        NewDatabase("Serie")
+        Dim db As String = NewDatabase("Serie")
         NewPerson("Muster", "Hans", "Bern")
         Edit(fo.teAnrede1, "Herr")
         Edit(fo.teMail1, "hans@example.org")
@@ -273,7 +273,7 @@ Public Class PersonTabTests
             sm.teNachricht.Text = "Hallo" & vbCrLf & "Welt"
             Assert.Empty(WrittenAll(Sub() Answering(Sub() sm.btSend.PerformClick(), DialogResult.OK, DialogResult.OK), "mail"))
             Assert.StartsWith("Fehlende Standard-Mailadresse", Shown(1))
-            Sql(SysDb, "UPDATE Optionen SET optAufgabenOutlookMail = ? WHERE rDbName LIKE '%/Serie'", "ich@example.org")
+            Sql(SysDb, "UPDATE Optionen SET optAufgabenOutlookMail = ? WHERE rDbName = ?", "ich@example.org", DbKey(db))
             Dim mails = WrittenAll(Sub() Answering(Sub() sm.btSend.PerformClick(), DialogResult.OK, DialogResult.OK), "mail")
             Assert.StartsWith("Serienmail-Versand erfolgreich", Shown(1))
             Dim alle As String = String.Join("", mails)

@@ -138,7 +138,7 @@ Public Class ResourceTabTests
         Edit(fo, fo.coResAutor, New String("x"c, 51), DialogResult.OK)
         Assert.Equal("Muster", Sql(db, "SELECT Autor FROM Ressourcen"))
 
-        Sql(SysDb, "UPDATE Optionen SET teAblageNrAuto = 1 WHERE rDbName LIKE '%Felder'")
+        Sql(SysDb, "UPDATE Optionen SET teAblageNrAuto = 1 WHERE rDbName = ?", DbKey(db))
         Sql(db, "INSERT INTO Ressourcen (Art, Titel, Kategorie, Wert) VALUES ('Predigt', 'Alt', 'Ordner', 7)")
         Edit(fo, fo.teResAblage, "Ordner")
         Assert.Equal("Ordner|8", Sql(db, "SELECT Kategorie || '|' || CAST(Wert AS INTEGER) FROM Ressourcen WHERE Titel = 'Römer 12'"))
@@ -364,12 +364,12 @@ Public Class ResourceTabTests
 
         Dim folder As String = NewFolder()
         File.WriteAllText(Path.Combine(folder, "w00012.docx"), "belegt")
-        Sql(SysDb, "UPDATE Optionen SET optDateiWordVorlageCheck = 1, optDateiWordVorlage = 'Vorlage.dotx', optOrdnerWord = ?, optWordFileNr = 12, optAutoDaten = 1 WHERE rDbName LIKE '%Word54'", folder)
+        Sql(SysDb, "UPDATE Optionen SET optDateiWordVorlageCheck = 1, optDateiWordVorlage = 'Vorlage.dotx', optOrdnerWord = ?, optWordFileNr = 12, optAutoDaten = 1 WHERE rDbName = ?", folder, DbKey(db))
         Answering(Sub() fo.mnNeuWordDokument.PerformClick())
         Assert.Empty(Shown)
         Assert.Equal("w00013.docx", Sql(db, "SELECT Datei FROM File WHERE ResId = 1"))
         Assert.StartsWith("Römer 8" & Environment.NewLine & "Predigt, ", File.ReadAllText(Path.Combine(folder, "w00013.docx")))
-        Assert.Equal(13L, Sql(SysDb, "SELECT optWordFileNr FROM Optionen WHERE rDbName LIKE '%Word54'"))
+        Assert.Equal(13L, Sql(SysDb, "SELECT optWordFileNr FROM Optionen WHERE rDbName = ?", DbKey(db)))
         Assert.Equal("w00013.docx", fo.liResDateiPfad.Items(0).Text)
     End Sub
 
@@ -383,7 +383,7 @@ Public Class ResourceTabTests
         Answering(Sub() fo.btErinnernOutlook.PerformClick())
         Assert.StartsWith("Exportfehler der Ressource nach Outlook-Aufgaben", Shown(0))
 
-        Sql(SysDb, "UPDATE Optionen SET optAufgabenOutlookJaNein = 1, optAufgabenOutlookText = 'impress', optAufgabenOutlookMail = 'ich@example.org', optErinnernOutlookJaNein = 1 WHERE rDbName LIKE '%Aufgabe'")
+        Sql(SysDb, "UPDATE Optionen SET optAufgabenOutlookJaNein = 1, optAufgabenOutlookText = 'impress', optAufgabenOutlookMail = 'ich@example.org', optErinnernOutlookJaNein = 1 WHERE rDbName = ?", DbKey(db))
         Answering(Sub() fo.btErinnernOutlook.PerformClick())
         Assert.Contains("ich@example.org> gesendet!", Shown(0))
         Dim task As String = Office("task-")
@@ -515,7 +515,7 @@ Public Class ResourceTabTests
         Assert.StartsWith("Fehler beim Speichern der Bild-Datei", Shown(0))
 
         Dim folder As String = NewFolder()
-        Sql(SysDb, "UPDATE Optionen SET optOrdnerBilder = ? WHERE rDbName LIKE '%Bilder'", folder)
+        Sql(SysDb, "UPDATE Optionen SET optOrdnerBilder = ? WHERE rDbName = ?", folder, DbKey(db))
         Answering(Sub() fo.mnNeuBild.PerformClick(), bild)
         Dim saved As String = Directory.GetFiles(folder).Single()
         Assert.Matches("Gemeindebr_\d+\.jpeg$", saved)
@@ -556,7 +556,7 @@ Public Class ResourceTabTests
         Answering(Sub() fo.conResFileLoadClipboard.PerformClick())
         Assert.Equal(brief, Sql(db, "SELECT Pfad || Datei FROM File"))
 
-        Sql(SysDb, "UPDATE Optionen SET optOrdnerWord = ? WHERE rDbName LIKE '%Ablage'", ablage)
+        Sql(SysDb, "UPDATE Optionen SET optOrdnerWord = ? WHERE rDbName = ?", ablage, DbKey(db))
         Clipboard.SetFileDropList(liste)
         Answering(Sub() fo.conResFileFromClipboard.PerformClick())
         Dim kopie As String = Path.Combine(ablage, Format(Today, "yyyy-MM-dd") & "_Brief.txt")
@@ -584,7 +584,7 @@ Public Class ResourceTabTests
         Assert.StartsWith("Fehlender Ordner für Datenspeicherung", Shown(0))
 
         Dim ablage As String = NewFolder()
-        Sql(SysDb, "UPDATE Optionen SET optOrdnerWord = ? WHERE rDbName LIKE '%Outlook'", ablage)
+        Sql(SysDb, "UPDATE Optionen SET optOrdnerWord = ? WHERE rDbName = ?", ablage, DbKey(db))
         Dim selection As String = Path.Combine(Path.GetTempPath(), "impress2017-office", "selection")
         Dim mail As String = Path.Combine(selection, "mail-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(mail)

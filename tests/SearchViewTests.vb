@@ -147,22 +147,22 @@ Public Class SearchViewTests
         Dim db As String = NewDatabase("Spalten")
         NewResource("Predigt", "Alpha")
         NewResource("Predigt", "Beta")
-        Dim optionen As String = "FROM Optionen WHERE rDbName LIKE '%Spalten%'"
+        Dim optionen As String = "FROM Optionen WHERE rDbName = ?"
         Run(fo, "grRes_CellMouseEnter", fo.grRes, New DataGridViewCellEventArgs(fo.grRes.Columns("Ort").Index, 0))
         Answering(Sub() fo.conResColKill.PerformClick())
         Assert.False(fo.grRes.Columns("Ort").Visible)
-        Assert.Equal(False, Sql(SysDb, "SELECT grResOrtJaNein " & optionen))
+        Assert.Equal(False, Sql(SysDb, "SELECT grResOrtJaNein " & optionen, DbKey(db)))
         Run(fo, "grRes_CellMouseEnter", fo.grRes, New DataGridViewCellEventArgs(fo.grRes.Columns("Titel").Index, 0))
         Answering(Sub() fo.conResColKill.PerformClick())
         Assert.Contains("Die Spalten >Art< und >Titel< können nicht ausgeblendet werden", Assert.Single(Shown))
 
         Run(fo, "grRes_MouseDown", fo.grRes, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
         fo.grRes.Columns("Titel").Width = 300
-        Assert.Equal(300L, Sql(SysDb, "SELECT grResTitelSpalte " & optionen))
+        Assert.Equal(300L, Sql(SysDb, "SELECT grResTitelSpalte " & optionen, DbKey(db)))
         Dim titel As Integer = fo.grRes.Columns("Titel").Index
         fo.grRes.Sort(fo.grRes.Columns(titel), System.ComponentModel.ListSortDirection.Descending)
         Run(fo, "grRes_ColumnHeaderMouseClick", fo.grRes, New DataGridViewCellMouseEventArgs(titel, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
-        Assert.Equal("Titel DESC", Sql(SysDb, "SELECT sqlgrResOrder " & optionen))
+        Assert.Equal("Titel DESC", Sql(SysDb, "SELECT sqlgrResOrder " & optionen, DbKey(db)))
         Answering(Sub() fo.coRes.SelectedItem = "Alle anzeigen")
         Pump()
         Assert.Equal({"Beta", "Alpha"}, fo.grRes.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("Titel").Value)).ToArray())
@@ -192,9 +192,9 @@ Public Class SearchViewTests
         Answering(Sub() sk.BtSpeichern.PerformClick())
         Answering(Sub() sk.BtAbbrechen.PerformClick())
         Assert.Empty(Shown)
-        Assert.StartsWith("Ressourcen.ResId, " & String.Join(", ", sichtbar) & ", ", CStr(Sql(SysDb, "SELECT sqlgrResSelect " & optionen)))
-        Assert.Equal(False, Sql(SysDb, "SELECT grResNotizenJaNein " & optionen))
-        Assert.Equal(True, Sql(SysDb, "SELECT grResOrtJaNein " & optionen))
+        Assert.StartsWith("Ressourcen.ResId, " & String.Join(", ", sichtbar) & ", ", CStr(Sql(SysDb, "SELECT sqlgrResSelect " & optionen, DbKey(db))))
+        Assert.Equal(False, Sql(SysDb, "SELECT grResNotizenJaNein " & optionen, DbKey(db)))
+        Assert.Equal(True, Sql(SysDb, "SELECT grResOrtJaNein " & optionen, DbKey(db)))
         Assert.Equal(sichtbar, fo.grRes.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.HeaderText).ToArray())
 
         sk = Global.impress_2017.My.MyProject.Forms.FoSpalteKonf
@@ -202,7 +202,7 @@ Public Class SearchViewTests
         Answering(Sub() sk.BtStandard.PerformClick())
         Assert.Equal({"Art", "Titel", "Ort", "Notizen", "Datum", "Autor", "DateiLinks"}, sk.LiColVisible.Items.Cast(Of String)().ToArray())
         Answering(Sub() sk.BtAbbrechen.PerformClick())
-        Assert.Equal(False, Sql(SysDb, "SELECT grResNotizenJaNein " & optionen))
+        Assert.Equal(False, Sql(SysDb, "SELECT grResNotizenJaNein " & optionen, DbKey(db)))
 
         NewBook(fo, "Buch")
         ClickTab(fo, 1)
@@ -212,12 +212,12 @@ Public Class SearchViewTests
         Answering(Sub() sk.BtSpeichern.PerformClick())
         Answering(Sub() sk.BtAbbrechen.PerformClick())
         Assert.True(fo.grBuch.Columns("Autor").Visible)
-        Assert.Equal(False, Sql(SysDb, "SELECT grBuchUntertitelJaNein " & optionen))
+        Assert.Equal(False, Sql(SysDb, "SELECT grBuchUntertitelJaNein " & optionen, DbKey(db)))
         Run(fo.grRes, "OnCellMouseEnter", New DataGridViewCellEventArgs(fo.grRes.Columns("Art").Index, 0))
         Run(fo.grBuch, "OnCellMouseEnter", New DataGridViewCellEventArgs(fo.grBuch.Columns("Autor").Index, 0))
         Answering(Sub() fo.conBuchColKill.PerformClick())
         Assert.False(fo.grBuch.Columns("Autor").Visible)
-        Assert.Equal(False, Sql(SysDb, "SELECT grBuchAutorJaNein " & optionen))
+        Assert.Equal(False, Sql(SysDb, "SELECT grBuchAutorJaNein " & optionen, DbKey(db)))
         Assert.Empty(Shown)
 
     End Sub
@@ -316,7 +316,7 @@ Public Class SearchViewTests
 
         fo.SplitRes.SplitterDistance = 250
         Answering(Sub() fo.mnDaSchliessen.PerformClick())
-        Assert.Equal(250L, Sql(SysDb, "SELECT optResSplitterDistance FROM Optionen WHERE rDbName LIKE '%Ansicht%'"))
+        Assert.Equal(250L, Sql(SysDb, "SELECT optResSplitterDistance FROM Optionen WHERE rDbName = ?", DbKey(db)))
         Assert.Equal("P", Sql(db, "SELECT Status FROM Personen WHERE Name = 'Meier'"))
         Assert.Empty(Shown)
     End Sub
@@ -413,7 +413,7 @@ Public Class SearchViewTests
             File.WriteAllText(Path.Combine(folder, f, "Brief.txt"), f)
         Next
         Sql(db, "INSERT INTO File (Datei, Pfad, ResId) SELECT 'Brief.txt', '/weg/', ResId FROM Ressourcen")
-        Sql(SysDb, "UPDATE Optionen SET optOrdnerSuche = ? WHERE rDbName LIKE '%Mehrfach%'", folder)
+        Sql(SysDb, "UPDATE Optionen SET optOrdnerSuche = ? WHERE rDbName = ?", folder, DbKey(db))
         Run(fo, "grRes_ClickAction")
         Dim such As foSearch = Global.impress_2017.My.MyProject.Forms.foSearch
         Dim schritt As Integer = 0, liste As String() = Nothing, mitte As Boolean
@@ -577,7 +577,7 @@ Public Class SearchViewTests
         NewResource("Predigt", "Alt")
         Sql(db, "UPDATE Ressourcen SET NewDate = '2001-01-01 00:00:00', WriteDate = '2001-01-01 00:00:00' WHERE Titel = 'Alt'")
         Answering(Sub() fo.conResBtSkNewDate.PerformClick())
-        Assert.Equal("conResBtSkNewDate", Sql(SysDb, "SELECT conResBtSk FROM Optionen WHERE rDbName LIKE '%Kurzwahl%'"))
+        Assert.Equal("conResBtSkNewDate", Sql(SysDb, "SELECT conResBtSk FROM Optionen WHERE rDbName = ?", DbKey(db)))
         Answering(Sub() fo.btResShortKey.PerformClick())
         Pump()
         Assert.Equal("Neuste Einträge", fo.coRes.Text)

@@ -35,7 +35,7 @@ Public Class StartTests
         Assert.Equal("Ressourcen (0)", fo.tabRes.Text)
         Assert.Equal("Bücher (0)", fo.tabBuch.Text)
         Assert.Equal("Personen (0)", fo.tabPerson.Text)
-        Assert.Equal(1L, Sql(SysDb, "SELECT count(*) FROM Optionen WHERE rDbName LIKE '%Neu1'"))
+        Assert.Equal(1L, Sql(SysDb, "SELECT count(*) FROM Optionen WHERE rDbName = ?", DbKey(file)))
         Assert.Empty(Shown)
     End Sub
 

@@ -25,7 +25,7 @@ Public Class UpgradeTests
         Pump()
 
         Assert.EndsWith("Alt2008.accdb", fo.Text)
-        Assert.Equal("update0008", Sql(SysDb, "SELECT dbVersion FROM Optionen WHERE rDbName LIKE '%Alt2008'"))
+        Assert.Equal("update0008", Sql(SysDb, "SELECT dbVersion FROM Optionen WHERE rDbName = ?", DbKey(old)))
         Assert.Equal(0L, Sql(old, "SELECT count(*) FROM Personen"))
         Assert.Equal(1L, Sql(old, "SELECT count(*) FROM sqlite_master WHERE name = 'FileBuch'"))
         Assert.Equal(0L, Sql(old, "SELECT count(*) FROM sqlite_master WHERE name = 'ResVersionen'"))
