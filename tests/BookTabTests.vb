@@ -21,19 +21,7 @@ Public Class BookTabTests
 
     ''' <summary>Runs an action and hands each other window it shows (InputBox, calendar, message box) to answer.</summary>
     Private Sub Dialog(action As Action, answer As Action(Of Form))
-        Dim t As New Timer() With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Visible AndAlso Not TypeOf f Is foStart Then answer(f)
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
+        WhileRunning(action, Function(f) Not TypeOf f Is foStart, answer)
     End Sub
 
     ''' <summary>Types the text into an InputBox (a plain form with a TextBox and OK).</summary>

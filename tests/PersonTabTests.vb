@@ -417,22 +417,11 @@ Public Class PersonTabTests
 
     ''' <summary>Runs an action and types the text into the input box it opens.</summary>
     Private Sub Typing(action As Action, text As String)
-        Dim t As New Timer() With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Visible AndAlso f.GetType().Assembly IsNot GetType(foStart).Assembly AndAlso f.GetType().Name <> "MessageBoxForm" AndAlso f.Controls.OfType(Of TextBox)().Any() Then
-                                       f.Controls.OfType(Of TextBox)().First().Text = text
-                                       f.AcceptButton.PerformClick()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
+        WhileRunning(action, Function(f) f.GetType().Assembly IsNot GetType(foStart).Assembly AndAlso f.GetType().Name <> "MessageBoxForm" AndAlso f.Controls.OfType(Of TextBox)().Any(),
+                     Sub(f)
+                         f.Controls.OfType(Of TextBox)().First().Text = text
+                         f.AcceptButton.PerformClick()
+                     End Sub)
     End Sub
 
     ''' <summary>Runs an action and returns the text of the one Office item of that kind it wrote.</summary>

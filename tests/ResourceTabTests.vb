@@ -152,22 +152,11 @@ Public Class ResourceTabTests
 
     ''' <summary>Runs the action and types the text into the input box with this title, then OK.</summary>
     Private Sub Typing(title As String, text As String, action As Action)
-        Dim t As New Timer() With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Visible AndAlso f.Text = title Then
-                                       f.Controls.OfType(Of TextBox)().First().Text = text
-                                       f.AcceptButton.PerformClick()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
+        WhileRunning(action, Function(f) f.Text = title,
+                     Sub(f)
+                         f.Controls.OfType(Of TextBox)().First().Text = text
+                         f.AcceptButton.PerformClick()
+                     End Sub)
     End Sub
 
     Private Sub AddKeyword(fo As foStart, stw As String)
@@ -471,22 +460,11 @@ Public Class ResourceTabTests
 
     ''' <summary>Runs the action and picks this day in the calendar (foDatum), then OK.</summary>
     Private Sub Picking(day As Date, action As Action)
-        Dim t As New Timer() With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Visible AndAlso TypeOf f Is foDatum Then
-                                       f.Controls.OfType(Of MonthCalendar)().First().SetDate(day)
-                                       CType(f.AcceptButton, Button).PerformClick()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
+        WhileRunning(action, Function(f) TypeOf f Is foDatum,
+                     Sub(f)
+                         f.Controls.OfType(Of MonthCalendar)().First().SetDate(day)
+                         CType(f.AcceptButton, Button).PerformClick()
+                     End Sub)
     End Sub
 
     <Fact>

@@ -15,21 +15,28 @@ Public Module TestHelpers
     Public Sub Answering(action As Action, ParamArray answers() As Object)
         Shown.Clear()
         Dim queue As New Queue(Of Object)(answers)
+        WhileRunning(action, Function(f) True,
+                     Sub(f)
+                         If f.GetType().Name = "MessageBoxForm" Then
+                             Shown.Add(f.Text & ": " & MessageText(f))
+                             f.DialogResult = If(queue.Count > 0, CType(queue.Dequeue(), DialogResult), DialogResult.OK)
+                         ElseIf f.GetType().Name = "DialogForm" AndAlso queue.Count > 0 AndAlso TypeOf queue.Peek() Is String Then
+                             Dim file As String = CStr(queue.Dequeue())
+                             Dim all = Descendants(f)
+                             For Each c In all.OfType(Of ComboBox)().Where(Function(x) x.DropDownStyle = ComboBoxStyle.DropDown AndAlso x.GetType() Is GetType(ComboBox))
+                                 c.Text = file
+                             Next
+                             all.OfType(Of Button)().First(Function(b) {"Öffnen", "Speichern", "Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+                         End If
+                     End Sub)
+    End Sub
+
+    ''' <summary>Runs an action and, while it runs, hands each visible window that matches to handle (looked for every 50 ms).</summary>
+    Public Sub WhileRunning(action As Action, match As Func(Of Form, Boolean), handle As Action(Of Form))
         Dim t As New Timer() With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not f.Visible Then Continue For
-                                   If f.GetType().Name = "MessageBoxForm" Then
-                                       Shown.Add(f.Text & ": " & MessageText(f))
-                                       f.DialogResult = If(queue.Count > 0, CType(queue.Dequeue(), DialogResult), DialogResult.OK)
-                                   ElseIf f.GetType().Name = "DialogForm" AndAlso queue.Count > 0 AndAlso TypeOf queue.Peek() Is String Then
-                                       Dim file As String = CStr(queue.Dequeue())
-                                       Dim all = Descendants(f)
-                                       For Each c In all.OfType(Of ComboBox)().Where(Function(x) x.DropDownStyle = ComboBoxStyle.DropDown AndAlso x.GetType() Is GetType(ComboBox))
-                                           c.Text = file
-                                       Next
-                                       all.OfType(Of Button)().First(Function(b) {"Öffnen", "Speichern", "Open", "Save"}.Contains(b.Text.Replace("&", ""))).PerformClick()
-                                   End If
+                                   If f.Visible AndAlso match(f) Then handle(f)
                                Next
                            End Sub
         t.Start()
