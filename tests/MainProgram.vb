@@ -48,6 +48,32 @@ Public Module MainProgram
         Run(Start(), handler, target, New KeyEventArgs(key))
     End Sub
 
+    ''' <summary>"Daten suchen" ▸ "Alle anzeigen" and Enter.</summary>
+    Public Sub ShowAll(fo As foStart)
+        fo.coRes.Text = "Alle anzeigen"
+        Answering(Sub() Press(fo.coRes.Control, "coRes_KeyDown", Keys.Enter))
+        Pump()
+    End Sub
+
+    ''' <summary>Gives the window the display's keyboard focus, as the user's click would, so that the keys it sends reach it.</summary>
+    Public Sub Activate(fo As foStart)
+        Process.Start("xdotool", "windowfocus --sync " & fo.Handle.ToInt64()).WaitForExit()
+        Pump()
+    End Sub
+
+    ''' <summary>Holds keys down on the display (xdotool, e.g. "ctrl+shift") while the action runs.</summary>
+    Public Sub Holding(keys As String, action As Action)
+        Activate(Start())
+        Process.Start("xdotool", "keydown " & keys).WaitForExit()
+        Pump()
+        Try
+            action()
+        Finally
+            Process.Start("xdotool", "keyup " & keys).WaitForExit()
+            Pump()
+        End Try
+    End Sub
+
     ''' <summary>Lets the window handle what is queued (keys sent, clicks, timers).</summary>
     Public Sub Pump()
         For i As Integer = 1 To 20

@@ -368,23 +368,8 @@ Public Class PersonTabTests
 
     ''' <summary>Lists all persons, as "Alle anzeigen" does.</summary>
     Private Sub AllPersons()
-        Dim fo As foStart = Start()
-        fo.tabMain.SelectTab(2)
-        fo.coRes.Text = "Alle anzeigen"
-        Answering(Sub() Run(fo, "coRes_KeyDown", fo.coRes, New KeyEventArgs(Keys.Enter)))
-        Pump()
-    End Sub
-
-    ''' <summary>Runs an action while the keys are held down (xdotool, e.g. "ctrl+shift").</summary>
-    Private Sub Holding(keys As String, action As Action)
-        Process.Start(New ProcessStartInfo("xdotool", "keydown " & keys) With {.UseShellExecute = False}).WaitForExit()
-        Pump()
-        Try
-            action()
-        Finally
-            Process.Start(New ProcessStartInfo("xdotool", "keyup " & keys) With {.UseShellExecute = False}).WaitForExit()
-            Pump()
-        End Try
+        Start().tabMain.SelectTab(2)
+        ShowAll(Start())
     End Sub
 
     ''' <summary>Runs an action and handles the window of that name when it shows.</summary>

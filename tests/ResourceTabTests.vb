@@ -19,25 +19,6 @@ Public Class ResourceTabTests
         Pump()
     End Sub
 
-    ''' <summary>Gives the window the input focus of the display, as the user's click would (keys sent go to it).</summary>
-    Private Sub Activate(fo As foStart)
-        Process.Start("xdotool", "windowfocus --sync " & fo.Handle.ToInt64()).WaitForExit()
-        Pump()
-    End Sub
-
-    ''' <summary>Holds a modifier key down on the display while the action runs.</summary>
-    Private Sub Holding(key As String, action As Action)
-        Activate(Start())
-        Process.Start("xdotool", "keydown " & key).WaitForExit()
-        Pump()
-        Try
-            action()
-        Finally
-            Process.Start("xdotool", "keyup " & key).WaitForExit()
-            Pump()
-        End Try
-    End Sub
-
     <Fact>
     Public Sub NewResourceIsCancelledOrCopiedWithCtrl()
         Dim fo As foStart = Start()
@@ -103,12 +84,6 @@ Public Class ResourceTabTests
         fo.grRes.CurrentCell = row.Cells("Art")
         Return row.Index
     End Function
-
-    Private Sub ShowAll(fo As foStart)
-        fo.coRes.Text = "Alle anzeigen"
-        Answering(Sub() Run(fo, "coRes_KeyDown", fo.coRes, New KeyEventArgs(Keys.Enter)))
-        Pump()
-    End Sub
 
     <Fact>
     Public Sub FieldsAreSavedWhenLeft()

@@ -29,19 +29,6 @@ Public Class SearchViewTests
         Pump()
     End Sub
 
-    ''' <summary>Gives the window the display's keyboard focus, as the user's click would, so that the keys it sends reach it.</summary>
-    Private Shared Sub Activate(fo As foStart)
-        Process.Start("xdotool", "windowfocus --sync " & fo.Handle.ToInt64()).WaitForExit()
-        Pump()
-    End Sub
-
-    ''' <summary>"Daten suchen" ▸ "Alle anzeigen" and Enter.</summary>
-    Private Shared Sub ShowAll(fo As foStart)
-        fo.coRes.Text = "Alle anzeigen"
-        Answering(Sub() Press(fo.coRes.Control, "coRes_KeyDown", Keys.Enter))
-        Pump()
-    End Sub
-
     Private Shared Sub NewPerson(fo As foStart, name As String, vorname As String, ort As String, ParamArray gruppen() As String)
         Answering(Sub() fo.mnNeuPerson.PerformClick())
         fo.teName.Text = name
