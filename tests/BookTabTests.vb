@@ -110,6 +110,9 @@ Public Class BookTabTests
             Pump()
         Next
         Assert.Equal("GES.1.5|1,GES.1.6|1,GES.2.1|2", Sql(db, "SELECT group_concat(BuchNr || '|' || FachId) FROM Bücher"))
+        ' A new book without a Hauptgebiet has no FachId of the book before it.
+        NewBook("Ohne Gebiet")
+        Assert.Equal(0L, Sql(db, "SELECT ifnull(FachId, 0) FROM Bücher WHERE Titel = 'Ohne Gebiet'"))
         Assert.Empty(Shown)
     End Sub
 
@@ -130,8 +133,15 @@ Public Class BookTabTests
                                                           d.btOK.PerformClick()
                                                       End Sub)
         Assert.Equal(#3/1/2026#, CDate(Sql(db, "SELECT AusgeliehenDate FROM Bücher")))
+        ' A new book entered after a lent one is not lent, and the lent one stays lent.
+        NewBook("Neues Buch")
+        Assert.Equal("0||1", Sql(db, "SELECT AusgeliehenCheck || '|' || ifnull(AusgeliehenPerson, '') || '|' || (AusgeliehenDate IS NULL) FROM Bücher WHERE Titel = 'Neues Buch'"))
+        Assert.Equal("1|Muster Hans", Sql(db, "SELECT AusgeliehenCheck || '|' || AusgeliehenPerson FROM Bücher WHERE Titel = 'Ausleihbuch'"))
+        ShowAll(fo)
+        fo.grBuch.CurrentCell = fo.grBuch.Rows(0).Cells("Titel")
+        Run(fo, "grBuch_ClickAction")
         fo.chBuchGeliehen.Checked = False
-        Assert.Equal("0||1", Sql(db, "SELECT AusgeliehenCheck || '|' || AusgeliehenPerson || '|' || (AusgeliehenDate IS NULL) FROM Bücher"))
+        Assert.Equal("0||1", Sql(db, "SELECT AusgeliehenCheck || '|' || AusgeliehenPerson || '|' || (AusgeliehenDate IS NULL) FROM Bücher WHERE Titel = 'Ausleihbuch'"))
         Assert.Empty(Shown)
     End Sub
 

@@ -2,7 +2,7 @@ Imports impressConvert_2017
 
 Public Class ConverterTests
 
-    ''' <summary>An old database with three tables, rows and an index becomes a new .accdb file holding them all.</summary>
+    ''' <summary>Two old databases with three tables, rows and an index, converted one after the other, each become a new .accdb file holding them all.</summary>
     <Fact>
     Public Sub ConvertsOldDatabaseIntoNewFile()
         Dim dir As String = NewFolder()
@@ -15,13 +15,22 @@ Public Class ConverterTests
         Sql(old, "INSERT INTO Stichworte (Stichwort) VALUES ('Gnade')")
         Sql(old, "INSERT INTO StwResVerw VALUES (1, 2)")
 
+        Dim second As String = Path.Combine(dir, "Zweite.imp")
+        File.Copy(old, second)
+
         Dim fo As foKonvert = Global.impressConvert_2017.My.MyProject.Forms.foKonvert
         fo.Show()
-        fo.vFileSource = old
         fo.Button2.Visible = True
-        Answering(Sub() fo.Button2.PerformClick())
+        For Each source In {old, second}
+            fo.vFileSource = source
+            Answering(Sub() fo.Button2.PerformClick())
+            ' Each conversion starts the bar again: three tables bring it to 15.
+            Assert.Equal(15, fo.ToolStripProgressBar1.Value)
+            Assert.Contains(Shown, Function(s) s.Contains(Path.ChangeExtension(source, ".accdb")))
+        Next
         fo.Close()
 
+        Assert.Equal(2L, Sql(Path.Combine(dir, "Zweite.accdb"), "SELECT count(*) FROM Ressourcen"))
         Dim dest As String = Path.Combine(dir, "Alt.accdb")
         Assert.True(File.Exists(dest))
         Assert.Equal(2L, Sql(dest, "SELECT count(*) FROM Ressourcen"))
@@ -29,7 +38,6 @@ Public Class ConverterTests
         Assert.Equal("Gnade", Sql(dest, "SELECT Stichwort FROM Stichworte"))
         Assert.Equal(1L, Sql(dest, "SELECT count(*) FROM StwResVerw WHERE StwId = 1 AND ResId = 2"))
         Assert.Equal(1L, Sql(dest, "SELECT count(*) FROM sqlite_master WHERE type = 'index' AND name = 'Ressourcen.Titel'"))
-        Assert.Contains(Shown, Function(s) s.Contains(dest))
     End Sub
 
 End Class

@@ -51,6 +51,8 @@ Public Class foKonvert
             Exit Sub
         End If
 
+        Anzahl = 0
+        ToolStripProgressBar1.Value = 0
         Label4.Visible = True
         Application.DoEvents()
         AdvancedCompactDatabase(vFileSource, vFileDest, "")

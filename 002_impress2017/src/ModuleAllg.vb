@@ -267,6 +267,12 @@ Module ModuleAllg
         foStart.coBuchGeliehen.Text = ""
         foStart.coBuchHauptGebiet.Text = ""
         foStart.coBuchVerlag.Text = ""
+        ' vCancelSub keeps the check box's handler from writing the book shown before.
+        Dim vCancelAlt As Boolean = vCancelSub
+        vCancelSub = True
+        foStart.chBuchGeliehen.Checked = False
+        vCancelSub = vCancelAlt
+        vFachId = 0
 
         For Each i As ListViewItem In foStart.liBuchBib.SelectedItems
             i.Remove()
