@@ -1,4 +1,6 @@
 ' Stand-in for Microsoft Outlook's object library (Microsoft.Office.Interop.Outlook).
+' The mails selected in Outlook are the subfolders of <temp>/impress2017-office/selection/: each
+' subfolder is named after the mail's sender address and holds the mail's attachments.
 Option Strict On
 Imports System.IO
 
@@ -248,6 +250,7 @@ Namespace Global.Microsoft.Office.Interop.Outlook
         Friend Sub New(app As Application, folder As String)
             Me.app = app
             If folder IsNot Nothing Then
+                SenderEmailAddress = Path.GetFileName(folder)
                 Dim files As String() = Directory.GetFiles(folder)
                 Array.Sort(files, StringComparer.Ordinal)
                 For Each f As String In files

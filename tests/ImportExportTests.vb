@@ -244,6 +244,7 @@ Public Class ImportExportTests
         Dialog(fo.mnExExOutlook, Sub(d)
             ' Opened on its tab, the dialog lists the saved categories.
             Assert.Equal(1, d.tabImportExport.SelectedIndex)
+            Assert.Equal("True|False", d.tabExKontakte.Visible & "|" & d.tabImpExcel.Visible)
             Assert.Equal({"Familie"}, d.liCheckBoxKategorien.Items.Cast(Of Object).Select(Function(x) CStr(x)))
             d.teKategorie.Text = "impress"
             d.btSaveKategorie.PerformClick()

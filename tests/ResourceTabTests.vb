@@ -539,20 +539,29 @@ Public Class ResourceTabTests
         Dim ablage As String = NewFolder()
         Sql(SysDb, "UPDATE Optionen SET optOrdnerWord = ? WHERE rDbName = ?", ablage, DbKey(db))
         Dim selection As String = Path.Combine(Path.GetTempPath(), "impress2017-office", "selection")
-        Dim mail As String = Path.Combine(selection, "mail-" & Guid.NewGuid().ToString("N"))
+        ' The mail's folder is named after its sender.
+        Dim sender As String = "anna." & Guid.NewGuid().ToString("N") & "@example.org"
+        Dim mail As String = Path.Combine(selection, sender)
         Directory.CreateDirectory(mail)
         File.WriteAllText(Path.Combine(mail, "Plan.pdf"), "PDF")
         File.WriteAllText(Path.Combine(mail, "image001.png"), "PNG")
+        Using b As New System.Drawing.Bitmap(4, 4)
+            b.Save(Path.Combine(mail, "Foto.png"), System.Drawing.Imaging.ImageFormat.Png)
+        End Using
         Try
             Answering(Sub() fo.mnNeuOutlookAtt.PerformClick())
         Finally
             Directory.Delete(mail, True)
         End Try
+        ' The picture, stored under a path with "\", shows, and the list goes on after it.
         Assert.Empty(Shown)
-        Dim name As String = Format(Today, "yyyy-MM-dd") & "_Plan.pdf"
-        Assert.Equal(name, Path.GetFileName(Directory.GetFiles(ablage).Single()))
-        Assert.Equal(name, Sql(db, "SELECT group_concat(Datei) FROM File"))
-        Assert.Equal(name, fo.liResDateiPfad.Items(0).Text)
+        Dim tag As String = Format(Today, "yyyy-MM-dd") & "_"
+        Assert.Equal({tag & "Foto.png", tag & "Plan.pdf"}, Directory.GetFiles(ablage).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal))
+        Assert.Equal(tag & "Foto.png," & tag & "Plan.pdf", Sql(db, "SELECT group_concat(Datei) FROM (SELECT Datei FROM File ORDER BY Datei)"))
+        Assert.Equal(2, fo.liResDateiPfad.Items.Count)
+        Assert.NotNull(fo.picResBox.Image)
+        Assert.Equal(sender, fo.teResMail.Text)
+        Assert.Equal(sender, Sql(db, "SELECT Mail FROM Ressourcen"))
     End Sub
 
     <Fact>

@@ -318,7 +318,16 @@ Public Class SearchViewTests
         Sql(db, "UPDATE Ressourcen SET DateiLinks = 'Rundbrief.pdf'")
         ShowAll(fo)
         Dim zelle As DataGridViewCell = fo.grRes.Rows(0).Cells("DateiLinks")
-        Answering(Sub() Run(fo, "grRes_CellContentDoubleClick", fo.grRes, New DataGridViewCellEventArgs(zelle.ColumnIndex, 0)))
+        ' A new database hides the column; the user shows it.
+        zelle.OwningColumn.Visible = True
+        Pump()
+        ' A double-click of the mouse in the cell, on the display.
+        Dim r As System.Drawing.Rectangle = fo.grRes.GetCellDisplayRectangle(zelle.ColumnIndex, 0, False)
+        Dim p As System.Drawing.Point = fo.grRes.PointToScreen(New System.Drawing.Point(r.X + 5, r.Y + r.Height \ 2))
+        Answering(Sub()
+                      Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click --repeat 2 --delay 50 1").WaitForExit()
+                      Pump()
+                  End Sub)
         Assert.Contains("Die Datei: <" & folder & "Rundbrief.pdf<", Assert.Single(Shown))
     End Sub
 
@@ -524,6 +533,8 @@ Public Class SearchViewTests
         fo.tabMain.SelectTab(0)
         Answering(Sub() fo.coRes.SelectedItem = "Volltextsuche")
         Assert.True(fo.teRes.Enabled)
+        ' The search box stands at its designed width, so what is typed can be read.
+        Assert.Equal(280, fo.teRes.Width)
         fo.teRes.Text = "gnade OR glaube"
         Answering(Sub() Press(fo.teRes.Control, "teRes_KeyDown", Keys.Enter))
         Pump()

@@ -1156,7 +1156,8 @@ ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer)
                     If File.Exists(vResImage) Then
                         Dim fs As New FileStream(vResImage, FileMode.Open, FileAccess.Read)
                         foStart.picResBox.Image = New Bitmap(fs)
-                        foStart.picPersBox.ImageLocation = vResImage
+                        ' Mono's image loader takes no "\" in a path on Linux; on Windows nothing changes.
+                        foStart.picPersBox.ImageLocation = Replace(vResImage, "\", Path.DirectorySeparatorChar)
                         fs.Close()
                     Else
                         ' When the image file is missing, the first list row is selected. If that

@@ -266,7 +266,7 @@ Partial Public Class foStart
         dbSysDao = dbEn.OpenDatabase(vdbSysPath)
     End Function
 
-    Private Sub grRes_CellContentDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grRes.CellContentDoubleClick
+    Private Sub grRes_CellContentDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grRes.CellDoubleClick
         Dim vFilePath As String = grRes.Item(e.ColumnIndex, e.RowIndex).Value
         ' Everything from the last ";" onward is cut off. For example, "a.pdf;2" becomes "a.pdf",
         ' which is then looked up in the Datei index.

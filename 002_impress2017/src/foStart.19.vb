@@ -185,6 +185,9 @@ Partial Public Class foStart
 
 
     Private Sub mnExExOutlook_Click(sender As Object, e As EventArgs) Handles mnExExOutlook.Click
+        ' Mono makes the dialog's tabs anew at each opening and leaves the page shown before on top
+        ' of one chosen while they are gone; chosen on standing tabs, that page is hidden.
+        Dim vTabs As IntPtr = foImportExport.tabImportExport.Handle
         foImportExport.tabImportExport.SelectTab(1)
         ' Choosing the tab in code is no click on it, which lists the saved categories.
         foImportExport.tabImportExport_Click(Nothing, Nothing)

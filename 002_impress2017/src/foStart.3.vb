@@ -9,6 +9,8 @@ Partial Public Class foStart
 
     Public Sub New()
         InitializeComponent()
+        ' Mono sizes a toolbar text box to its text; the minimum keeps the designed 280 px.
+        teRes.TextBox.MinimumSize = New Size(280, 0)
     End Sub
 
     Sub OpenDB(ByVal vdbPath As String)
