@@ -52,18 +52,34 @@ Public Class BookTabTests
         Assert.Equal(0L, Sql(db, "SELECT count(*) FROM Bücher"))
 
         Answering(Sub() fo.btBuchNeu.PerformClick())
-        fo.teBuchTitel.Text = "Römerbrief-Kommentar"
-        fo.coBuchAutor.Text = "Muster"
-        fo.teBuchNr3.Text = "7"
+        fo.teBuchTitel.Text = "Kirchliche Dogmatik I"
+        fo.coBuchAutor.Text = "Barth Karl"
+        Dialog(Sub() Edit(fo.coBuchHauptGebiet, "coBuchHauptGebiet", "Dogmatik"), Typed("DOG"))
+        Edit(fo.coBuchFachgebiet, "coBuchFachgebiet", "Systematik")
+        ' The window is active again after the InputBox: the focus leaves Fachgebiet for the button, as a click does.
+        fo.btBuchNeuPanel.Focus()
+        Pump()
         Answering(Sub() fo.btBuchNeuPanel.PerformClick())
         Pump()
         Assert.Equal("Bücher (1)", fo.tabMain.TabPages(1).Text)
-        Run(fo, "grBuch_ClickAction")
-        Answering(Sub() fo.btBuchKopie.PerformClick(), DialogResult.Yes)
-        Pump()
-        Assert.Equal("Römerbrief-Kommentar|Muster|..7,Römerbrief-Kommentar|Muster|..8", Sql(db, "SELECT group_concat(Titel || '|' || Autor || '|' || BuchNr) FROM Bücher"))
+        ' Each copy is made from the book shown, the second from the first copy.
+        For copy = 1 To 2
+            Run(fo, "grBuch_ClickAction")
+            Answering(Sub() fo.btBuchKopie.PerformClick(), DialogResult.Yes)
+            Pump()
+        Next
         Assert.Equal(1, fo.grBuch.Rows.Count)
-        Assert.Equal(2L, CLng(fo.grBuch.Rows(0).Cells("BuchId").Value))
+        Assert.Equal(3L, CLng(fo.grBuch.Rows(0).Cells("BuchId").Value))
+        ' A new book in the copies' Fachgebiet gets the number after theirs.
+        Answering(Sub() fo.btBuchNeu.PerformClick())
+        fo.teBuchTitel.Text = "Kirchliche Dogmatik IV"
+        Edit(fo.coBuchHauptGebiet, "coBuchHauptGebiet", "Dogmatik")
+        Edit(fo.coBuchFachgebiet, "coBuchFachgebiet", "Systematik")
+        Answering(Sub() fo.btBuchNeuPanel.PerformClick())
+        Pump()
+        Assert.Equal("Kirchliche Dogmatik I|Barth Karl|DOG.1.1|1,Kirchliche Dogmatik I|Barth Karl|DOG.1.2|1,Kirchliche Dogmatik I|Barth Karl|DOG.1.3|1,Kirchliche Dogmatik IV||DOG.1.4|1",
+                     Sql(db, "SELECT group_concat(Titel || '|' || ifnull(Autor, '') || '|' || BuchNr || '|' || ifnull(FachId, 'NULL')) FROM (SELECT * FROM Bücher ORDER BY BuchId)"))
+        Assert.Empty(Shown)
     End Sub
 
     <Fact>

@@ -548,13 +548,16 @@ Public Class ResourceTabTests
         Using b As New System.Drawing.Bitmap(4, 4)
             b.Save(Path.Combine(mail, "Foto.png"), System.Drawing.Imaging.ImageFormat.Png)
         End Using
+        ' The mail box takes the sender in the person list mode, where the mail controls are usable.
+        Answering(Sub() fo.btGrBibChange.PerformClick())
         Try
             Answering(Sub() fo.mnNeuOutlookAtt.PerformClick())
+            ' The picture, stored under a path with "\", shows, and the list goes on after it.
+            Assert.Empty(Shown)
         Finally
             Directory.Delete(mail, True)
+            Answering(Sub() fo.btGrBibChange.PerformClick())
         End Try
-        ' The picture, stored under a path with "\", shows, and the list goes on after it.
-        Assert.Empty(Shown)
         Dim tag As String = Format(Today, "yyyy-MM-dd") & "_"
         Assert.Equal({tag & "Foto.png", tag & "Plan.pdf"}, Directory.GetFiles(ablage).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal))
         Assert.Equal(tag & "Foto.png," & tag & "Plan.pdf", Sql(db, "SELECT group_concat(Datei) FROM (SELECT Datei FROM File ORDER BY Datei)"))

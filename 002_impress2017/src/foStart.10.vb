@@ -213,6 +213,7 @@ Partial Public Class foStart
             teBuchNr1.Text = drvBuch("Gebiet").ToString
             teBuchNr2.Text = drvBuch("Fach").ToString
             teBuchNr3.Text = drvBuch("Nr").ToString
+            vFachId = Val(drvBuch("FachId").ToString)
             statErfasst.Text = "Erfasst: " & drvBuch("NewDate").ToString
             statBearbeitet.Text = "Bearbeitet: " & drvBuch("WriteDate").ToString
             drvBuch.EndEdit()
