@@ -92,13 +92,8 @@ Public Class ImportExportTests
         Answering(Sub() fo.mnNeuBuch.PerformClick())
         fo.teBuchTitel.Text = "Der Römerbrief"
         Answering(Sub() fo.btBuchNeuPanel.PerformClick())
-        Answering(Sub() fo.mnNeuPerson.PerformClick())
-        fo.teName.Text = "Muster"
-        fo.teVorname1.Text = "Anna"
-        fo.teOrt.Text = "Bern"
-        Answering(Sub() fo.btPersNeuPanel.PerformClick())
+        NewPerson("Muster", "Anna", "Bern")
         Sql(db, "UPDATE Personen SET Anrede1 = 'Frau', BerufAnrede = 'Liebe Anna'")
-        Pump()
 
         fo.tabMain.SelectedIndex = 0
         Dim aktuell = Workbook(Sub() fo.mnExExcelTabelleAkt.PerformClick())

@@ -33,6 +33,21 @@ Public Module MainProgram
         Return file
     End Function
 
+    ''' <summary>Neu ▸ Person, saved through the panel, then added to each group typed into its group box.</summary>
+    Public Sub NewPerson(name As String, vorname As String, ort As String, ParamArray gruppen() As String)
+        Dim fo As foStart = Start()
+        Answering(Sub() fo.mnNeuPerson.PerformClick())
+        fo.teName.Text = name
+        fo.teVorname1.Text = vorname
+        fo.teOrt.Text = ort
+        Answering(Sub() fo.btPersNeuPanel.PerformClick())
+        Pump()
+        For Each g In gruppen
+            fo.coPersGruppe.Text = g
+            Answering(Sub() Press(fo.coPersGruppe, "coPersGruppe_KeyDown", Keys.Enter))
+        Next
+    End Sub
+
     ''' <summary>Neu ▸ Ressource, with Art and Titel, saved through the panel: the new resource is the one shown.</summary>
     Public Sub NewResource(art As String, titel As String)
         Dim fo As foStart = Start()

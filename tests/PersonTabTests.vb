@@ -349,14 +349,8 @@ Public Class PersonTabTests
 
     ''' <summary>Neu ▸ Person, saved through the panel: the new person is the one shown.</summary>
     Private Sub NewPerson(name As String, vorname As String, ort As String)
-        Dim fo As foStart = Start()
-        Answering(Sub() fo.mnNeuPerson.PerformClick())
-        fo.teName.Text = name
-        fo.teVorname1.Text = vorname
-        fo.teOrt.Text = ort
-        Answering(Sub() fo.btPersNeuPanel.PerformClick())
-        Pump()
-        Run(fo, "grPers_ClickAction")
+        MainProgram.NewPerson(name, vorname, ort)
+        Run(Start(), "grPers_ClickAction")
     End Sub
 
     ''' <summary>Enters a field, types the text and leaves it, as the user would.</summary>

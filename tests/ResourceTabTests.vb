@@ -183,12 +183,7 @@ Public Class ResourceTabTests
     Public Sub PersonsAndBibleReferencesAreLinkedAndUnlinked()
         Dim fo As foStart = Start()
         Dim db As String = NewDatabase("Personen")
-        Answering(Sub() fo.mnNeuPerson.PerformClick())
-        fo.teName.Text = "Muster"
-        fo.teVorname1.Text = "Anna"
-        fo.teOrt.Text = "Bern"
-        Answering(Sub() fo.btPersNeuPanel.PerformClick())
-        Pump()
+        NewPerson("Muster", "Anna", "Bern")
         fo.tabMain.SelectTab(0)
         NewResource("Chorprobe", "Mai")
         fo.coResBib.Text = "Röm 8,28"
@@ -644,12 +639,7 @@ Public Class ResourceTabTests
     Public Sub MailToTheLinkedPersonsGetsAsFarAsTheMailProgram()
         Dim fo As foStart = Start()
         Dim db As String = NewDatabase("Mail")
-        Answering(Sub() fo.mnNeuPerson.PerformClick())
-        fo.teName.Text = "Muster"
-        fo.teVorname1.Text = "Anna"
-        fo.teOrt.Text = "Bern"
-        Answering(Sub() fo.btPersNeuPanel.PerformClick())
-        Pump()
+        NewPerson("Muster", "Anna", "Bern")
         Sql(db, "UPDATE Personen SET Mail1 = 'anna@example.org'")
         fo.tabMain.SelectTab(0)
         NewResource("Sitzung", "Vorstand")

@@ -29,19 +29,6 @@ Public Class SearchViewTests
         Pump()
     End Sub
 
-    Private Shared Sub NewPerson(fo As foStart, name As String, vorname As String, ort As String, ParamArray gruppen() As String)
-        Answering(Sub() fo.mnNeuPerson.PerformClick())
-        fo.teName.Text = name
-        fo.teVorname1.Text = vorname
-        fo.teOrt.Text = ort
-        Answering(Sub() fo.btPersNeuPanel.PerformClick())
-        Pump()
-        For Each g In gruppen
-            fo.coPersGruppe.Text = g
-            Answering(Sub() Press(fo.coPersGruppe, "coPersGruppe_KeyDown", Keys.Enter))
-        Next
-    End Sub
-
     <Fact>
     Public Sub FieldLabelsFilterByTheShownValue()
         Dim fo As foStart = Start()
@@ -68,9 +55,9 @@ Public Class SearchViewTests
         Assert.Equal(1, fo.tabMain.SelectedIndex)
         Assert.Equal("Der Römerbrief", Assert.Single(fo.grBuch.Rows.Cast(Of DataGridViewRow)()).Cells("Titel").Value)
 
-        NewPerson(fo, "Muster", "Anna", "Bern")
-        NewPerson(fo, "Meier", "Hans", "Basel")
-        NewPerson(fo, "Keller", "Eva", "Bern")
+        NewPerson("Muster", "Anna", "Bern")
+        NewPerson("Meier", "Hans", "Basel")
+        NewPerson("Keller", "Eva", "Bern")
         Sql(db, "UPDATE Personen SET KircheFirma = 'EMK' WHERE Name <> 'Meier'")
         Sql(db, "INSERT INTO PersResVerw (PersId, ResId) SELECT PersId, (SELECT ResId FROM Ressourcen WHERE Titel = 'Andacht') FROM Personen WHERE KircheFirma = 'EMK'")
         fo.teKircheFirma.Text = "EMK"
@@ -243,8 +230,8 @@ Public Class SearchViewTests
         Answering(Sub() Run(fo, "grBuch_CellMouseClick", fo.grBuch, New DataGridViewCellMouseEventArgs(fo.grBuch.Columns("Titel").Index, b.Index, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))))
         Assert.Equal("Buch A", fo.teBuchTitel.Text)
 
-        NewPerson(fo, "Muster", "Anna", "Bern")
-        NewPerson(fo, "Meier", "Hans", "Basel")
+        NewPerson("Muster", "Anna", "Bern")
+        NewPerson("Meier", "Hans", "Basel")
         ShowAll(fo)
         ClickTab(fo, 2)
         Dim p As DataGridViewRow = fo.grPers.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Name").Value) = "Muster")
@@ -259,8 +246,8 @@ Public Class SearchViewTests
     Public Sub ViewOptionsForPersonsResourcesNotesAndSplitters()
         Dim fo As foStart = Start()
         Dim db As String = NewDatabase("Ansicht")
-        NewPerson(fo, "Muster", "Anna", "Bern")
-        NewPerson(fo, "Meier", "Hans", "Basel")
+        NewPerson("Muster", "Anna", "Bern")
+        NewPerson("Meier", "Hans", "Basel")
         Sql(db, "UPDATE Personen SET Status = 'P' WHERE Name = 'Meier'")
         ShowAll(fo)
         Assert.Equal("Muster", Assert.Single(fo.grPers.Rows.Cast(Of DataGridViewRow)()).Cells("Name").Value)
@@ -371,9 +358,9 @@ Public Class SearchViewTests
     Public Sub ReplaceOnThePersonTabAsksFirstAndRefillsTheGrid()
         Dim fo As foStart = Start()
         Dim db As String = NewDatabase("ErsetzenPers")
-        NewPerson(fo, "Muster", "Anna", "Bern")
-        NewPerson(fo, "Keller", "Eva", "Bern")
-        NewPerson(fo, "Meier", "Hans", "Basel")
+        NewPerson("Muster", "Anna", "Bern")
+        NewPerson("Keller", "Eva", "Bern")
+        NewPerson("Meier", "Hans", "Basel")
         ShowAll(fo)
         ClickTab(fo, 2)
         Dim er As foErsetzen = Global.impress_2017.My.MyProject.Forms.foErsetzen
@@ -608,8 +595,8 @@ Public Class SearchViewTests
         Assert.Contains("Das Stichwort <Leer> ist keiner Ressource", String.Join("", Shown))
         Assert.Equal(0L, Sql(db, "SELECT count(*) FROM Stichworte WHERE Stichwort = 'Leer'"))
 
-        NewPerson(fo, "Muster", "Anna", "Bern", "Chor (gr)")
-        NewPerson(fo, "Meier", "Hans", "Basel")
+        NewPerson("Muster", "Anna", "Bern", "Chor (gr)")
+        NewPerson("Meier", "Hans", "Basel")
         Answering(Sub() fo.btComboRefresh.PerformClick())
         Pick(fo.coStw, "Chor (gr)")
         Assert.Equal(2, fo.tabMain.SelectedIndex)
@@ -630,12 +617,7 @@ Public Class SearchViewTests
         Assert.Equal(1, fo.grRes.Rows.Count)
         Assert.Equal("Gott liebt", fo.grRes.Rows(0).Cells("Titel").Value)
 
-        Answering(Sub() fo.mnNeuPerson.PerformClick())
-        fo.teName.Text = "Muster"
-        fo.teVorname1.Text = "Anna"
-        fo.teOrt.Text = "Bern"
-        Answering(Sub() fo.btPersNeuPanel.PerformClick())
-        Pump()
+        NewPerson("Muster", "Anna", "Bern")
         Sql(db, "INSERT INTO PersResVerw (PersId, ResId) SELECT PersId, (SELECT ResId FROM Ressourcen WHERE Titel = 'Ohne Stelle') FROM Personen")
         Answering(Sub() fo.btGrBibChange.PerformClick())
         Assert.True(fo.btGrBibChange.Checked)
@@ -657,9 +639,9 @@ Public Class SearchViewTests
     Public Sub FilterIsBuiltFromGroupsAndFieldsSavedAppliedAndDeleted()
         Dim fo As foStart = Start()
         Dim db As String = NewDatabase("Filter")
-        NewPerson(fo, "Muster", "Anna", "Bern", "Team (gr)", "Vorstand (gr)")
-        NewPerson(fo, "Meier", "Hans", "Basel", "Team (gr)", "Vorstand (gr)")
-        NewPerson(fo, "Keller", "Eva", "Bern", "Team (gr)")
+        NewPerson("Muster", "Anna", "Bern", "Team (gr)", "Vorstand (gr)")
+        NewPerson("Meier", "Hans", "Basel", "Team (gr)", "Vorstand (gr)")
+        NewPerson("Keller", "Eva", "Bern", "Team (gr)")
         ClickTab(fo, 2)
         Dim ff As foFilter = Global.impress_2017.My.MyProject.Forms.foFilter
         Answering(Sub() ff.Show())
