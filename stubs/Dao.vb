@@ -155,9 +155,9 @@ Namespace Global.Microsoft.Office.Interop.Access.Dao
         Public Sub Execute(Query As String, Optional Options As Object = Nothing)
             Dim sql As String = Query
             Dim attached As Boolean = False
-            Dim m As Match = Regex.Match(sql, "(\[[^\]]+\]|[\wäöüÄÖÜ]+)\s+IN\s+'([^']*)'", RegexOptions.IgnoreCase)
+            Dim m As Match = Regex.Match(sql, "(\[[^\]]+\]|[\wäöüÄÖÜ]+)\s+IN\s+'((?:[^']|'')*)'", RegexOptions.IgnoreCase)
             If m.Success Then
-                Jet.NonQuery(Conn, "ATTACH DATABASE ? AS src", Jet.FilePath(m.Groups(2).Value))
+                Jet.NonQuery(Conn, "ATTACH DATABASE ? AS src", Jet.FilePath(m.Groups(2).Value.Replace("''", "'")))
                 attached = True
                 sql = sql.Substring(0, m.Index) & "src." & m.Groups(1).Value & sql.Substring(m.Index + m.Length)
             End If

@@ -77,6 +77,7 @@ Public Class foKonvert
         wSpace = dbEngine.Workspaces(0)
 
         db1 = wSpace.OpenDatabase(oldDatabase)
+        Try
 
         ' DAO raises an error if newDatabase already exists. The locale string is DAO's
         ' dbLangGeneral value and sets the new file's sort order.
@@ -92,8 +93,10 @@ Public Class foKonvert
         Next
         StatusMeldung = "Done!"
 
-        db2.Close()
-        db1.Close()
+        Finally
+            If db2 IsNot Nothing Then db2.Close()
+            db1.Close()
+        End Try
     End Sub
 
     Sub CopyTable(ByVal SourceDB As Microsoft.Office.Interop.Access.Dao.Database, ByVal Source As String, _
@@ -131,14 +134,14 @@ Public Class foKonvert
             Next fdx
 
             ' then append to child field list..
-            DestDb.Execute("INSERT INTO [" & Dest & "] SELECT " & FieldList & " FROM [" & Source & "] IN '" & SourceDB.Name & "'") '('IMPRESS-Datei aufgrund der Pfeile im Namen
+            DestDb.Execute("INSERT INTO [" & Dest & "] SELECT " & FieldList & " FROM [" & Source & "] IN '" & Replace(SourceDB.Name, "'", "''") & "'") '('IMPRESS-Datei aufgrund der Pfeile im Namen
             Anzahl = Anzahl + 5
             ToolStripProgressBar1.Value = Anzahl
 
         Else
 
             'new entity so should take every thing..
-            DestDb.Execute("SELECT * INTO [" & Dest & "] FROM [" & Source & "] IN '" & SourceDB.Name & "'")
+            DestDb.Execute("SELECT * INTO [" & Dest & "] FROM [" & Source & "] IN '" & Replace(SourceDB.Name, "'", "''") & "'")
             CopyIndex(SourceDB, Source, DestDb, Dest)
             Anzahl = Anzahl + 5
             ToolStripProgressBar1.Value = Anzahl
