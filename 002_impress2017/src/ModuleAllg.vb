@@ -417,9 +417,9 @@ Module ModuleAllg
 
                         If sqlFilter = "" Then
                             If sqlgrResWhere = "" Then
-                                rs = dbAdoConn.Execute("SELECT " & sqlSpalten & " FROM " & sqlgrResFrom & " ORDER BY '" & sqlgrResOrder & "'")
+                                rs = dbAdoConn.Execute("SELECT " & sqlSpalten & " FROM " & sqlgrResFrom & " ORDER BY " & sqlgrResOrder)
                             Else
-                                rs = dbAdoConn.Execute("SELECT " & sqlSpalten & " FROM " & sqlgrResFrom & " WHERE " & sqlgrResWhere & " ORDER BY '" & sqlgrResOrder & "'")
+                                rs = dbAdoConn.Execute("SELECT " & sqlSpalten & " FROM " & sqlgrResFrom & " WHERE " & sqlgrResWhere & " ORDER BY " & sqlgrResOrder)
                             End If
                         Else
                             ' The first nine characters of the stored filter statement are
@@ -443,9 +443,9 @@ Module ModuleAllg
 
                         If sqlFilter = "" Then
                             If sqlgrBuchWhere = "" Then
-                                rs = dbAdoConn.Execute("SELECT " & sqlSpalten & " FROM " & sqlgrBuchFrom & " ORDER BY '" & sqlgrBuchOrder & "'")
+                                rs = dbAdoConn.Execute("SELECT " & sqlSpalten & " FROM " & sqlgrBuchFrom & " ORDER BY " & sqlgrBuchOrder)
                             Else
-                                rs = dbAdoConn.Execute("SELECT " & sqlSpalten & " FROM " & sqlgrBuchFrom & " WHERE " & sqlgrBuchWhere & " ORDER BY '" & sqlgrBuchOrder & "'")
+                                rs = dbAdoConn.Execute("SELECT " & sqlSpalten & " FROM " & sqlgrBuchFrom & " WHERE " & sqlgrBuchWhere & " ORDER BY " & sqlgrBuchOrder)
                             End If
                         Else
                             rs = dbAdoConn.Execute("SELECT DISTINCT " & sqlSpalten & " " & Mid(sqlFilter, 10))
@@ -466,25 +466,27 @@ Module ModuleAllg
                         ' The salutation columns are added after the columns are chosen, so they
                         ' are exported even when hidden in the grid.
                         sqlSpalten = AnredeErgänzen(sqlSpalten)
-                        If sqlFilter <> "" Then
+                        If sqlFilter <> "" AndAlso InStr(sqlFilter, "ORDER BY") > 0 Then
                             ' Access rejects SELECT DISTINCT when an ORDER BY column is not in the
                             ' select list. This adds the filter's ORDER BY columns to the list.
                             ' "ORDER BY " is nine characters, hence the + 9.
                             sqlSpalten = sqlDistinctOrder(sqlSpalten, Mid(sqlFilter, InStr(sqlFilter, "ORDER BY") + 9))
                         End If
                         ' Every person query below is limited to the status chosen in the options
-                        ' ("A", "P" or "AP"), with any grid WHERE clause in parentheses before it.
+                        ' ("A" or "P"; "AP" takes both, as in the grid), with any grid WHERE clause in
+                        ' parentheses before it.
                         Dim sqlWhere As String = ""
                         If Len(sqlgrPersWhere) = 0 Then
                             sqlWhere = "Status = '" & optPersStatus & "'"
                         Else
                             sqlWhere = "(" & sqlgrPersWhere & ") AND " & "(Status = '" & optPersStatus & "')"
                         End If
+                        If optPersStatus = "AP" Then sqlWhere = If(Len(sqlgrPersWhere) = 0, "1=1", sqlgrPersWhere)
                         If sqlFilter = "" Then
                             If sqlgrPersWhere = "" Then
-                                rs = dbAdoConn.Execute("SELECT " & sqlSpalten & " FROM " & sqlgrPersFrom & " ORDER BY '" & sqlgrPersOrder & "'")
+                                rs = dbAdoConn.Execute("SELECT " & sqlSpalten & " FROM " & sqlgrPersFrom & " WHERE " & sqlWhere & " ORDER BY " & sqlgrPersOrder)
                             Else
-                                rs = dbAdoConn.Execute("SELECT " & sqlSpalten & " FROM " & sqlgrPersFrom & " WHERE " & sqlgrPersWhere & " ORDER BY '" & sqlgrPersOrder & "'")
+                                rs = dbAdoConn.Execute("SELECT " & sqlSpalten & " FROM " & sqlgrPersFrom & " WHERE " & sqlWhere & " ORDER BY " & sqlgrPersOrder)
                             End If
                             ' daPers and sqlMail are only set when no filter statement is active.
                             ' SendMail uses sqlMail later.
@@ -507,12 +509,14 @@ Module ModuleAllg
                 rs = dbAdoConn.Execute("SELECT Titel, Hauptgebiet, Fachgebiet, BuchNr FROM Bücher WHERE NewDate > DATE()-" & rsSysTemp.Fields("TageNeueEinträge").Value & " ORDER BY BuchNr")
                 oSheet.Range("A1").CopyFromRecordset(rs)
                 oExcel.Visible = True
+                foStart.Cursor = Cursors.Default
                 Exit Sub
             Case "BuchNrChange"
                 rsSysTemp = dbSysDao.OpenRecordset("SELECT * FROM Optionen WHERE rdbName = '" & Replace(rDbName, "'", "''") & "'")
                 rs = dbAdoConn.Execute("SELECT Titel, Hauptgebiet, Fachgebiet, BuchNr FROM Bücher WHERE WriteDate > DATE()-" & rsSysTemp.Fields("TageLetzteEinträge").Value & " ORDER BY BuchNr")
                 oSheet.Range("A1").CopyFromRecordset(rs)
                 oExcel.Visible = True
+                foStart.Cursor = Cursors.Default
                 Exit Sub
         End Select
 
@@ -748,8 +752,8 @@ Module ModuleAllg
     Public Sub SendMail(ByVal vSendTo As String)
         Dim vMailAdressen As String = Nothing
 
-        dbDao = dbEn.OpenDatabase(vdbPath)
-        rsTemp = dbDao.OpenRecordset(sqlMail)
+        Dim dbMail As Database = dbEn.OpenDatabase(vdbPath)
+        rsTemp = dbMail.OpenRecordset(sqlMail)
 
         Dim rs As Recordset = rsTemp
 
@@ -761,6 +765,7 @@ Module ModuleAllg
 
         rs.Close()
         rs = Nothing
+        dbMail.Close()
 
         ' Removes only the leading separator: ";a@x;b@y" becomes "a@x;b@y".
         vMailAdressen = Mid(vMailAdressen, 2) ' entferne das erste ;
@@ -938,6 +943,7 @@ Module ModuleAllg
     Private Sub update0001()
         foStart.Cursor = Cursors.AppStarting
         Application.DoEvents()
+        Dim db As Database = Nothing
 
         Try
             If dbConn.State = ConnectionState.Open Then
@@ -946,7 +952,7 @@ Module ModuleAllg
             BackupDatabase(vdbPath)
 
             Dim dbEn As New DBEngine
-            Dim db As Database = dbEn.OpenDatabase(vdbPath)
+            db = dbEn.OpenDatabase(vdbPath)
 
             Dim tdfTemp As TableDef = Nothing
             Dim flds(54) As Field
@@ -963,6 +969,7 @@ Module ModuleAllg
                 ' English wording are checked. If PersId already exists, the step treats the
                 ' schema as upgraded and stops.
                 If ex.Message = "Feld kann nur einmal definiert werden." Then
+                    db.Close()
                     Exit Sub
                 ElseIf ex.Message = "Item not found in this collection." Or ex.Message = "Element in dieser Auflistung nicht gefunden." Then
                     ' A missing Personen table is created with PersId alone. The remaining fields
@@ -1121,6 +1128,7 @@ Module ModuleAllg
             ' A field that already exists means this step ran before; that is not reported as an
             ' error.
             If ex.Message = "Cannot define field more than once." Or ex.Message = "Feld kann nur einmal definiert werden." Then
+                db.Close()
                 Exit Try
             Else
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Fehler beim Update der Datenbank. Wenden Sie sich an info@helpdesk.example")
@@ -2289,7 +2297,7 @@ Module ModuleAllg
         ' "%" is escaped first; otherwise the "%" signs produced by the later replacements would
         ' be escaped a second time. The umlauts become their UTF-8 percent sequences, e.g. "ä"
         ' turns into "%C3%A4".
-        Dim vteNeu As String = vte.Replace("%", "%25").Replace(" ", "+C2+").Replace("Ä", "%C3%84").Replace("Ö", "%C3%96").Replace("Ü", "%C3%9C") _
+        Dim vteNeu As String = vte.Replace("%", "%25").Replace(" ", "%20").Replace("Ä", "%C3%84").Replace("Ö", "%C3%96").Replace("Ü", "%C3%9C") _
                             .Replace("ä", "%C3%A4").Replace("ö", "%C3%B6").Replace("ü", "%C3%BC").Replace("ß", "%C3%9F").Replace("&", "%26") _
                             .Replace("?", "%3F")
 
