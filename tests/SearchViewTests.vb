@@ -373,7 +373,7 @@ Public Class SearchViewTests
         er.teSeek.Text = "Bern"
         er.teReplace.Text = "Thun"
         Answering(Sub() er.btErsetzen.PerformClick(), DialogResult.No)
-        Assert.Equal("", er.teSeek.Text)
+        Assert.Equal("Suchbegriff eingeben", er.teSeek.Text)
         Assert.Equal(2L, Sql(db, "SELECT count(*) FROM Personen WHERE Ort = 'Bern'"))
         er.teSeek.Text = "Bern"
         er.teReplace.Text = "Thun"

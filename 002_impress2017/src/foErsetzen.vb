@@ -36,8 +36,8 @@ Public Class foErsetzen
             coFelder.SelectAll()
         Else
             If MessageBox.Show("Möchten Sie die Änderung speichern? Die Änderung" & zs & "wirkt sich auf alle Datensätze mit dem Begriff <" & teSeek.Text & "> aus.", "Suchen / Ersetzen durchführen?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
-                teSeek.Text = ""
-                teReplace.Text = ""
+                teSeek.Text = "Suchbegriff eingeben"
+                teReplace.Text = "Ersatzbegriff eingeben"
             Else
                 ' x receives the count of replaced entries reported by ReplaceSql.
                 x = ReplaceSql(vTabelle, coFelder.Text, teSeek.Text, teReplace.Text, "", 0)
