@@ -12,7 +12,7 @@ Partial Public Class foImportExport
         vExImpFile = OpenFileCmd("adcase (*.adc)|*.adc|Microsoft Excel (*.xls;*.xlsx)|*.xls;*.xlsx")
         laImportDatei.Text = vExImpFile
         btImpStarten.Enabled = True
-        If Path.GetExtension(vExImpFile) = ".adc" Then
+        If String.Equals(Path.GetExtension(vExImpFile), ".adc", StringComparison.OrdinalIgnoreCase) Then
             ' Updating or matching existing addresses applies only to the program's own format, so
             ' these two options are enabled only for .adc files and disabled for everything else.
             chAdcAdrAkt.Enabled = True
@@ -27,7 +27,7 @@ Partial Public Class foImportExport
         ' Any extension other than .adc falls through to the Excel import, not only .xls and
         ' .xlsx. Keep this test the same as the one in btImpExcelDatei_Click, or the options
         ' offered will not match the importer that runs.
-        If Path.GetExtension(vExImpFile) = ".adc" Then
+        If String.Equals(Path.GetExtension(vExImpFile), ".adc", StringComparison.OrdinalIgnoreCase) Then
             ImportAdcase(vExImpFile)
         Else
             ImportExcel(vExImpFile)
