@@ -237,7 +237,7 @@ Partial Public Class foImportExport
                 Else
                     ' A matched ID whose Vorname, Name and Ort are all null writes nothing. The
                     ' row is still counted in i.
-                    If (IsDBNull(rsAdc.Fields("Vorname")) And IsDBNull(rsAdc.Fields("Name")) And IsDBNull(rsAdc.Fields("Ort"))) = False Then
+                    If (IsDBNull(rsAdc.Fields("Vorname").Value) And IsDBNull(rsAdc.Fields("Name").Value) And IsDBNull(rsAdc.Fields("Ort").Value)) = False Then
                         ' A matched ID whose rebuilt display name differs from the stored
                         ' AnzeigeName is added as a new record instead of overwriting. The format
                         ' must stay the same as in AnzeigeName so that unchanged people compare
