@@ -98,16 +98,20 @@ Partial Public Class foImportExport
                         .Seek("=", rsGrDef.Fields("Gruppe").Value & " (gr)")
                         If .NoMatch Then .AddNew() Else .Edit()
                         .Fields!Stichwort.Value = rsGrDef.Fields("Gruppe").Value & " (gr)"
+                        .Fields!Gruppe.Value = True
                         ' StwId is read before Update so that it also works for a newly added
                         ' keyword.
                         adcStwId = .Fields!StwId.Value
                         .Update()
                     End With
                     With rsPSV
-                        .AddNew()
-                        .Fields!PersId.Value = newPersId
-                        .Fields!StwId.Value = adcStwId
-                        .Update()
+                        .FindFirst("PersId=" & newPersId & " AND StwId=" & adcStwId)
+                        If .NoMatch Then
+                            .AddNew()
+                            .Fields!PersId.Value = newPersId
+                            .Fields!StwId.Value = adcStwId
+                            .Update()
+                        End If
                     End With
                 End If
                 .MoveNext()
@@ -140,7 +144,7 @@ Partial Public Class foImportExport
         ' Every column except Adressgruppen holds one value per cell. Its distinct non-null values
         ' are listed directly.
         If coImpExcel.Text <> "Adressgruppen" Then
-            rsEx2.Open("SELECT DISTINCT [" & coImpExcel.Text & "] FROM [Export PROFFIX$] ORDER BY " & coImpExcel.Text, connExFile, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic, ADODB.CommandTypeEnum.adCmdText)
+            rsEx2.Open("SELECT DISTINCT [" & coImpExcel.Text & "] FROM [Export PROFFIX$] ORDER BY [" & coImpExcel.Text & "]", connExFile, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic, ADODB.CommandTypeEnum.adCmdText)
             Do While Not rsEx2.EOF
                 If Not IsDBNull(rsEx2.Fields(coImpExcel.Text).Value) Then coImpExFeldInhalt.Items.Add(rsEx2.Fields(coImpExcel.Text).Value)
                 rsEx2.MoveNext()
@@ -160,7 +164,7 @@ Partial Public Class foImportExport
                 For i = 0 To fldValmax
                     ' A token is appended only if the collected string does not already contain
                     ' it, so a group shared by several cells is listed once.
-                    If VB.InStr(fldVal, Tok(i)) = 0 Then
+                    If VB.InStr(fldVal & ",", "," & Tok(i) & ",") = 0 Then
                         fldVal = fldVal & "," & Tok(i)
                     End If
                 Next i
@@ -176,7 +180,7 @@ Partial Public Class foImportExport
     End Sub
 
     ''' <summary>
-    ''' vAutoGr suppresses the result message, keeps rsImpFields open and skips reopening dbDao.
+    ''' vAutoGr suppresses the result message and skips reopening dbDao.
     ''' </summary>
     Private Sub btPersGr_Click(sender As System.Object, e As System.EventArgs, Optional ByVal vAutoGr As Boolean = False) Handles btPersGr.Click
         Dim grId As Integer = 0
@@ -187,7 +191,7 @@ Partial Public Class foImportExport
         ' The import and every opening of the database leave dbDao closed; a click opens it.
         If Not vAutoGr Then dbDao = dbEn.OpenDatabase(vdbPath, Nothing, False)
         If coImpExcel.Text <> "Adressgruppen" Then
-            rsEx2.Open("SELECT * FROM [Export PROFFIX$] WHERE " & coImpExcel.Text & " = '" & Replace(coImpExFeldInhalt.Text, "'", "''") & "' ORDER BY " & coImpExcel.Text, connExFile, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic, ADODB.CommandTypeEnum.adCmdText)
+            rsEx2.Open("SELECT * FROM [Export PROFFIX$] WHERE [" & coImpExcel.Text & "] = '" & Replace(coImpExFeldInhalt.Text, "'", "''") & "' ORDER BY [" & coImpExcel.Text & "]", connExFile, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic, ADODB.CommandTypeEnum.adCmdText)
         Else
             ' Adressgruppen cells hold lists, so rows are matched with LIKE on a substring. Other
             ' columns need an exact match. Single quotes are doubled for the SQL literal.
@@ -269,7 +273,7 @@ Partial Public Class foImportExport
                     .Fields!ExcelField.Value = coImpExFeldInhalt.Text
                     .Update()
                 End If
-                If Not vAutoGr Then .Close()
+                .Close()
             End With
         End If
 
