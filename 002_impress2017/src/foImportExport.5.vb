@@ -68,6 +68,7 @@ Partial Public Class foImportExport
                 End If
 
                 .Update(1)
+                .Close()
             End With
         End If
 
@@ -102,6 +103,7 @@ Partial Public Class foImportExport
                 ' is checked.
                 If aktKategorie = "" Then
                     MessageBox.Show("Kontakte können erst nach Outlook gesandt werden, wenn gleich oben mindestens eine Kategorie gespeichert und diese in der Auswahlliste markiert ist.", "Exportfehler der Kontakte nach Outlook", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    .Close()
                     Exit Sub
                 End If
 
@@ -166,6 +168,8 @@ Partial Public Class foImportExport
                 .Close()
                 olKontakt = Nothing
                 objOutlook = Nothing
+            Else
+                .Close()
             End If
         End With
 
