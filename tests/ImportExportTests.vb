@@ -293,7 +293,7 @@ Public Class ImportExportTests
             d.chExOutlJedesJahr.Checked = True
             Run(d, "chExOutlJedesJahr_Click", d.chExOutlJedesJahr, EventArgs.Empty)
             Dim tasks = Items("task", Sub() d.btExOutlGebDate.PerformClick())
-            Assert.Contains("Es wurden 2 Aufgaben nach Outlook exportiert", Shown.Single())
+            Assert.Contains("Es wurden 1 Aufgaben nach Outlook exportiert", Shown.Single())
             item = tasks.Single()
             Assert.Contains("Subject: Geburtstag: Muster Anna, Bern (12.06.1986)", item)
             Assert.Contains("Categories: impress", item)

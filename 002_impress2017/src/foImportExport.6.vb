@@ -18,6 +18,8 @@ Partial Public Class foImportExport
         Dim jahr As Integer = Year(Now)
         With rsTemp
             If .EOF And .BOF Then
+                Me.Cursor = System.Windows.Forms.Cursors.Default
+                foStart.Cursor = System.Windows.Forms.Cursors.Default
             Else
                 Dim AufgabenOderKalender As String = Nothing
                 Dim olmatelem As Object
@@ -34,6 +36,7 @@ Partial Public Class foImportExport
                     Me.Cursor = System.Windows.Forms.Cursors.Default
                     foStart.Cursor = System.Windows.Forms.Cursors.Default
                     MessageBox.Show("Geburtstage können erst nach Outlook gesandt werden, wenn gleich oben mindestens eine Kategorie gespeichert und diese in der Auswahlliste markiert ist.", "Exportfehler der Geburtstage nach Outlook", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    .Close()
                     Exit Sub
                 End If
 
@@ -51,9 +54,11 @@ Partial Public Class foImportExport
                 'Aufgaben
                 If opExOutlAufgaben.Checked = True Then
                     Dim olmailitem As Outlook.TaskItem 'Deklarierung: Microsoft Outlook 14.0 Object Library
+                    Dim anzahl As Integer = 0
                     Do While Not .EOF
                         If Not IsDBNull(rsTemp.Fields("GebDate").Value) Then
                             olmailitem = olapp.CreateItem(Outlook.OlItemType.olTaskItem)
+                            anzahl += 1
                             With olmailitem
                                 If teExOutlGebDateVor.Text <> "Text vor Namen/GebDat" Then
                                     .Subject = teExOutlGebDateVor.Text & " " & rsTemp.Fields(optImpAnzeigeName).Value & " (" & Format(rsTemp.Fields("GebDate").Value, "dd.MM.yyyy") & ")"
@@ -66,26 +71,25 @@ Partial Public Class foImportExport
                                 ' Round-tripping through "dd.MM.yyyy" keeps only the date part and
                                 ' relies on the current culture reading that pattern back.
                                 dat = (Date.Parse(Format((rsTemp.Fields("GebDate").Value), "dd.MM.yyyy")))
-                                ' Months are compared as two-digit strings, so "03" < "06" works.
+                                ' Month and day are compared as four-digit strings, so "0312" < "0610" works.
                                 ' A birthday in March seen in June moves jahr to next year. A
                                 ' birthday later in the current month keeps the current year.
                                 jahr = Year(Now)
-                                If Format(dat, "MM") < Format(Now, "MM") Then jahr += 1
-                                ' The due year is the birth year's last digit + 5 (or + 10) - the
-                                ' current year's last digit + the current year. For a birth year
-                                ' ending in 6 and current year 2030 that gives 6 + 5 - 0 + 2030 =
-                                ' 2041.
+                                If Format(dat, "MMdd") < Format(Now, "MMdd") Then jahr += 1
+                                ' The due year is the first year from jahr on in which the age
+                                ' ends in 5 (or 0). For a birth year ending in 6 and jahr 2030
+                                ' that gives 2031.
                                 If chExOutlGebDate05.Checked = True Then
                                     'immer erinnern
-                                    .DueDate = Date.Parse(Format(rsTemp.Fields("GebDate").Value, "dd.MM.") & Microsoft.VisualBasic.Right(Str(Year(dat)), 1) + 5 - Microsoft.VisualBasic.Right(Str(Year(Now)), 1) + Year(Now))
+                                    .DueDate = DateSerial(jahr + ((Year(dat) + 5 - jahr) Mod 10 + 10) Mod 10, Month(dat), Microsoft.VisualBasic.Day(dat))
                                 ElseIf chExOutlGebDate10.Checked = True Then
                                     'immer erinnern
-                                    .DueDate = Date.Parse(Format(rsTemp.Fields("GebDate").Value, "dd.MM.") & Microsoft.VisualBasic.Right(Str(Year(dat)), 1) + 10 - Microsoft.VisualBasic.Right(Str(Year(Now)), 1) + Year(Now))
+                                    .DueDate = DateSerial(jahr + ((Year(dat) + 10 - jahr) Mod 10 + 10) Mod 10, Month(dat), Microsoft.VisualBasic.Day(dat))
                                 ElseIf chExOutlJedesJahr.Checked = True Then
                                     ' Start and due fall on the birthday in jahr, and the yearly
                                     ' pattern is capped at 10 occurrences.
-                                    .StartDate = Date.Parse(Format(rsTemp.Fields("GebDate").Value, "dd.MM." & jahr))
-                                    .DueDate = Date.Parse(Format(rsTemp.Fields("GebDate").Value, "dd.MM." & jahr))
+                                    .StartDate = DateSerial(jahr, Month(dat), Microsoft.VisualBasic.Day(dat))
+                                    .DueDate = DateSerial(jahr, Month(dat), Microsoft.VisualBasic.Day(dat))
                                     With .GetRecurrencePattern
                                         .RecurrenceType = Outlook.OlRecurrenceType.olRecursYearly
                                         .Occurrences = 10
@@ -98,7 +102,7 @@ Partial Public Class foImportExport
                                     ' The reminder fires at midnight at the start of the birthday
                                     ' in jahr.
                                     .ReminderSet = True
-                                    .ReminderTime = CDate(Format(rsTemp.Fields("GebDate").Value, "dd.MM." & jahr))
+                                    .ReminderTime = DateSerial(jahr, Month(dat), Microsoft.VisualBasic.Day(dat))
                                 Else
                                     .ReminderSet = False
                                 End If
@@ -112,7 +116,7 @@ Partial Public Class foImportExport
 
                     Me.Cursor = System.Windows.Forms.Cursors.Default
                     foStart.Cursor = System.Windows.Forms.Cursors.Default
-                    MessageBox.Show("Es wurden " & .RecordCount & " Aufgaben nach Outlook exportiert. Sie finden die Aufgaben in der Kategorie <" & AufgabenOderKalender & "<. Falls Sie diese Aufgaben entfernen wollen, können Sie in der Aufgaben-Kontaktansicht von Outlook diese Kategorie löschen.", "Erfolgreicher Export der Aufgaben nach Outlook", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    MessageBox.Show("Es wurden " & anzahl & " Aufgaben nach Outlook exportiert. Sie finden die Aufgaben in der Kategorie <" & AufgabenOderKalender & "<. Falls Sie diese Aufgaben entfernen wollen, können Sie in der Aufgaben-Kontaktansicht von Outlook diese Kategorie löschen.", "Erfolgreicher Export der Aufgaben nach Outlook", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     olmailitem = Nothing
                     'Kalender
                 ElseIf opExOutlKalender.Checked = True Then
@@ -128,12 +132,12 @@ Partial Public Class foImportExport
                                 ' age 45, so a 5erGeb entry.
                                 Dim u As Integer
                                 For u = Year(Now) To Year(Now) + 20
-                                    If CDate(Format(dat, "dd.MM.") & u) < Now Then u += 1 'falls Geburtsdatum bereits überschritten.
+                                    If DateSerial(u, Month(dat), Microsoft.VisualBasic.Day(dat)) < Now Then u += 1 'falls Geburtsdatum bereits überschritten.
                                     'Modul 5
                                     If CDbl(Microsoft.VisualBasic.Right(Str(u - Year(dat)), 1)) = 5 Then
                                         olcalitem = olapp.CreateItem(Outlook.OlItemType.olAppointmentItem)
                                         With olcalitem
-                                            .Start = Format(dat, "dd.MM.") & u
+                                            .Start = DateSerial(u, Month(dat), Microsoft.VisualBasic.Day(dat))
                                             .Subject = "5erGeb: " & rsTemp.Fields(optImpAnzeigeName).Value & " (" & dat & ")"
                                             .AllDayEvent = True
                                             .Categories = AufgabenOderKalender
@@ -154,7 +158,7 @@ Partial Public Class foImportExport
                                     If CDbl(Microsoft.VisualBasic.Right(Str(u - Year(dat)), 1)) = 0 Then
                                         olcalitem = olapp.CreateItem(Outlook.OlItemType.olAppointmentItem)
                                         With olcalitem
-                                            .Start = Format(dat, "dd.MM.") & u
+                                            .Start = DateSerial(u, Month(dat), Microsoft.VisualBasic.Day(dat))
                                             .Subject = "10erGeb: " & rsTemp.Fields(optImpAnzeigeName).Value & " (" & dat & ")"
                                             .AllDayEvent = True
                                             .Categories = AufgabenOderKalender
@@ -191,10 +195,10 @@ Partial Public Class foImportExport
                                     End If
 
                                     jahr = Year(Now)
-                                    ' This uses the same month-only rollover as the task branch.
-                                    If Format(dat, "MM") < Format(Now, "MM") Then jahr += 1
+                                    ' This uses the same rollover as the task branch.
+                                    If Format(dat, "MMdd") < Format(Now, "MMdd") Then jahr += 1
 
-                                    .Start = CDate(Format(dat, "dd.MM.") & jahr)
+                                    .Start = DateSerial(jahr, Month(dat), Microsoft.VisualBasic.Day(dat))
                                     If chExOutlJedesJahr.Checked = True Then
                                         With .GetRecurrencePattern
                                             .RecurrenceType = Outlook.OlRecurrenceType.olRecursYearly
@@ -316,7 +320,7 @@ Partial Public Class foImportExport
 
         End Try
 
-        cstaskreader.Close()
+        If cstaskreader IsNot Nothing Then cstaskreader.Close()
         If dbConn.State = ConnectionState.Open Then dbConn.Close()
     End Sub
     Private Sub liImportGruppen_Click(sender As Object, e As EventArgs) Handles liImportGruppen.Click
@@ -342,6 +346,7 @@ Partial Public Class foImportExport
     Private Sub liImportGruppen_MouseDown(sender As Object, e As MouseEventArgs) Handles liImportGruppen.MouseDown
         'linke Maustaste mit Umschalt und Strg
         If e.Button = MouseButtons.Left And My.Computer.Keyboard.ShiftKeyDown And My.Computer.Keyboard.CtrlKeyDown Then
+            If liImportGruppen.SelectedItems.Count = 0 Then Exit Sub
             'lets make sure the user is certain
             If LöschWarnung("diese Import-Gruppe") = False Then Exit Sub
 
