@@ -129,7 +129,7 @@ Partial Public Class foImportExport
                 End With
                 ' Links are deleted before the recordset is opened, so FindFirst below only sees
                 ' links added during this import.
-                dbDao.Execute("DELETE FROM PersStwVerw WHERE StwId =" & intStwId)
+                If Not StwSchonImportiert(arr, intz) Then dbDao.Execute("DELETE FROM PersStwVerw WHERE StwId =" & intStwId)
                 rsTempPersStwVerw = dbDao.OpenRecordset("SELECT * FROM PersStwVerw ORDER BY StwId, PersId")
                 If arr(2, intz) <> "AdressGruppen" Then
                     If arr(2, intz) <> "Z_Partner_ist_MA" Then
@@ -163,9 +163,9 @@ Partial Public Class foImportExport
                             rsImp.MoveNext()
                         End While
                     End With
-                    rsImp.Close()
-                    rsTempPersStwVerw.Close()
                 End If
+                rsImp.Close()
+                rsTempPersStwVerw.Close()
             End If
             intz = intz + 1
         End While
@@ -174,6 +174,13 @@ Partial Public Class foImportExport
         ' dbDao is left open again on vdbPath, not read-only, for code that runs after this.
         dbDao.Close() : dbDao = dbEn.OpenDatabase(vdbPath, Nothing, False)
     End Sub
+
+    Private Function StwSchonImportiert(arr(,) As String, intz As Integer) As Boolean
+        For j As Integer = 0 To intz - 1
+            If arr(1, j) = arr(1, intz) Then Return True
+        Next
+        Return False
+    End Function
 
     Private Sub btHilfeImport_Click(sender As Object, e As EventArgs) Handles btHilfeImport.Click
         System.Diagnostics.Process.Start("http://helpdesk.example/alles-ueber-personen/")
