@@ -34,6 +34,7 @@ Partial Public Class foOption
             chLetzteDB.Checked = .Fields("LetzteDatenbankJaNein").Value
             chLöschWarnung.Checked = .Fields("LöschWarnung").Value
         End With
+        rsSysTemp.Close()
         ' Optionen holds one row per database, keyed by rdbName. Single quotes are doubled so a
         ' name like O'Brien becomes the literal 'O''Brien'.
         rsSysTemp = dbSysDao.OpenRecordset("SELECT * FROM Optionen WHERE rdbName = '" & Replace(rDbName, "'", "''") & "'")
@@ -361,6 +362,7 @@ Partial Public Class foOption
         Else
             Cursor = Cursors.AppStarting
             coPlz.Enabled = True
+            If rsPlzOrt IsNot Nothing Then rsPlzOrt.Close()
             rsPlzOrt = dbOrt.OpenRecordset("SELECT * FROM [" & Replace(coLand.Text, "]", "") & "] ORDER BY Plz, Ort")
             With rsPlzOrt
                 Do While Not .EOF
