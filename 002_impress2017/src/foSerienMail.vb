@@ -8,6 +8,14 @@ Public Class foSerienMail
     Private Outlook As Outlook.Application
     Private vDateien() As String = Nothing
     Private vSelText As String = "" 'Wird benützt für fett / kursiv-formatierungen etc.
+    Private vDaoOffen As Boolean = False
+
+    Private Sub DaoSchliessen()
+        On Error Resume Next
+        rsTemp.Close()
+        dbDao.Close()
+        rsSysTemp.Close()
+    End Sub
 
     Private Sub btSend_Click(sender As Object, e As EventArgs, Optional vTestMail As Boolean = False) Handles btSend.Click
         Dim SMail As Outlook.MailItem
@@ -21,8 +29,10 @@ Public Class foSerienMail
         End Try
 
         ' Doubling single quotes keeps the name inside the SQL string literal.
+        If vDaoOffen Then DaoSchliessen()
         rsSysTemp = dbSysDao.OpenRecordset("SELECT * FROM Optionen WHERE rdbName = '" & Replace(rDbName, "'", "''") & "'")
         dbDao = dbEn.OpenDatabase(vdbPath, Nothing, False)
+        vDaoOffen = True
 
         If sqlFilter = "" Then
             Dim vFil As String = ""
@@ -61,6 +71,7 @@ Public Class foSerienMail
         Dim vText As String = Nothing
         Dim vAnrede As String = Nothing
         Dim vMailEmpf As String = Nothing
+        Dim vFehler As Boolean = False
 
         Try
             If Not vTestMail Then
@@ -71,7 +82,7 @@ Public Class foSerienMail
 
             ' And binds tighter than Or, so this reads (checked And no account) Or (unchecked And
             ' account text).
-            If chMailAdr1.Checked And coMailKonto.Text = "" Or Not chMailAdr1.Checked And coMailKonto.Text <> "" Then
+            If chMailAdr1.Checked And coMailKonto.Text = "" Or Not chMailAdr1.Checked And coMailKonto.Text <> "" And coMailKonto.Text <> "Versand-Mail-Konto wählen" Then
                 ' The stored default address is needed in both branches, because test mails go to
                 ' it. Either button on the prompt ends the send. DBNull is tested before Len is
                 ' taken.
@@ -171,12 +182,11 @@ Public Class foSerienMail
                                     vAnrede = vAnrede & rsTemp.Fields("Vorname").Value & "<br><br>"
                                 End If
 
-                                ' The text box is overwritten with the HTML form. From the second
-                                ' recipient on, no vbCrLf is left to replace, and the user sees
-                                ' "<br>" in the box afterwards.
-                                teNachricht.Text = Replace(teNachricht.Text, vbCrLf, "<br>")
+                                ' The HTML form goes into a local copy, so the text box keeps
+                                ' the line breaks as entered.
+                                Dim vNachricht As String = Replace(teNachricht.Text, vbCrLf, "<br>")
 
-                                .HTMLBody = vAnrede & teNachricht.Text & vText
+                                .HTMLBody = vAnrede & vNachricht & vText
                                 .Importance = Microsoft.Office.Interop.Outlook.OlImportance.olImportanceNormal
 
                                 ' The files come from vDateien, set in btDateien_Click. The text
@@ -211,6 +221,7 @@ Public Class foSerienMail
             End If
 
         Catch ex As Exception
+            vFehler = True
             ' The exception is matched by its German message text, so these branches only apply
             ' when the messages are German.
             If ex.Message = "Der Objektverweis wurde nicht auf eine Objektinstanz festgelegt." Then
@@ -221,7 +232,9 @@ Public Class foSerienMail
                 MsgBox(ex.Message, vbExclamation, Me.Text)
             End If
         End Try
-        MessageBox.Show("Die Serienmails sind im Outlook-Postausgang zum Versand bereit.", "Serienmail-Versand erfolgreich", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If Not vFehler And Not vTestMail Then
+            MessageBox.Show("Die Serienmails sind im Outlook-Postausgang zum Versand bereit.", "Serienmail-Versand erfolgreich", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
 
         'Cursor-Vorgabe'
         foStart.Cursor = Cursors.Default
@@ -299,7 +312,7 @@ Public Class foSerienMail
                     teDateien.Text = Mid(teDateien.Text, 3)
 
                     'Letztes Verzeichnis speichern'
-                    optLastDir = .InitialDirectory
+                    optLastDir = Path.GetDirectoryName(.FileName)
                 End If
             End With
         Catch ex As Exception
@@ -352,7 +365,8 @@ Public Class foSerienMail
         ' Layout is yyyy-MM-dd-HHmmss#subject.smail, and btOpenTextFile_Click reads the subject
         ' back after the "#". A second save with the same subject in the same second overwrites
         ' the first file.
-        Dim mFileName As String = Strings.Left(mDir & Format(Now, "yyyy") & "-" & Format(Now, "MM") & "-" & Format(Now, "dd") & "-" & Format(Now, "HH") & Format(Now, "mm") & Format(Now, "ss") & "#" & mFileName2 & ".smail", 255)
+        Dim vJetzt As Date = Now
+        Dim mFileName As String = Strings.Left(mDir & Format(vJetzt, "yyyy") & "-" & Format(vJetzt, "MM") & "-" & Format(vJetzt, "dd") & "-" & Format(vJetzt, "HH") & Format(vJetzt, "mm") & Format(vJetzt, "ss") & "#" & mFileName2 & ".smail", 255)
 
         Dim fs1 As FileStream = File.Create(mFileName)
         Dim stmWrite As New StreamWriter(fs1, Encoding.Default)
