@@ -27,9 +27,10 @@ Partial Public Class foStart
                     ' instead of the direct link to the resource.
                     If chResGruppe.Checked Then
                         rsTemp = dbDao.OpenRecordset("SELECT Stichwort, Stichworte.StwId FROM Stichworte,StwResVerw WHERE Stichworte.StwId=StwResVerw.StwId And StwResVerw.ResId = " & vResGridId & " ORDER BY Stichwort")
+                        vStwGrId = 0
                         Do While rsTemp.EOF = False
                             ' If several keywords end in "(gr)", the last one in alphabetical
-                            ' order wins. If none does, vStwGrId keeps the value it held before.
+                            ' order wins. If none does, vStwGrId stays 0.
                             If Strings.Right(rsTemp.Fields("Stichwort").Value, 4) = "(gr)" Then vStwGrId = rsTemp.Fields("StwId").Value
                             rsTemp.MoveNext()
                         Loop
@@ -130,7 +131,7 @@ Partial Public Class foStart
         End If
         ' A right click first runs grBuch_ClickAction above, then records the header of the
         ' clicked column.
-        If e.Button = Windows.Forms.MouseButtons.Right Then vgrBuchHeader = grBuch.Columns(e.ColumnIndex).HeaderText
+        If e.Button = Windows.Forms.MouseButtons.Right And e.ColumnIndex >= 0 Then vgrBuchHeader = grBuch.Columns(e.ColumnIndex).HeaderText
     End Sub
 
     Private Sub grBuchCellMouseClickSub()
@@ -229,7 +230,9 @@ Partial Public Class foStart
             With BtBuchPdfTxt
                 .Tag = "pdf"
                 ' The relative path is resolved against the current directory of the process.
+                Dim vAltBild As Image = .Image
                 .Image = Image.FromFile("adobe-reader-32.png")
+                If vAltBild IsNot Nothing Then vAltBild.Dispose()
             End With
             BuchWebBrowser.Visible = False
             LiBuchDateiPfad_fill(Nothing)
@@ -311,10 +314,12 @@ Partial Public Class foStart
                 dtBuch.AcceptChanges()
                 If dbConn.State = ConnectionState.Open Then dbConn.Close()
             Catch ee As Exception
-                ' On this error dtBuch is neither accepted nor rejected, so its rows stay marked
-                ' as changed and are sent again on the next save.
+                ' On this error the pending changes in dtBuch are rejected, so they are not sent
+                ' again on the next save.
                 If ee.Message = "Parallelitätsverletzung: Der UpdateCommand hat sich auf 0 der erwarteten 1 Datensätze ausgewirkt." Then
                     'Kommt vor, wenn gleichzeitig gespeichert wird. Irgendein Prozesslock von Access
+                    MessageBox.Show("Die letzte Änderung konnte nicht gespeichert werden, weil das Buch gleichzeitig gespeichert wurde. Bitte geben Sie die Änderung erneut ein.", "Speicherfehler", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    dtBuch.RejectChanges()
                 Else
                     MessageBox.Show("Fehlermeldung: " & ee.Message & zs & "Unter Umständen wurde das Buch oder Teile daraus trotzdem gespeichert. Falls das häufiger vorkommt, können Sie einen ScreenShot an support.example senden.  Tipp: Kopieren Sie den Text mit CTRL-C, starten Sie impress neu und fügen Sie den Text im Buch neu ein.", "Eventueller Speicherfehler", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     ' This discards every pending change in dtBuch, not just the field that was
