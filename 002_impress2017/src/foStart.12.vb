@@ -62,7 +62,7 @@ Partial Public Class foStart
         ' vKeyCode is reset.
         If vKeyCode = Keys.Up Or vKeyCode = Keys.Down Or vKeyCode = Keys.PageDown Or vKeyCode = Keys.PageUp Then
             vKeyCode = Nothing
-        ElseIf coBuchBib.SelectedIndex >= 0 And Not vCancelSub And coBuchBib.Text <> "Stichwort wählen / eingeben" And coBuchBib.Text <> "System.Data.DataRowView" And coBuchBib.SelectedValue.ToString <> "System.Data.DataRowView" Then
+        ElseIf coBuchBib.SelectedIndex >= 0 AndAlso Not vCancelSub AndAlso coBuchBib.Text <> "Stichwort wählen / eingeben" AndAlso coBuchBib.Text <> "System.Data.DataRowView" AndAlso coBuchBib.SelectedValue.ToString <> "System.Data.DataRowView" Then
             coBuchBibSub()
         End If
     End Sub
@@ -73,7 +73,6 @@ Partial Public Class foStart
         sBibId = CType(coBuchBib.SelectedValue, Long)
         If Len(coBuchBib.Text) = 0 Then Exit Sub
         Dim newBibText As String = coBuchBib.Text
-        dbDao = dbEn.OpenDatabase(vdbPath)
         Dim newBibId As Long = 0
         newBibId = coResBib_NeueBibelstelle(newBibText)
         ' A link row is inserted only for a nonzero passage id.
@@ -90,6 +89,9 @@ Partial Public Class foStart
                     rsTemp.Close()
                     dbDao.Close()
                     LiBuchBib_fill()
+                Else
+                    rsTemp.Close()
+                    dbDao.Close()
                 End If
             End With
         End If
@@ -132,8 +134,11 @@ Partial Public Class foStart
             Try
                 Dim StwId As Long = CType(liBuchStw.SelectedItems(0).SubItems(2).Text, Long)
                 dbDao = dbEn.OpenDatabase(vdbPath)
-                dbDao.Execute("DELETE FROM StwBuchVerw WHERE StwId = " & CType(StwId, String) & " AND BuchId = " & CType(vBuchGridId, String))
-                dbDao.Close()
+                Try
+                    dbDao.Execute("DELETE FROM StwBuchVerw WHERE StwId = " & CType(StwId, String) & " AND BuchId = " & CType(vBuchGridId, String))
+                Finally
+                    dbDao.Close()
+                End Try
                 LiBuchStw_fill()
             Catch ex As Exception
                 ' The match is on the localized message text, so the specific hint only appears
@@ -302,6 +307,7 @@ Partial Public Class foStart
         Catch ex As Exception
             If ex.Message = "Der Index war außerhalb des Arraybereichs." Then
                 Windows.Forms.MessageBox.Show("Bitte wählen Sie exakt das Stichwort aus, welche Sie auswählen wollen.", "Fehler beim Wählen des Stichwortes", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
+            Else : MsgBox(ex.Message, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, Me.Text)
             End If
         End Try
     End Sub
