@@ -17,9 +17,9 @@ Partial Public Class foStart
                 ' string or Nothing takes the clearing branch.
                 If Len(vFileName) Then
                     ' Lade Bild in die Bindung
-                    Dim objImgStream As New IO.FileStream(vFileName, IO.FileMode.Open, IO.FileAccess.Read)
-                    picPersBox.Image = New Bitmap(objImgStream)
-                    objImgStream.Close()
+                    Using objImgStream As New IO.FileStream(vFileName, IO.FileMode.Open, IO.FileAccess.Read)
+                        picPersBox.Image = New Bitmap(objImgStream)
+                    End Using
                     ' The path is kept next to the bitmap so later code can read the file name
                     ' back from the box.
                     picPersBox.ImageLocation = vFileName
@@ -138,9 +138,9 @@ Partial Public Class foStart
                 If teBuchWertung.Text = "" Then
                     drvBuch("Wertung") = DBNull.Value
                 Else
-                    If IsNumeric(teBuchWertung.Text) Then
-                        ' IsNumeric accepts any numeric text, not just whole numbers. Val reads
-                        ' only up to the first character it cannot parse, so "3,5" is stored as 3.
+                    If IsNumeric(teBuchWertung.Text) AndAlso Integer.TryParse(teBuchWertung.Text, Nothing) Then
+                        ' Only whole numbers pass both checks; text such as "3,5" takes the
+                        ' message branch below.
                         drvBuch("Wertung") = Val(teBuchWertung.Text)
                     Else
                         MessageBox.Show("Das Textfeld <Wertung> muss eine Ganzzahl beinhalten oder leer sein.", "Nicht mögliche Eingabe", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -350,6 +350,7 @@ Partial Public Class foStart
         Dim vHeaderText As String = grRes.Columns(mouseLocation.ColumnIndex).HeaderText
         If vHeaderText <> "Titel" And vHeaderText <> "Art" Then
             grRes.Columns(mouseLocation.ColumnIndex).Visible = False
+            dbSysDao.Close()
             dbSysDao = dbEn.OpenDatabase(vdbSysPath)
             ' The option column name is built from the header, e.g. "Autor" becomes
             ' grResAutorJaNein. The header text must therefore match an existing field in
@@ -532,6 +533,7 @@ Partial Public Class foStart
         Dim vHeaderText As String = grBuch.Columns(mouseLocation.ColumnIndex).HeaderText
         If vHeaderText <> "Titel" Then
             grBuch.Columns(mouseLocation.ColumnIndex).Visible = False
+            dbSysDao.Close()
             dbSysDao = dbEn.OpenDatabase(vdbSysPath)
             dbSysDao.Execute("UPDATE Optionen SET grBuch" & vHeaderText & "JaNein = False WHERE rDbName = '" & Replace(rDbName, "'", "''") & "'")
             dbSysDao.Close()
