@@ -31,7 +31,7 @@ Partial Public Class foStart
                     ' This runs only after the user confirms. Each collected ResId goes to
                     ' grResCellMouseClickSub with False. vResId holds ids, not row indexes, so
                     ' rows moving during deletion do not change which records are hit.
-                    For i As Integer = 0 To UBound(vResId)
+                    For i As Integer = 0 To vNr - 1
                         Call grResCellMouseClickSub(vResId(i), False)
                     Next
                 End If
@@ -154,12 +154,11 @@ Partial Public Class foStart
                 Try
                     My.Computer.FileSystem.DeleteFile(vText, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
                 Catch ex As IO.IOException
-                    ' The first matching case wins. Image extensions are compared as written, so
-                    ' ".JPG" does not match; only the PDF case is upper-cased. An IOException with
-                    ' any other extension leaves the Select, and the database row below is still
-                    ' deleted.
+                    ' The first matching case wins. Image extensions are compared in lower case,
+                    ' so ".JPG" matches too; the PDF case is upper-cased. An IOException with
+                    ' any other extension is reported, and the database row is kept.
                     Select Case True
-                        Case Path.GetExtension(vText) = ".jpg" Or Path.GetExtension(vText) = ".png" Or Path.GetExtension(vText) = ".gif" Or Path.GetExtension(vText) = ".jpeg" Or Path.GetExtension(vText) = ".bmp"
+                        Case LCase(Path.GetExtension(vText)) = ".jpg" Or LCase(Path.GetExtension(vText)) = ".png" Or LCase(Path.GetExtension(vText)) = ".gif" Or LCase(Path.GetExtension(vText)) = ".jpeg" Or LCase(Path.GetExtension(vText)) = ".bmp"
                             'Objekt für das Bild vorher leeren, weil das Bild offen ist und gelöscht werden soll.
                             picPersBox.ImageLocation = Nothing
                             picPersBox.Image = Nothing
@@ -172,14 +171,22 @@ Partial Public Class foStart
                                 MessageBox.Show("Die Datei:  " & vText & zs & " kann nicht gelöscht werden, weil impress sie schon für die Vorschau geöffnet hat. Wählen Sie zuerst eine andere Ressource und als zweites nochmals diese Ressource. Klicken Sie nun mit der rechten Maustaste direkt auf die Datei und löschen Sie diese.", "Datei kann nicht gelöscht werden", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                                 ' Leaving here keeps the database row, so the entry and the file
                                 ' stay in step.
+                                dbDao.Close()
                                 Exit Sub
                             Else
                                 ' The preview browser holds the PDF. It is blanked, disposed and
                                 ' replaced, then the UI thread waits 3 seconds so the handle is
                                 ' let go before deleting.
                                 ResWebBrowser.Navigate("About:Blank")
+                                Dim vWebParent As Control = ResWebBrowser.Parent, vWebIndex As Integer = -1
+                                If Not IsNothing(vWebParent) Then vWebIndex = vWebParent.Controls.GetChildIndex(ResWebBrowser)
+                                Dim vWebBounds As Rectangle = ResWebBrowser.Bounds, vWebDock As DockStyle = ResWebBrowser.Dock, vWebAnchor As AnchorStyles = ResWebBrowser.Anchor
                                 ResWebBrowser.Dispose()
                                 ResWebBrowser = New WebBrowser
+                                ResWebBrowser.Bounds = vWebBounds
+                                ResWebBrowser.Anchor = vWebAnchor
+                                ResWebBrowser.Dock = vWebDock
+                                If Not IsNothing(vWebParent) Then vWebParent.Controls.Add(ResWebBrowser) : vWebParent.Controls.SetChildIndex(ResWebBrowser, vWebIndex)
                                 ResWebBrowser.Refresh()
                                 Thread.Sleep(3000)
                                 'Datei löschen
@@ -187,14 +194,19 @@ Partial Public Class foStart
                                 'Browsersteuerung durch löschen ausblenden
                                 ResWebBrowser.Visible = False
                             End If
+                        Case Else
+                            MessageBox.Show("Die Datei:  " & vText & zs & " kann nicht gelöscht werden." & zs & ex.Message, "Datei kann nicht gelöscht werden", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                            dbDao.Close()
+                            Exit Sub
                     End Select
                 End Try
             Else
                 ' On Yes the missing file's row is still deleted below.
-                If MsgBox("Die Datei:  " & vText & zs & "kann nicht gefunden werden. Soll der Eintrag aus der Datenbank gelöscht werden?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Fehlende Datei") = MsgBoxResult.No Then Exit Sub
+                If MsgBox("Die Datei:  " & vText & zs & "kann nicht gefunden werden. Soll der Eintrag aus der Datenbank gelöscht werden?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Fehlende Datei") = MsgBoxResult.No Then dbDao.Close() : Exit Sub
             End If
         End If
         'Datei aus Datenbank löschen
+        dbDao.Close()
         dbDao = dbEn.OpenDatabase(vdbPath, Nothing, False)
         ' vFileId is a Long, so it is joined without quotes.
         dbDao.Execute("DELETE FROM File WHERE FileId = " & vFileId)
@@ -370,6 +382,7 @@ Partial Public Class foStart
                 If InStr(vAttFile, "image") > 0 Then
                 Else
                     'Save each attachment to the default directory
+                    If File.Exists(vDir & vAttFile) Then vAttFile = Format(Today, "yyyy-MM-dd") & "_" & ZufallsZahl() & "_" & attachment.FileName
                     attachment.SaveAsFile(vDir & vAttFile)
                     Arr(vNr) = vDir & vAttFile
                     vNr += 1
