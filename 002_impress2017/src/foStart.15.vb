@@ -471,7 +471,7 @@ Partial Public Class foStart
                 If vNeuRB = False Then If vGotFocus <> tePlz.Text Then SpeichernPlzOrt()
             End If
         Else
-            If vGotFocus <> tePlz.Text Then
+            If vNeuRB = False And vGotFocus <> tePlz.Text Then
                 drvPers.BeginEdit()
                 drvPers("Plz") = tePlz.Text
                 drvPers("WriteDate") = Now
