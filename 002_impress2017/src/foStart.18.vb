@@ -395,7 +395,9 @@ Partial Public Class foStart
                             teVorname1.Focus()
 
                         End If
+                        .Close()
                     End With
+                    dbDao.Close()
                 End If
             End If
         End With
@@ -556,7 +558,7 @@ Partial Public Class foStart
     Private Sub picPersBox_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
         Handles picPersBox.MouseDoubleClick
 
-        Process.Start(picPersBox.ImageLocation)
+        If Len(picPersBox.ImageLocation) Then Process.Start(picPersBox.ImageLocation)
     End Sub
 
 #End Region
