@@ -12,13 +12,14 @@ Partial Public Class foStart
                 Dim rfile As String = liResDateiPfad.SelectedItems.Item(0).SubItems.Item(1).Text + liResDateiPfad.SelectedItems.Item(0).Text
                 ResWebBrowser.Visible = False
                 If IO.File.Exists(rfile) Then
-                    ' These comparisons are case-sensitive, so ".JPG" or ".DOCX" matches no branch
-                    ' and nothing is shown. Only PDF is compared upper-cased.
-                    If Path.GetExtension(rfile) = ".jpg" Or Path.GetExtension(rfile) = ".png" Or Path.GetExtension(rfile) = ".gif" Or Path.GetExtension(rfile) = ".jpeg" Or Path.GetExtension(rfile) = ".bmp" Then
+                    ' The extension is compared in lower case, so ".JPG" and ".jpg" are treated
+                    ' alike. PDF is compared upper-cased.
+                    If LCase(Path.GetExtension(rfile)) = ".jpg" Or LCase(Path.GetExtension(rfile)) = ".png" Or LCase(Path.GetExtension(rfile)) = ".gif" Or LCase(Path.GetExtension(rfile)) = ".jpeg" Or LCase(Path.GetExtension(rfile)) = ".bmp" Then
                         picResBox.Visible = True
-                        Dim s As New IO.FileStream(rfile, IO.FileMode.Open, IO.FileAccess.Read)
-                        picResBox.Image = New Bitmap(s)
-                        s.Close()
+                        Using s As New IO.FileStream(rfile, IO.FileMode.Open, IO.FileAccess.Read)
+                            picResBox.Image = New Bitmap(s)
+                            s.Close()
+                        End Using
                         picResBox.ImageLocation = rfile
                     ElseIf UCase(Path.GetExtension(rfile)) = ".PDF" Then
                         ResWebBrowser.Visible = True
@@ -26,7 +27,7 @@ Partial Public Class foStart
                         ' The fragment asks the PDF viewer to open the file at 50 % zoom.
                         rfile = rfile & "#zoom=50"
                         ResWebBrowser.Navigate(rfile)
-                    ElseIf Path.GetExtension(rfile) = ".docx" Or Path.GetExtension(rfile) = ".doc" Then
+                    ElseIf LCase(Path.GetExtension(rfile)) = ".docx" Or LCase(Path.GetExtension(rfile)) = ".doc" Then
 
                         Dim Word As Microsoft.Office.Interop.Word.Application
                         Try
@@ -85,13 +86,13 @@ Partial Public Class foStart
                     Dim rfile As String = liResDateiPfad.SelectedItems.Item(0).SubItems.Item(1).Text + liResDateiPfad.SelectedItems.Item(0).Text
                     Dim fp As String = ""
                     If IO.File.Exists(rfile) Then
-                        If Path.GetExtension(rfile) = ".jpg" Or Path.GetExtension(rfile) = ".png" Or Path.GetExtension(rfile) = ".gif" Or Path.GetExtension(rfile) = ".jpeg" Or Path.GetExtension(rfile) = ".bmp" Then
+                        If LCase(Path.GetExtension(rfile)) = ".jpg" Or LCase(Path.GetExtension(rfile)) = ".png" Or LCase(Path.GetExtension(rfile)) = ".gif" Or LCase(Path.GetExtension(rfile)) = ".jpeg" Or LCase(Path.GetExtension(rfile)) = ".bmp" Then
                             .picZoom.Visible = True
                             .teZoom.Visible = False
                             .webZoom.Visible = False
-                            Dim s As New IO.FileStream(rfile, IO.FileMode.Open, IO.FileAccess.Read)
-                            .picZoom.Image = New Bitmap(s)
-                            s.Close()
+                            Using s As New IO.FileStream(rfile, IO.FileMode.Open, IO.FileAccess.Read)
+                                .picZoom.Image = New Bitmap(s)
+                            End Using
                             .picZoom.ImageLocation = rfile
                         ElseIf UCase(Path.GetExtension(rfile)) = ".PDF" Then
                             .picZoom.Visible = False
