@@ -60,11 +60,11 @@ Partial Public Class foStart
                     Dim iDatei As String
                     For i = liResDateiPfad.Items.Count - 1 To 0 Step -1
                         iName = liResDateiPfad.Items(i).Text
-                        ' The extension test is case-sensitive, so only these exact lower-case
-                        ' extensions are inserted as pictures. Other attachments are skipped
+                        ' The extension test ignores case, so only these extensions are
+                        ' inserted as pictures. Other attachments are skipped
                         ' silently.
-                        If Path.GetExtension(iName) = ".jpg" Or Path.GetExtension(iName) = ".png" Or Path.GetExtension(iName) = ".gif" _
-                            Or Path.GetExtension(iName) = ".jpeg" Or Path.GetExtension(iName) = ".bmp" Then
+                        If LCase(Path.GetExtension(iName)) = ".jpg" Or LCase(Path.GetExtension(iName)) = ".png" Or LCase(Path.GetExtension(iName)) = ".gif" _
+                            Or LCase(Path.GetExtension(iName)) = ".jpeg" Or LCase(Path.GetExtension(iName)) = ".bmp" Then
                             ' Column 1 holds the folder and is joined directly to the file name.
                             ' The folder text must end with a separator, e.g. "C:\Bilder\" &
                             ' "a.jpg".
@@ -135,11 +135,14 @@ Partial Public Class foStart
 
                 objRange.Text = vString
                 ' Len returns 0 for both Nothing and "", so a person without a picture adds no
-                ' image. Unlike the resource attachments, the file is not checked for existence
-                ' here.
+                ' image. A missing picture file only shows a warning, as for the resource attachments.
                 If Len(picPersBox.ImageLocation) <> 0 Then
                     wdApp.Selection.EndOf(6, 0)
-                    wddoc.Application.Selection.InlineShapes.AddPicture(picPersBox.ImageLocation)
+                    If File.Exists(picPersBox.ImageLocation) Then
+                        wddoc.Application.Selection.InlineShapes.AddPicture(picPersBox.ImageLocation)
+                    Else
+                        MessageBox.Show("impress kann die Datei " & picPersBox.ImageLocation & " nicht finden. Vielleicht ist auch die Schreibweise der Datei nicht windows-konform.", "Fehlende Datei", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    End If
                 End If
         End Select
 
