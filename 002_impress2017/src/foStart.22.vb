@@ -39,10 +39,12 @@ Partial Public Class foStart
     Dim dbX As Dao.Database = dbEn.OpenDatabase(optCopyDbFile) 'wir kopieren in die zu öffnende Datenbank
     Dim rs As Dao.Recordset = Nothing
     Dim ResNewId As Integer = 0
+    Try
 
     ' The source is the open impress database and the target is the picked file. Both are opened
     ' through the same engine dbEn.
     dbDao = dbEn.OpenDatabase(vdbPath) 'wir kopieren von aus der impress DB
+    Try
 
     Select Case optTabMain
       Case "Res"
@@ -224,8 +226,7 @@ Partial Public Class foStart
               End With
             End If
 
-            ' The source database is closed only here, after a successful resource copy.
-            dbDao.Close()
+            ' The source database is closed at the end of the sub, after the copy or after an error.
 
 
           Else
@@ -367,7 +368,6 @@ Partial Public Class foStart
               rsBibNeu.Close()
             End If
 
-            dbDao.Close()
           Else
             MessageBox.Show("Ein Buch mit gleichen Daten: Titel und Untertitel wurde in der Datenbank <" & optCopyDbFile & "> schon einmal erfasst", "Doppelte Kopie", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
@@ -458,8 +458,7 @@ Partial Public Class foStart
                 rsPersStwVerw.Close()
                 rsVerw.Close()
               End If
-              ' The source database is closed only when group transfer is switched on.
-              dbDao.Close()
+              ' The source database is closed at the end of the sub, also when group transfer is off.
             End If
           Else
             MessageBox.Show("Eine Person mit gleichen Daten: Name, Vorname und Ort wurde in der Datenbank <" & optCopyDbFile & "> schon einmal erfasst", "Doppelte Kopie", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -471,7 +470,12 @@ Partial Public Class foStart
     ' This closes only the recordset last assigned to rs. After files or links were copied, that
     ' is the File or Internet recordset.
     rs.Close()
-    dbX.Close()
+    Finally
+      dbDao.Close()
+    End Try
+    Finally
+      dbX.Close()
+    End Try
     MessageBox.Show("Der Datensatz wurde in folgende Datei kopiert:" & zs & optCopyDbFile, "Erfolgreiche Kopie", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
   End Sub
 
