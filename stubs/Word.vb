@@ -12,6 +12,10 @@ Namespace Global.Microsoft.Office.Interop.Word
         wdFormatPDF = 17
     End Enum
 
+    Public Enum WdSaveOptions
+        wdDoNotSaveChanges = 0
+    End Enum
+
     Public Class Application
         Private ReadOnly docs As Documents
         Private shown As Boolean

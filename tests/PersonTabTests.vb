@@ -247,7 +247,7 @@ Public Class PersonTabTests
         Assert.Contains("[table 1, cell 2,3]" & Environment.NewLine & "Muster " & Environment.NewLine & " Co, Bern" & Environment.NewLine & Environment.NewLine & adresse, doc)
 
         Typing(Sub() Answering(Sub() fo.mnExWordA4EtikettenAdressen6xHerma4653.PerformClick()), "")
-        Assert.StartsWith("Der Export nach Word ist nicht möglich", Shown(0))
+        Assert.Empty(Shown)
     End Sub
 
     <Fact>

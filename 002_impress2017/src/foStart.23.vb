@@ -69,8 +69,8 @@ Partial Public Class foStart
         tePersNotizen.Font = New Font(tePersNotizen.Font.Name, tePersNotizen.Font.Size + 1, FontStyle.Regular)
     End Sub
     Private Sub mnExAnzFontMinus_Click(sender As Object, e As EventArgs) Handles mnExAnzFontMinus.Click
-        teResNotizen.Font = New Font(teResNotizen.Font.Name, teResNotizen.Font.Size - 1, FontStyle.Regular)
-        tePersNotizen.Font = New Font(tePersNotizen.Font.Name, tePersNotizen.Font.Size - 1, FontStyle.Regular)
+        If teResNotizen.Font.Size > 1 Then teResNotizen.Font = New Font(teResNotizen.Font.Name, teResNotizen.Font.Size - 1, FontStyle.Regular)
+        If tePersNotizen.Font.Size > 1 Then tePersNotizen.Font = New Font(tePersNotizen.Font.Name, tePersNotizen.Font.Size - 1, FontStyle.Regular)
     End Sub
     Private Sub laStrasse_Click(sender As Object, e As EventArgs) Handles laStrasse.Click
         ' Process.Start with a URL opens the search in the default browser. The address is joined
@@ -250,6 +250,8 @@ Partial Public Class foStart
             MsgBox(ex.Message & vbCrLf & "Es kann sein, dass Wort zurzeit stark ausgelastet ist. Versuchen Sie es in " &
                          "ein paar Sekunden nochmals. Sollte dieser Fehler vermehrt auftreten, machen Sie bitte einen " &
                          "Screenshot und senden Sie ihn an die Support-Mail-Adresse. Danke.", vbExclamation, "Der Export nach Word ist nicht möglich")
+        Finally
+            Cursor = Cursors.Default
         End Try
     End Sub
     ''' <summary>
@@ -269,12 +271,11 @@ Partial Public Class foStart
                     vZeile = .Fields("optResText2").Value & zs & zs
                 Else
                     MessageBox.Show("Bitte geben Sie bei Extra / Einstellungen / Personen Ihre Absenderadresse ein.", "Fehlender Absender", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    .Close()
                 End If
             End If
             .Close()
         End With
-        ' The AppStarting cursor set here is reset by the callers once the text is in Word.
+        ' The AppStarting cursor set here is reset by the callers when the export ends.
         Cursor = Cursors.AppStarting
         ' Only the first "&" in the sender text is replaced by zs. Example: "Muster & Co" becomes
         ' "Muster ", zs, " Co"; a second "&" stays as it is.
@@ -290,6 +291,7 @@ Partial Public Class foStart
         Dim oWordDoc As Microsoft.Office.Interop.Word.Document
         Dim oWordTable As Microsoft.Office.Interop.Word.Table
         Dim ii As Integer
+        Dim vEingabe As String
         Dim oWordCellRange As Microsoft.Office.Interop.Word.Range
         Try
             vZeile = VStringAusAbsender()
@@ -312,11 +314,15 @@ Partial Public Class foStart
                     ' message.
                     oWordTable = oWordDoc.Tables.Item(1)
                     vZeile = vZeile & teAnrede1.Text & zs & teVorname1.Text & " " & teName.Text & zs & teStrasse.Text & zs & IIf(Len(teAdrZusatz.Text) > 0, teAdrZusatz.Text & zs, "") & tePlz.Text & " " & teOrt.Text & IIf(Len(teLand.Text) > 0, zs & teLand.Text, "")
-                    ' The suggested number is 1. The loop below asks again while the entry is 0 or
-                    ' above 6.
-                    ii = CInt(InputBox("Zahl zwischen 1 bis 6 eingeben:", "Auf welche Etikette soll die Adresse gedruckt werden?", ii))
-                    Do While ii = 0 Or ii > 6
-                        ii = CInt(InputBox("Zahl zwischen 1 bis 6 eingeben:", "Auf welche Etikette soll die Adresse gedruckt werden?", ii))
+                    ' The suggested number is 1. The loop below asks again while the entry is not
+                    ' a whole number from 1 to 6; an empty entry closes the document unsaved.
+                    vEingabe = InputBox("Zahl zwischen 1 bis 6 eingeben:", "Auf welche Etikette soll die Adresse gedruckt werden?", ii)
+                    Do While Not Integer.TryParse(vEingabe, ii) OrElse ii < 1 OrElse ii > 6
+                        If Len(vEingabe) = 0 Then
+                            oWordDoc.Close(SaveChanges:=Microsoft.Office.Interop.Word.WdSaveOptions.wdDoNotSaveChanges)
+                            Exit Sub
+                        End If
+                        vEingabe = InputBox("Zahl zwischen 1 bis 6 eingeben:", "Auf welche Etikette soll die Adresse gedruckt werden?", vEingabe)
                     Loop
                     ' The six labels map row by row onto columns 1 and 3. Label n goes to row (n +
                     ' 1) \ 2, in column 1 when n is odd and column 3 when n is even. Example:
@@ -359,6 +365,8 @@ Partial Public Class foStart
             MsgBox(ex.Message & vbCrLf & "Es kann sein, dass Wort zurzeit stark ausgelastet ist. Versuchen Sie es in " &
                          "ein paar Sekunden nochmals. Sollte dieser Fehler vermehrt auftreten, machen Sie bitte einen " &
                          "Screenshot und senden Sie ihn an die Support-Mail-Adresse. Danke.", vbExclamation, "Der Export nach Word ist nicht möglich")
+        Finally
+            Cursor = Cursors.Default
         End Try
     End Sub
 
