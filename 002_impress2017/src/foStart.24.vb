@@ -204,7 +204,7 @@ Partial Public Class foStart
                     End If
                 Next
                 If MessageBox.Show(fl & " Personen sind zur Löschung markiert. Soll impress die Personen löschen? Der Prozess kann nicht rückgängig gemacht werden.", "Warnung vor Löschung", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.Yes Then
-                    For lv As Integer = 0 To UBound(vPersGridSelected)
+                    For lv As Integer = 0 To fl - 1
                         ' Called once per selected person with False as second argument.
                         grPersCellMouseClickSub(vPersGridSelected(lv), False)
                     Next
@@ -267,7 +267,10 @@ Partial Public Class foStart
                 ' The wait cursor is reset while the confirmation is shown and set again before
                 ' the inserts.
                 Me.Cursor = System.Windows.Forms.Cursors.Default
-                If MessageBox.Show(fl & " Personen sind markiert, um der Gruppe zugeordnet <" & vStichwort & "> zu werden. Soll impress den Prozess ausführen?", "Personen Gruppe zuordnen", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.No Then Exit Sub
+                If MessageBox.Show(fl & " Personen sind markiert, um der Gruppe zugeordnet <" & vStichwort & "> zu werden. Soll impress den Prozess ausführen?", "Personen Gruppe zuordnen", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.No Then
+                    dbDao.Close()
+                    Exit Sub
+                End If
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
                 For lv As Integer = 0 To UBound(vPersGridSelected)
                     vPersId = (vPersGridSelected(lv))
@@ -478,6 +481,7 @@ Partial Public Class foStart
                 vNewFileName = vOrdnerWord & Format(Today, "yyyy-MM-dd") & "_" & System.IO.Path.GetFileName(i)
                 If System.IO.File.Exists(vNewFileName) Then
                     If MessageBox.Show("Die Datei <" & vNewFileName & "> ist schon vorhanden. Soll impress der Datei einen erweiterten Namen geben?" & zs & "Mit <Nein> wird der Vorgang abgebrochen.", "impress gibt der Datei einen erweiterten Namen", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+                        If vFileCounter > 0 Then SaveFilesBuch(vStrings)
                         Exit Sub
                     End If
                     ' On a name clash the ZufallsZahl result is put between the date and the file
@@ -499,6 +503,7 @@ Partial Public Class foStart
         ' Dateien ins clipboard copieren.
         ' .Text is more important than .SubItems("File").Text as item.Text is set to main column
 
+        If liBuchDateiPfad.SelectedItems.Count = 0 Then Exit Sub
         Dim vFile As String = liBuchDateiPfad.SelectedItems(0).Text
         ' Column 1 holds the path with its trailing backslash and the item text holds the file
         ' name, so both are joined without a separator.
@@ -539,6 +544,7 @@ Partial Public Class foStart
     Private Sub ConBuchFilePath_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConBuchFilePath.Click
         ' Abhängig davon ob der Zielpfad ein url enthält oder das Explorerobjekt aufruft
 
+        If liBuchDateiPfad.SelectedItems.Count = 0 Then Exit Sub
         Dim vFile As String = liBuchDateiPfad.SelectedItems(0).Text
         Dim vPath As String = liBuchDateiPfad.SelectedItems(0).SubItems(1).Text
         ' Explorer reads its arguments split at commas, so a comma in the path would break the
