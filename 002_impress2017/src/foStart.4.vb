@@ -208,12 +208,15 @@ Partial Public Class foStart
             ModuleDataBinding.LiResVersionen()
 
         Catch ex As Exception
-            ' Only exceptions whose message starts with this German text are shown to the user.
-            ' The match depends on German runtime messages. Any other exception leaves the method
-            ' with no message and the fields partly filled.
+            ' Exceptions whose message starts with this German text get an extra retry hint.
+            ' The match depends on German runtime messages. Any other exception is shown with its
+            ' own message.
             If Strings.Left(ex.Message, 13) = "Der Index lag" Then
                 MsgBox(ex.Message & zs _
                        & "Versuchen Sie den Vorgang zu wiederholen. Meistens löst sich das Problem von alleine.", MsgBoxStyle.Exclamation, Text)
+                Me.Cursor = Cursors.Default
+            Else
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, Text)
                 Me.Cursor = Cursors.Default
             End If
         End Try
@@ -309,8 +312,11 @@ Partial Public Class foStart
                 If System.IO.File.Exists(drvPers("Foto").ToString) = True Then
 
                     fs = New IO.FileStream(drvPers("Foto").ToString, IO.FileMode.Open, IO.FileAccess.Read)
-                    picPersBox.Image = New Bitmap(fs)
-                    fs.Close()
+                    Try
+                        picPersBox.Image = New Bitmap(fs)
+                    Finally
+                        fs.Close()
+                    End Try
                     picPersBox.ImageLocation = drvPers("Foto").ToString
                 Else
                     ' The default button is No, so pressing Enter keeps the stored path.
@@ -551,9 +557,9 @@ Partial Public Class foStart
         grRes.Focus()
         vNeuRB = False
 
-        ' Row 0 is the new resource, because the filter set above makes grResFill show only that
-        ' ResId.
-        grRes.Rows(0).Selected = True
+        ' Row 0 is the new resource when it matches the done filter, because the filter set above
+        ' makes grResFill show only that ResId.
+        If grRes.RowCount > 0 Then grRes.Rows(0).Selected = True
         grRes_ClickAction() 'Stw-Eingabe anstelle von Res-Eingabe ermöglichen, wenn NEUE Ressource vorher mit DIESER Ressourceerfasst wurde
 
         ' The focus goes to the keyword box, so keywords can be attached to the new resource
