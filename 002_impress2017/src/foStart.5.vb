@@ -46,6 +46,7 @@ Partial Public Class foStart
             Else
                 btVerknüpfungenSub(rsSysTemp.Fields("optWordFileNr").Value, rsSysTemp.Fields("optDateiWordVorlageCheck").Value,
                                    rsSysTemp.Fields("optDateiWordVorlage").Value, rsSysTemp.Fields("optOrdnerWord").Value, rsSysTemp.Fields("optAutoDaten").Value)
+                rsSysTemp.Close()
             End If
             Me.Cursor = Cursors.Default
 
@@ -106,8 +107,11 @@ Partial Public Class foStart
             vFile = Mid(vFullFileName, InStrRev(vFullFileName, "\") + 1)
             vPfad = VB.Left(vFullFileName, InStrRev(vFullFileName, "\"))
 
-            dbDao.Execute("INSERT INTO File (Datei, Pfad, ResId, WriteDate) VALUES ('" & Replace(vFile, "'", "''") & "', '" & Replace(vPfad, "'", "''") & "', " & CStr(vResGridId) & ",'" & vDate & "')")
-            dbDao.Close()
+            Try
+                dbDao.Execute("INSERT INTO File (Datei, Pfad, ResId, WriteDate) VALUES ('" & Replace(vFile, "'", "''") & "', '" & Replace(vPfad, "'", "''") & "', " & CStr(vResGridId) & ",'" & vDate & "')")
+            Finally
+                dbDao.Close()
+            End Try
             SaveFileDateiLinks()
 
         Catch excpt As System.Exception
@@ -308,8 +312,8 @@ Partial Public Class foStart
                 If teResWert.Text = "" Then
                     drvRes("Punkte") = DBNull.Value
                 Else
-                    If IsNumeric(teResWert.Text) Then
-                        drvRes("Punkte") = CDbl(teResWert.Text)
+                    If IsNumeric(Replace(teResWert.Text, ".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)) Then
+                        drvRes("Punkte") = CDbl(Replace(teResWert.Text, ".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator))
                     Else
                         MessageBox.Show("Das Textfeld <Punkte> muss eine Ganzzahl oder Dezimalzahl beinhalten oder leer sein (z.B. 4 oder 4.5).",
                                     "Nicht mögliche Eingabe", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -344,21 +348,26 @@ Partial Public Class foStart
         If vGotFocus = teResLink.Text Then
         Else
             dbDao = dbEn.OpenDatabase(vdbPath, Nothing, False)
-            Dim vDate As String = Format(Now, "dd.MM.yyyy")
-            ' Link edits are saved even in new-resource mode, always against vResGridId.
-            If vResInternetLinkNeu And vGotFocus <> teResLink.Text Then
-                dbDao.Execute("INSERT INTO Internet (Internet, Beschreibung, ResId, WriteDate) VALUES ('" & Replace(teResLink.Text, "'", "''") & "', '" & Replace(teResLinkNotiz.Text, "'", "''") & "', " & CStr(vResGridId) & ",'" & vDate & "')")
-                teResLinkNotiz.Enabled = True
-                ' After an insert the note box is enabled and focused so a description can follow
-                ' for the new link.
-                teResLinkNotiz.Focus()
-            Else
-                dbDao.Execute("UPDATE Internet SET Internet = '" & Replace(teResLink.Text, "'", "''") & "', Beschreibung = '" & Replace(teResLinkNotiz.Text, "'", "''") & "', ResId = " & CStr(vResGridId) & ", WriteDate = '" & vDate & "' WHERE InternetId = " & CStr(vResInternetId))
-            End If
-            ' The resource's own WriteDate is stamped with the same day as the link row.
-            dbDao.Execute("UPDATE Ressourcen SET WriteDate = '" & vDate & "' WHERE ResId = " & CStr(vResGridId))
-            vResInternetLinkNeu = False
-            dbDao.Close()
+            Try
+                Dim vDate As String = Format(Now, "dd.MM.yyyy")
+                ' Link edits are saved even in new-resource mode, always against vResGridId.
+                If vResInternetLinkNeu And vGotFocus <> teResLink.Text Then
+                    dbDao.Execute("INSERT INTO Internet (Internet, Beschreibung, ResId, WriteDate) VALUES ('" & Replace(teResLink.Text, "'", "''") & "', '" & Replace(teResLinkNotiz.Text, "'", "''") & "', " & CStr(vResGridId) & ",'" & vDate & "')")
+                    teResLinkNotiz.Enabled = True
+                    ' After an insert the note box is enabled and focused so a description can follow
+                    ' for the new link.
+                    teResLinkNotiz.Focus()
+                Else
+                    dbDao.Execute("UPDATE Internet SET Internet = '" & Replace(teResLink.Text, "'", "''") & "', Beschreibung = '" & Replace(teResLinkNotiz.Text, "'", "''") & "', ResId = " & CStr(vResGridId) & ", WriteDate = '" & vDate & "' WHERE InternetId = " & CStr(vResInternetId))
+                End If
+                ' The resource's own WriteDate is stamped with the same day as the link row.
+                dbDao.Execute("UPDATE Ressourcen SET WriteDate = '" & vDate & "' WHERE ResId = " & CStr(vResGridId))
+                vResInternetLinkNeu = False
+            Catch excpt As System.Exception
+                MsgBox(excpt.Message & zs & excpt.Source, MsgBoxStyle.Exclamation, Me.Text)
+            Finally
+                dbDao.Close()
+            End Try
             LiResLinks_fill()
         End If
     End Sub
