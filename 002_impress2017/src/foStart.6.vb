@@ -79,13 +79,13 @@ Partial Public Class foStart
                                 If MyTemp = "" Then
                                     ' Unless the input already contains %, each term is wrapped in
                                     ' % so it matches anywhere in the joined fields.
-                                    If InStr(teRes.Text, "%") = 0 Then vVText = "%" & MyTokens(MyI2) & "%"
+                                    If InStr(teRes.Text, "%") = 0 Then vVText = "%" & MyTokens(MyI2) & "%" Else vVText = MyTokens(MyI2)
                                     MyTemp = SeekSub(MyVariable, vVText)
                                 Else
                                     If MyTokens(MyI2) = "&" Or UCase(MyTokens(MyI2)) = "OR" Or UCase(MyTokens(MyI2)) = "AND" Then
 
                                     Else
-                                        If InStr(teRes.Text, "%") = 0 Then vVText = "%" & MyTokens(MyI2) & "%"
+                                        If InStr(teRes.Text, "%") = 0 Then vVText = "%" & MyTokens(MyI2) & "%" Else vVText = MyTokens(MyI2)
                                         If InStr(teRes.Text, "&") > 0 Or InStr(UCase(teRes.Text), " AND ") > 0 Then
                                             MyTemp = MyTemp & " And " & SeekSub(MyVariable, vVText)
                                         Else
