@@ -177,7 +177,6 @@ Partial Public Class foStart
             Exit Sub
          End If
          vPer = coResBib.Text
-         dbDao = dbEn.OpenDatabase(vdbPath)
          '###Code
          coResBib.DroppedDown = False
          dbDao = dbEn.OpenDatabase(vdbPath)
@@ -190,6 +189,7 @@ Partial Public Class foStart
                tabMain.SelectTab(2)
                btPersNeu_Click(Nothing, Nothing)
             End If
+            dbDao.Close()
             Exit Sub
 
          Else
@@ -201,6 +201,7 @@ Partial Public Class foStart
                'Gruppen-Routine
                If vStwGrId = 0 Then
                   MessageBox.Show("Mit der unten eingeschalteten Option >Gruppe< ordnen Sie Personen einer Gruppe und nicht dieser Ressource zu. Bitte wählen Sie deshalb zuerst eine Gruppe in der nebenstehenden (links) Auswahlbox. Im Unterschied zu Stichworten, trägt eine Gruppe immer den Zusatz >(gr)<, damit Personen zugeordnet werden können.", "Fehlende Gruppenauswahl", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                  dbDao.Close()
                   Exit Sub
                End If
                rsTemp = dbDao.OpenRecordset("SELECT " & optImpAnzeigeName & ", Personen.PersId FROM Personen, PersStwVerw WHERE Personen.PersId=PersStwVerw.PersId And PersStwVerw.StwId = " & vStwGrId & " ORDER BY " & optImpAnzeigeName)
@@ -251,7 +252,6 @@ Partial Public Class foStart
             Exit Sub
          End If
          vBibStelle = coResBib.Text
-         dbDao = dbEn.OpenDatabase(vdbPath)
 
          '###Code
          Dim vBi As Long = 0
@@ -524,7 +524,9 @@ Partial Public Class foStart
 
    Private Sub teResLink_MouseDoubleClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles teResLink.MouseDoubleClick
       'öffne Echo-Link im Explorer
-      Process.Start(teResLink.Text, "new") 'new: neues Fenster, aber kein neues Tab
+      If teResLink.Text <> "" Then
+         Process.Start(teResLink.Text, "new") 'new: neues Fenster, aber kein neues Tab
+      End If
    End Sub
 
    Private Sub liResLinks_MouseDoubleClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles liResLinks.MouseDoubleClick
