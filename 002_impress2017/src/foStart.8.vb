@@ -149,18 +149,19 @@ Partial Public Class foStart
                             ' than eight of them or dbTemp overflows.
                             Case "ID", "LetzteDatenbank", "LetzteDatenbankJaNein", "LöschWarnung", "dbSysVersion"
                             Case Else
-                                If CStr(.Value) = vdbPath Then
+                                If Not IsDBNull(.Value) AndAlso CStr(.Value) = vdbPath Then
                                     dbSysDao.Execute("UPDATE FileOpen SET " & .Name & " = '' WHERE Id = 1")
                                 Else
                                     ' All entries except the missing file are collected from index
                                     ' 1 upward. The remaining paths close ranks and the freed
                                     ' slots at the end stay empty.
                                     rFileCount += 1
-                                    dbTemp(rFileCount) = .Value
+                                    dbTemp(rFileCount) = If(IsDBNull(.Value), "", CStr(.Value))
                                 End If
                         End Select
                     End With
                 Next
+                rsSysTemp.Close()
 
 
                 ' Single quotes are doubled so that a path containing an apostrophe stays valid
@@ -196,6 +197,7 @@ Partial Public Class foStart
             Dim rsSysTempRst As DAO.Recordset
             rsSysTempRst = dbSysDao.OpenRecordset("Optionen", DAO.RecordsetTypeEnum.dbOpenDynaset, Missing.Value, Missing.Value)
             y = 0
+            rsSysTemp.Close()
             rsSysTemp = dbSysDao.OpenRecordset("SELECT * FROM Optionen WHERE rDbName = 'StandardDB'", DAO.RecordsetTypeEnum.dbOpenSnapshot, Missing.Value, Missing.Value)
             With rsSysTempRst
                 .AddNew()
