@@ -253,6 +253,7 @@ Partial Public Class foStart
 
     Private Sub SaveImage(ByVal vDateiImage As Image)
         Try
+            rsSysTemp = Nothing
             rsSysTemp = dbSysDao.OpenRecordset("SELECT * FROM Optionen WHERE rdbName = '" & Replace(rDbName, "'", "''") & "'", Missing.Value, Missing.Value, Missing.Value)
             With rsSysTemp
                 ' A folder setting shorter than four characters counts as not configured. For
@@ -306,6 +307,8 @@ Partial Public Class foStart
             Else
                 MessageBox.Show(ex.Message & zs & "Falls dieser Fehler häufiger auftritt, wenden Sie sich mit einem Screenshot an helpdesk.example.", "Fehler beim Speichern der Bild-Datei", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
+        Finally
+            If rsSysTemp IsNot Nothing Then rsSysTemp.Close()
         End Try
     End Sub
 
