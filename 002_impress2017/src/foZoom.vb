@@ -64,7 +64,7 @@ Public Class foZoom
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         ElseIf e.KeyCode = Keys.D8 And e.Control Then
-            TB.Font = New Font(TB.Font.Name, TB.Font.Size - 1, FontStyle.Regular)
+            If TB.Font.Size > 1 Then TB.Font = New Font(TB.Font.Name, TB.Font.Size - 1, FontStyle.Regular)
         ElseIf e.KeyCode = Keys.D9 And e.Control Then
             TB.Font = New Font(TB.Font.Name, TB.Font.Size + 1, FontStyle.Regular)
         End If
@@ -95,7 +95,7 @@ Public Class foZoom
 
     Private Sub btSchriftMinus_Click(sender As Object, e As EventArgs) Handles btSchriftMinus.Click
         Dim TB As TextBox = teZoom
-        TB.Font = New Font(TB.Font.Name, TB.Font.Size - 1, FontStyle.Regular)
+        If TB.Font.Size > 1 Then TB.Font = New Font(TB.Font.Name, TB.Font.Size - 1, FontStyle.Regular)
         TB = Nothing
     End Sub
 
