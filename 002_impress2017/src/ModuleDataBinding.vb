@@ -1083,7 +1083,9 @@ ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer)
                     With foStart
                         .BuchWebBrowser.Visible = True
                         ' A bare file name, resolved against the process's current directory.
+                        Dim vAltBild As Image = .BtBuchPdfTxt.Image
                         .BtBuchPdfTxt.Image = Image.FromFile("document-Text.png")
+                        If vAltBild IsNot Nothing Then vAltBild.Dispose()
                         .BtBuchPdfTxt.Tag = "txt"
                         .BuchWebBrowser.Navigate(rsFileTemp.Item("Pfad").ToString & rsFileTemp.Item("Datei").ToString, False)
                         .BtBuchPdfTxt.Enabled = True
@@ -1145,20 +1147,19 @@ ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer)
                     lvItemResDatei.SubItems.Add(rsFileTemp.Item("FileId").ToString)
                     .Items.Add(lvItemResDatei)
                 End With
-                ' These comparisons are case-sensitive: only lower-case extensions count as images
-                ' here, unlike the upper-cased PDF test in the book list.
-                If Path.GetExtension(rsFileTemp.Item("Pfad").ToString & rsFileTemp.Item("Datei").ToString) = ".jpg" Or _
-                Path.GetExtension(rsFileTemp.Item("Pfad").ToString & rsFileTemp.Item("Datei").ToString) = ".png" Or _
-                Path.GetExtension(rsFileTemp.Item("Pfad").ToString & rsFileTemp.Item("Datei").ToString) = ".gif" Or _
-                Path.GetExtension(rsFileTemp.Item("Pfad").ToString & rsFileTemp.Item("Datei").ToString) = ".jpeg" Or _
-                Path.GetExtension(rsFileTemp.Item("Pfad").ToString & rsFileTemp.Item("Datei").ToString) = ".bmp" Then
+                ' The extension is compared in lower case, so ".JPG" counts as an image too.
+                If LCase(Path.GetExtension(rsFileTemp.Item("Pfad").ToString & rsFileTemp.Item("Datei").ToString)) = ".jpg" Or _
+                LCase(Path.GetExtension(rsFileTemp.Item("Pfad").ToString & rsFileTemp.Item("Datei").ToString)) = ".png" Or _
+                LCase(Path.GetExtension(rsFileTemp.Item("Pfad").ToString & rsFileTemp.Item("Datei").ToString)) = ".gif" Or _
+                LCase(Path.GetExtension(rsFileTemp.Item("Pfad").ToString & rsFileTemp.Item("Datei").ToString)) = ".jpeg" Or _
+                LCase(Path.GetExtension(rsFileTemp.Item("Pfad").ToString & rsFileTemp.Item("Datei").ToString)) = ".bmp" Then
                     vResImage = rsFileTemp.Item("Pfad").ToString & rsFileTemp.Item("Datei").ToString
                     If File.Exists(vResImage) Then
-                        Dim fs As New FileStream(vResImage, FileMode.Open, FileAccess.Read)
-                        foStart.picResBox.Image = New Bitmap(fs)
+                        Using fs As New FileStream(vResImage, FileMode.Open, FileAccess.Read)
+                            foStart.picResBox.Image = New Bitmap(fs)
+                        End Using
                         ' Mono's image loader takes no "\" in a path on Linux; on Windows nothing changes.
                         foStart.picPersBox.ImageLocation = Replace(vResImage, "\", Path.DirectorySeparatorChar)
-                        fs.Close()
                     Else
                         ' When the image file is missing, the first list row is selected. If that
                         ' row's file is missing too, the file search starts. Leaving here ends the

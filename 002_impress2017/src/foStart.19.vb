@@ -215,10 +215,9 @@ Partial Public Class foStart
                 ' Extensions are compared case-insensitively, so ".JPG" also counts.
                 If LCase(Path.GetExtension(vDateiPfad)) = ".jpg" Or LCase(Path.GetExtension(vDateiPfad)) = ".png" Or LCase(Path.GetExtension(vDateiPfad)) = ".gif" Or LCase(Path.GetExtension(vDateiPfad)) = ".jpeg" Or LCase(Path.GetExtension(vDateiPfad)) = ".bmp" Then
                     picResBox.Visible = True
-                    Dim Streamer As FileStream
-                    Streamer = New FileStream(vDateiPfad, FileMode.Open, FileAccess.Read)
-                    picResBox.Image = New System.Drawing.Bitmap(Streamer)
-                    Streamer.Close()
+                    Using Streamer As New FileStream(vDateiPfad, FileMode.Open, FileAccess.Read)
+                        picResBox.Image = New System.Drawing.Bitmap(Streamer)
+                    End Using
                     picResBox.ImageLocation = vDateiPfad
                     vResImage = vDateiPfad
                 ElseIf UCase(Path.GetExtension(vDateiPfad)) = ".PDF" Then
