@@ -15,7 +15,7 @@ Public Class ConverterTests
         Sql(old, "INSERT INTO Stichworte (Stichwort) VALUES ('Gnade')")
         Sql(old, "INSERT INTO StwResVerw VALUES (1, 2)")
 
-        Dim second As String = Path.Combine(dir, "Zweite.imp")
+        Dim second As String = Path.Combine(dir, "Zweite's.imp")
         File.Copy(old, second)
 
         Dim fo As foKonvert = Global.impressConvert_2017.My.MyProject.Forms.foKonvert
@@ -30,7 +30,7 @@ Public Class ConverterTests
         Next
         fo.Close()
 
-        Assert.Equal(2L, Sql(Path.Combine(dir, "Zweite.accdb"), "SELECT count(*) FROM Ressourcen"))
+        Assert.Equal(2L, Sql(Path.Combine(dir, "Zweite's.accdb"), "SELECT count(*) FROM Ressourcen"))
         Dim dest As String = Path.Combine(dir, "Alt.accdb")
         Assert.True(File.Exists(dest))
         Assert.Equal(2L, Sql(dest, "SELECT count(*) FROM Ressourcen"))

@@ -119,6 +119,14 @@ Public Class ImportExportTests
         Assert.EndsWith("Anrede1", all(0))
         Assert.EndsWith("Frau", all(1))
 
+        ' Only persons of the status chosen in the options, in the grid's order.
+        Sql(db, "INSERT INTO Personen (Name, Vorname, Ort, AnzeigeName, Status) VALUES ('Beispiel', 'Aaron', 'Basel', 'Aaron Beispiel, Basel', 'A'), ('Passiv', 'Paul', 'Thun', 'Paul Passiv, Thun', 'P')")
+        ShowAll(fo)
+        all = Workbook(Sub() fo.mnExExcelTabelleKomplett.PerformClick())
+        Assert.Equal(3, all.Length)
+        Assert.Contains("Aaron", all(1))
+        Assert.Contains("Anna", all(2))
+
         ' A saved filter of the persons: its rows, the sort column added to the columns.
         Sql(db, "INSERT INTO Personen (Name, Vorname, Ort, AnzeigeName, Status) VALUES ('Meier', 'Hans', 'Thun', 'Hans Meier, Thun', 'A')")
         Sql(db, "INSERT INTO Filter (FilterName, FilterSQL, FilterArt) VALUES ('Bern', 'SELECT * FROM Personen WHERE Ort = ''Bern'' ORDER BY AnzeigeName', 'Pers')")
@@ -300,6 +308,13 @@ Public Class ImportExportTests
             Assert.Contains("ReminderSet: True", item)
             Assert.Contains("-06-12 00:00:00", item)
 
+            ' Born on 29 February: the round birthdays in other years are exported too.
+            Sql(db, "UPDATE Personen SET GebDate = '1988-02-29 00:00:00' WHERE Name = 'Muster'")
+            d.opExOutlKalender.Checked = True
+            d.chExOutlGebDate05.Checked = True
+            round = Items("appointment", Sub() d.btExOutlGebDate.PerformClick())
+            Assert.Contains(round, Function(a) a.Contains("Subject: 5erGeb: Muster Anna, Bern (29.02.1988)"))
+
             Assert.True(d.KeyPreview)
             Run(d, "foImportExport_KeyDown", d, New KeyEventArgs(Keys.Escape))
             Assert.False(d.Visible)
@@ -348,7 +363,7 @@ Public Class ImportExportTests
         Sql(mdb, "INSERT INTO Export (AdressNrADR, Adressgruppen, Anstellungsart_Bezeichnung, Z_Partner_ist_MA, Z_Verheiratet, Z_Gemeinde, Name, Vorname, Ort, Strasse, Plz, GeburtsDatum, Anrede, Natel, TelZentrale) VALUES " &
             "(100, ',GMDE,', NULL, 0, 0, 0, 'Viva Kirche', NULL, 'Bern', 'Hauptgasse 1', '3000', NULL, NULL, NULL, '031 111 11 11'), " &
             "(123, ',RNZH,', 'Pastor HV', 0, 1, 100, 'Muster', 'Anna', 'Thun', 'Seeweg 2', '3600', '1986-06-12 00:00:00', 'Frau', '079 222 22 22', NULL), " &
-            "(124, ',X,', 'Sonstige', 1, 1, 0, 'Muster', 'Hans', 'Thun', 'Seeweg 2', '3600', NULL, 'Herr', NULL, NULL), " &
+            "(124, ',X,', 'Delegierter', 1, 1, 0, 'Muster', 'Hans', 'Thun', 'Seeweg 2', '3600', NULL, 'Herr', NULL, NULL), " &
             "(200, ',X,', 'Sonstige', 0, 0, 0, 'Fremd', 'Max', 'Biel', NULL, NULL, NULL, 'Herr', NULL, NULL)")
 
         Answering(Sub() fo.mnExImObnerel.PerformClick(), mdb, DialogResult.OK, DialogResult.OK)
@@ -356,7 +371,7 @@ Public Class ImportExportTests
         Assert.StartsWith("Erfolgreicher Import aus proffix", Shown.Last())
         Assert.Equal("100,123,124", Sql(db, "SELECT group_concat(ImpPersId) FROM (SELECT ImpPersId FROM Personen ORDER BY ImpPersId)"))
         Assert.Equal("w|verheiratet|Bern Viva Kirche|Bern|079 222 22 22|1986", Sql(db, "SELECT Geschlecht || '|' || Zivilstand || '|' || KircheFirma || '|' || BerufOrt || '|' || Handy || '|' || Jahrgang FROM Personen WHERE ImpPersId = 123"))
-        Assert.Equal("Obnerel Gemeinde (gr):100,Partner von MA (gr):124,Pastor HV (gr):123,Region Zürich (gr):123", Sql(db, "SELECT group_concat(x) FROM (SELECT s.Stichwort || ':' || p.ImpPersId AS x FROM PersStwVerw v JOIN Stichworte s ON s.StwId = v.StwId JOIN Personen p ON p.PersId = v.PersId ORDER BY s.Stichwort)"))
+        Assert.Equal("Delegierte (gr):124,Obnerel Gemeinde (gr):100,Partner von MA (gr):124,Pastor HV (gr):123,Region Zürich (gr):123", Sql(db, "SELECT group_concat(x) FROM (SELECT s.Stichwort || ':' || p.ImpPersId AS x FROM PersStwVerw v JOIN Stichworte s ON s.StwId = v.StwId JOIN Personen p ON p.PersId = v.PersId ORDER BY s.Stichwort)"))
         Assert.Equal(29L, Sql(db, "SELECT count(*) FROM Stichworte WHERE Gruppe AND Stichwort LIKE '%(gr)'"))
     End Sub
 

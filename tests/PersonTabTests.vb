@@ -47,6 +47,17 @@ Public Class PersonTabTests
         Edit(fo.teOrt, "Basel")
         Assert.Equal("4000", fo.tePlz.Text)
         Assert.Equal("Basel", Sql(db, "SELECT Ort FROM Personen"))
+
+        ' Without postcodes, a postcode typed for a new person leaves the shown person alone.
+        Dim op As foOption = Global.impress_2017.My.MyProject.Forms.foOption
+        Answering(Sub() op.Show())
+        op.coLand.SelectedItem = "Sonstige (ohne Postleitzahlen)"
+        Answering(Sub() op.Close())
+        Dim plz As Object = Sql(db, "SELECT Plz FROM Personen")
+        Answering(Sub() fo.mnNeuPerson.PerformClick())
+        Edit(fo.tePlz, "9999")
+        fo.btPersStatus.PerformClick()
+        Assert.Equal(plz, Sql(db, "SELECT Plz FROM Personen"))
     End Sub
 
     <Fact>
@@ -282,6 +293,7 @@ Public Class PersonTabTests
             Assert.Contains("HTMLBody: Sehr geehrter Herr Muster<br><br>Hallo<br>Welt", alle)
             Assert.Contains("HTMLBody: Sehr geehrte Frau Beispiel<br><br>Hallo<br>Welt", alle)
             Assert.All(mails, Sub(m) Assert.Contains("Actions: Send", m))
+            Assert.Equal("Hallo" & vbCrLf & "Welt", sm.teNachricht.Text)
 
             Dim test = WrittenAll(Sub() Answering(Sub() sm.btTestMail.PerformClick()), "mail")
             Assert.Single(test)
