@@ -15,12 +15,18 @@ Public Module TestHelpers
     Public Sub Answering(action As Action, ParamArray answers() As Object)
         Shown.Clear()
         Dim queue As New Queue(Of Object)(answers)
+        ' Mono's file dialog reads its folder after it is shown, and Open pressed before that can
+        ' leave it hanging; the file is given once the dialog has been open for 300 ms.
+        Dim dialog As Form = Nothing, seen As Date
         WhileRunning(action, Function(f) True,
                      Sub(f)
                          If f.GetType().Name = "MessageBoxForm" Then
                              Shown.Add(f.Text & ": " & MessageText(f))
                              f.DialogResult = If(queue.Count > 0, CType(queue.Dequeue(), DialogResult), DialogResult.OK)
                          ElseIf f.GetType().Name = "DialogForm" AndAlso queue.Count > 0 AndAlso TypeOf queue.Peek() Is String Then
+                             If f IsNot dialog Then dialog = f : seen = Now
+                             If (Now - seen).TotalMilliseconds < 300 Then Exit Sub
+                             dialog = Nothing
                              Dim file As String = CStr(queue.Dequeue())
                              Dim all = Descendants(f)
                              For Each c In all.OfType(Of ComboBox)().Where(Function(x) x.DropDownStyle = ComboBoxStyle.DropDown AndAlso x.GetType() Is GetType(ComboBox))
