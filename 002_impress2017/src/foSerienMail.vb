@@ -277,9 +277,7 @@ Public Class foSerienMail
         On Error Resume Next
 
         Outlook = Nothing
-        rsTemp.Close()
-        dbDao.Close()
-        rsSysTemp.Close()
+        DaoSchliessen()
     End Sub
 
     Private Sub btEsc_Click(sender As Object, e As EventArgs) Handles btEsc.Click

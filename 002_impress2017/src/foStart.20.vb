@@ -18,7 +18,6 @@ Partial Public Class foStart
                         picResBox.Visible = True
                         Using s As New IO.FileStream(rfile, IO.FileMode.Open, IO.FileAccess.Read)
                             picResBox.Image = New Bitmap(s)
-                            s.Close()
                         End Using
                         picResBox.ImageLocation = rfile
                     ElseIf UCase(Path.GetExtension(rfile)) = ".PDF" Then
