@@ -193,9 +193,10 @@ Partial Public Class foImportExport
         If coImpExcel.Text <> "Adressgruppen" Then
             rsEx2.Open("SELECT * FROM [Export PROFFIX$] WHERE [" & coImpExcel.Text & "] = '" & Replace(coImpExFeldInhalt.Text, "'", "''") & "' ORDER BY [" & coImpExcel.Text & "]", connExFile, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic, ADODB.CommandTypeEnum.adCmdText)
         Else
-            ' Adressgruppen cells hold lists, so rows are matched with LIKE on a substring. Other
+            ' Adressgruppen cells hold lists such as ",RNOS,RNZH,", so rows are matched with LIKE on
+            ' the code between commas; a code that is part of a longer one does not match it. Other
             ' columns need an exact match. Single quotes are doubled for the SQL literal.
-            rsEx2.Open("SELECT * FROM [Export PROFFIX$] WHERE " & coImpExcel.Text & " LIKE '%" & Replace(coImpExFeldInhalt.Text, "'", "''") & "%' ORDER BY " & coImpExcel.Text, connExFile, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic, ADODB.CommandTypeEnum.adCmdText)
+            rsEx2.Open("SELECT * FROM [Export PROFFIX$] WHERE " & coImpExcel.Text & " LIKE '%," & Replace(coImpExFeldInhalt.Text, "'", "''") & ",%' ORDER BY " & coImpExcel.Text, connExFile, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic, ADODB.CommandTypeEnum.adCmdText)
         End If
 
         rsTemp = dbDao.OpenRecordset("SELECT * FROM Stichworte WHERE Gruppe=True ORDER BY Stichwort")
