@@ -42,6 +42,8 @@ Namespace Global.ADODB
         End Property
 
         Public Sub Open(Optional ConnectionString As String = "", Optional UserID As String = "", Optional Password As String = "", Optional Options As Integer = -1)
+            ' As in ADO, an open connection is not opened a second time.
+            If Inner IsNot Nothing Then Throw New InvalidOperationException("Operation is not allowed when the object is open.")
             If ConnectionString <> "" Then Me.ConnectionString = ConnectionString
             Dim file As String = Jet.DataSource(Me.ConnectionString)
             ' Excel is named in the Extended Properties; a database path may hold the word too.

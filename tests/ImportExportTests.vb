@@ -219,6 +219,14 @@ Public Class ImportExportTests
                                End Sub)
         Assert.StartsWith("Erfolgreicher Daten-Import", Shown.Last())
         Assert.Equal("Keller", Sql(db, "SELECT group_concat(p.Name) FROM PersStwVerw v JOIN Personen p ON p.PersId = v.PersId"))
+
+        ' One more import in the session, the workbook still open from the last one.
+        Answering(Sub() fo.mnDaÖffnen.PerformClick(), db)
+        Dialog(fo.mnExImExcel, Sub(d)
+                                   Answering(Sub() d.btImpExcelDatei.PerformClick(), xlsxFile)
+                                   Answering(Sub() d.btImpStarten.PerformClick(), DialogResult.Yes, DialogResult.OK)
+                               End Sub)
+        Assert.Contains("3 Personen wurden aus der Excel-Tabelle", Shown.Last())
     End Sub
 
     ''' <summary>Runs an export and returns the Outlook items of one kind that it saved, each as its text.</summary>

@@ -18,6 +18,9 @@ Partial Public Class foImportExport
             If dbConn.State = ConnectionState.Open Then dbConn.Close()
             BackupDatabase(vdbPath)
             cn = connExFile
+            ' An earlier import leaves the workbook open for the group assignment; ADO takes no new
+            ' ConnectionString on an open connection, so it is closed first (1 is the open state).
+            If cn.State = 1 Then cn.Close()
 
             If vImpExcelFile.ToLower.EndsWith(".xlsx") Then
                 ' HDR=YES makes the first row the field names, which every rsEx.Fields lookup by
