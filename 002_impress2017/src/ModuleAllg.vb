@@ -483,11 +483,7 @@ Module ModuleAllg
                         End If
                         If optPersStatus = "AP" Then sqlWhere = If(Len(sqlgrPersWhere) = 0, "1=1", sqlgrPersWhere)
                         If sqlFilter = "" Then
-                            If sqlgrPersWhere = "" Then
-                                rs = dbAdoConn.Execute("SELECT " & sqlSpalten & " FROM " & sqlgrPersFrom & " WHERE " & sqlWhere & " ORDER BY " & sqlgrPersOrder)
-                            Else
-                                rs = dbAdoConn.Execute("SELECT " & sqlSpalten & " FROM " & sqlgrPersFrom & " WHERE " & sqlWhere & " ORDER BY " & sqlgrPersOrder)
-                            End If
+                            rs = dbAdoConn.Execute("SELECT " & sqlSpalten & " FROM " & sqlgrPersFrom & " WHERE " & sqlWhere & " ORDER BY " & sqlgrPersOrder)
                             ' daPers and sqlMail are only set when no filter statement is active.
                             ' SendMail uses sqlMail later.
                             daPers = New OleDb.OleDbDataAdapter("SELECT " & sqlSpalten & " FROM " & sqlgrPersFrom & " WHERE " & sqlWhere & " ORDER BY " & sqlgrPersOrder, dbConn)

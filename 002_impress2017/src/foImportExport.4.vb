@@ -104,15 +104,7 @@ Partial Public Class foImportExport
                         adcStwId = .Fields!StwId.Value
                         .Update()
                     End With
-                    With rsPSV
-                        .FindFirst("PersId=" & newPersId & " AND StwId=" & adcStwId)
-                        If .NoMatch Then
-                            .AddNew()
-                            .Fields!PersId.Value = newPersId
-                            .Fields!StwId.Value = adcStwId
-                            .Update()
-                        End If
-                    End With
+                    PersStwVerwZufügen(rsPSV, newPersId, adcStwId)
                 End If
                 .MoveNext()
             Loop
@@ -122,6 +114,22 @@ Partial Public Class foImportExport
         rsStw.Close()
         rsPSV.Close()
     End Sub
+
+    ''' <summary>
+    ''' Adds the link of person and keyword to rs, a recordset on PersStwVerw, unless it is there
+    ''' already. True when the link was added.
+    ''' </summary>
+    Private Function PersStwVerwZufügen(ByVal rs As Access.Dao.Recordset, ByVal persId As Integer, ByVal stwId As Integer) As Boolean
+        With rs
+            .FindFirst("StwId=" & stwId & " AND PersId=" & persId)
+            If Not .NoMatch Then Return False
+            .AddNew()
+            .Fields!StwId.Value = stwId
+            .Fields!PersId.Value = persId
+            .Update()
+        End With
+        Return True
+    End Function
 
     Private Function FieldExist(ByVal fldName As String) As Boolean
         Dim fldFound As Boolean = False
@@ -230,26 +238,17 @@ Partial Public Class foImportExport
         rsPSV.Index = "impPersId"
 
         anz = 0
-        With rsTemp
-            Do While Not rsEx2.EOF
-                ' Spreadsheet rows are matched to people through AdressNr against impPersId. Rows
-                ' with no imported person are skipped.
-                rsPSV.Seek("=", Val(rsEx2.Fields("AdressNr").Value))
-                If Not rsPSV.NoMatch Then
-                    persId = rsPSV.Fields("PersId").Value
-                    ' Existing person/group pairs are not added again. anz counts only new links.
-                    .FindFirst("StwId=" & grId & " AND PersId=" & persId)
-                    If .NoMatch Then
-                        .AddNew()
-                        .Fields!StwId.Value = grId
-                        .Fields!PersId.Value = persId
-                        .Update()
-                        anz = anz + 1
-                    End If
-                End If
-                rsEx2.MoveNext()
-            Loop
-        End With
+        Do While Not rsEx2.EOF
+            ' Spreadsheet rows are matched to people through AdressNr against impPersId. Rows
+            ' with no imported person are skipped.
+            rsPSV.Seek("=", Val(rsEx2.Fields("AdressNr").Value))
+            If Not rsPSV.NoMatch Then
+                persId = rsPSV.Fields("PersId").Value
+                ' Existing person/group pairs are not added again. anz counts only new links.
+                If PersStwVerwZufügen(rsTemp, persId, grId) Then anz = anz + 1
+            End If
+            rsEx2.MoveNext()
+        Loop
         If Not vAutoGr Then
             Me.Cursor = Cursors.Default
             MessageBox.Show(anz & " Personen wurden der Gruppe <" & teImpImpress.Text & "> zugeordnet.",

@@ -138,9 +138,9 @@ Partial Public Class foStart
                 If teBuchWertung.Text = "" Then
                     drvBuch("Wertung") = DBNull.Value
                 Else
-                    If IsNumeric(teBuchWertung.Text) AndAlso Integer.TryParse(teBuchWertung.Text, Nothing) Then
-                        ' Only whole numbers pass both checks; text such as "3,5" takes the
-                        ' message branch below.
+                    If Integer.TryParse(teBuchWertung.Text, Nothing) Then
+                        ' Only whole numbers pass; text such as "3,5" takes the message branch
+                        ' below.
                         drvBuch("Wertung") = Val(teBuchWertung.Text)
                     Else
                         MessageBox.Show("Das Textfeld <Wertung> muss eine Ganzzahl beinhalten oder leer sein.", "Nicht mögliche Eingabe", MessageBoxButtons.OK, MessageBoxIcon.Information)
