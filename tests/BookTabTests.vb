@@ -159,6 +159,14 @@ Public Class BookTabTests
         fo.chBuchGeliehen.Checked = False
         Assert.Equal("0||1", Sql(db, "SELECT AusgeliehenCheck || '|' || AusgeliehenPerson || '|' || (AusgeliehenDate IS NULL) FROM Bücher WHERE Titel = 'Ausleihbuch'"))
         Assert.Empty(Shown)
+        ' A book lent while it is entered is saved lent today; the book shown before stays as it was.
+        Answering(Sub() fo.btBuchNeu.PerformClick())
+        fo.teBuchTitel.Text = "Gleich verliehen"
+        fo.chBuchGeliehen.Checked = True
+        fo.coBuchGeliehen.Text = "Muster Eva"
+        Answering(Sub() fo.btBuchNeuPanel.PerformClick())
+        Assert.Equal("1|Muster Eva|" & Today.ToString("yyyy-MM-dd"), Sql(db, "SELECT AusgeliehenCheck || '|' || AusgeliehenPerson || '|' || date(AusgeliehenDate) FROM Bücher WHERE Titel = 'Gleich verliehen'"))
+        Assert.Equal("0||1", Sql(db, "SELECT AusgeliehenCheck || '|' || AusgeliehenPerson || '|' || (AusgeliehenDate IS NULL) FROM Bücher WHERE Titel = 'Ausleihbuch'"))
     End Sub
 
     Private Sub Click(list As ListView, handler As String)

@@ -292,7 +292,7 @@ Public Class ImportExportTests
             Assert.Contains("Recurrence: olRecursYearly, Occurrences 10", item)
             Assert.Contains("ReminderMinutesBeforeStart: 1440", item)
 
-            ' Calendar, round birthdays: the prefix box is disabled, every fifth and tenth year an entry.
+            ' Calendar, round birthdays: the prefix box is disabled, each ticked box gives its entries.
             d.chExOutlGebDate05.Checked = True
             Run(d, "chExOutlGebDate05_Click", d.chExOutlGebDate05, EventArgs.Empty)
             Assert.False(d.chExOutlJedesJahr.Checked)
@@ -300,7 +300,12 @@ Public Class ImportExportTests
             Dim round = Items("appointment", Sub() d.btExOutlGebDate.PerformClick())
             Dim fifth As Integer = Enumerable.Range(Now.Year, 12).First(Function(y) (y - 1986) Mod 10 = 5 AndAlso New Date(y, 6, 12) >= Today)
             Assert.Contains(round, Function(a) a.Contains("Subject: 5erGeb: Muster Anna, Bern (12.06.1986)") AndAlso a.Contains("Start: " & fifth & "-06-12"))
+            Assert.DoesNotContain(round, Function(a) a.Contains("10erGeb"))
+            d.chExOutlGebDate05.Checked = False
+            d.chExOutlGebDate10.Checked = True
+            round = Items("appointment", Sub() d.btExOutlGebDate.PerformClick())
             Assert.Contains(round, Function(a) a.Contains("Subject: 10erGeb: Muster Anna, Bern (12.06.1986)") AndAlso a.Contains("Start: " & (fifth + 5) & "-06-12"))
+            Assert.DoesNotContain(round, Function(a) a.Contains("5erGeb:"))
 
             ' Tasks, every year.
             d.opExOutlAufgaben.Checked = True
@@ -379,6 +384,7 @@ Public Class ImportExportTests
         Assert.StartsWith("Erfolgreicher Import aus proffix", Shown.Last())
         Assert.Equal("100,123,124", Sql(db, "SELECT group_concat(ImpPersId) FROM (SELECT ImpPersId FROM Personen ORDER BY ImpPersId)"))
         Assert.Equal("w|verheiratet|Bern Viva Kirche|Bern|079 222 22 22|1986", Sql(db, "SELECT Geschlecht || '|' || Zivilstand || '|' || KircheFirma || '|' || BerufOrt || '|' || Handy || '|' || Jahrgang FROM Personen WHERE ImpPersId = 123"))
+        Assert.Equal("Bern|Viva Kirche|Bern Viva Kirche", Sql(db, "SELECT Name || '|' || Vorname || '|' || KircheFirma FROM Personen WHERE ImpPersId = 100"))
         Assert.Equal("Delegierte (gr):124,Obnerel Gemeinde (gr):100,Partner von MA (gr):124,Pastor HV (gr):123,Region Zürich (gr):123", Sql(db, "SELECT group_concat(x) FROM (SELECT s.Stichwort || ':' || p.ImpPersId AS x FROM PersStwVerw v JOIN Stichworte s ON s.StwId = v.StwId JOIN Personen p ON p.PersId = v.PersId ORDER BY s.Stichwort)"))
         Assert.Equal(29L, Sql(db, "SELECT count(*) FROM Stichworte WHERE Gruppe AND Stichwort LIKE '%(gr)'"))
     End Sub

@@ -165,12 +165,18 @@ Public Class ResourceTabTests
         fo.liResStw.SelectedItem = "Tauffeier"
         Typing("Umbenennen Stichwort oder Gruppe", "Ostern", Sub() Answering(Sub() fo.conResliStwUmbenennen.PerformClick(), DialogResult.Yes, DialogResult.OK))
         Assert.Equal("Ostern|2", Sql(db, "SELECT group_concat(Stichwort || '|' || (SELECT count(*) FROM StwResVerw v WHERE v.StwId = s.StwId)) FROM Stichworte s"))
-
+        ' Only the letter case changes: the keyword is renamed, not merged into itself.
         Run(fo, "grRes_ClickAction")
         fo.liResStw.SelectedItem = "Ostern"
+        Typing("Umbenennen Stichwort oder Gruppe", "OSTERN", Sub() Answering(Sub() fo.conResliStwUmbenennen.PerformClick(), DialogResult.Yes, DialogResult.OK))
+        Assert.StartsWith("Das Stichwort / die Gruppe wurde erfolgreich umbenannt", Shown.Single())
+        Assert.Equal("OSTERN|2", Sql(db, "SELECT group_concat(Stichwort || '|' || (SELECT count(*) FROM StwResVerw v WHERE v.StwId = s.StwId)) FROM Stichworte s"))
+
+        Run(fo, "grRes_ClickAction")
+        fo.liResStw.SelectedItem = "OSTERN"
         Activate(fo)
         Answering(Sub() fo.conResliStwDelAll.PerformClick(), DialogResult.Yes)
-        Assert.Contains("Stichwort <Ostern>", Shown(0))
+        Assert.Contains("Stichwort <OSTERN>", Shown(0))
         Assert.Equal(0L, Sql(db, "SELECT count(*) FROM Stichworte"))
         Assert.Equal(0L, Sql(db, "SELECT count(*) FROM StwResVerw"))
     End Sub

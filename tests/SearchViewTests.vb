@@ -653,12 +653,25 @@ Public Class SearchViewTests
         Pick(ff.coGrStw, "Vorstand (gr)")
         Answering(Sub() ff.btGrInsert.PerformClick())
         Assert.Equal("Gruppe1 = Team (gr)" & vbCrLf & "{und} Gruppe2 = Vorstand (gr)", ff.teGrSql.Text)
+        ' A typed group that is not in the list is refused.
+        ff.coGrStw.Text = "Unbekannt (gr)"
+        Answering(Sub() ff.btGrInsert.PerformClick())
+        Assert.StartsWith("Fehlende Stichwort- oder Gruppenwahl", Shown.Single())
+        Assert.Equal("Gruppe1 = Team (gr)" & vbCrLf & "{und} Gruppe2 = Vorstand (gr)", ff.teGrSql.Text)
         ff.coFields.SelectedIndex = ff.coFields.FindStringExact("Ort")
         Answering(Sub() Run(ff, "coFields_KeyDown", ff.coFields, New KeyEventArgs(Keys.Enter)))
         Assert.Equal({"Basel", "Bern"}, ff.coFldWert.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray())
         ff.coFldOperator.Text = "="
         ff.coFldWert.Text = "Bern"
         Answering(Sub() ff.btFldInsert.PerformClick())
+        ' A year condition is joined to the one before.
+        Answering(Sub() ff.btFldOperator.PerformClick())
+        Answering(Sub() ff.btFldOperator.PerformClick())
+        ff.coFields.SelectedIndex = ff.coFields.FindStringExact("NewDate")
+        Answering(Sub() Run(ff, "coFields_KeyDown", ff.coFields, New KeyEventArgs(Keys.Enter)))
+        ff.coFldWert.Text = "NewDate Jahr " & Today.Year
+        Answering(Sub() ff.btFldInsert.PerformClick())
+        Assert.Equal(" Ort = 'Bern'" & vbCrLf & " AND  YEAR(NewDate ) = " & Today.Year, ff.teFldSql.Text)
         Answering(Sub() ff.btApply.PerformClick())
         Assert.StartsWith("SELECT * FROM ((Personen INNER JOIN PersStwVerw As Gr1", ff.teSQL.Text)
         Answering(Sub() ff.btSqlApply.PerformClick())
@@ -679,6 +692,10 @@ Public Class SearchViewTests
 
         ff = Global.impress_2017.My.MyProject.Forms.foFilter
         Answering(Sub() ff.Show())
+        ' A typed name of no filter leaves nothing to delete.
+        ff.coFilter.Text = "Kein Filter"
+        Answering(Sub() Run(ff, "coFilter_KeyDown", ff.coFilter, New KeyEventArgs(Keys.Enter)))
+        Assert.False(ff.btDelFilter.Enabled)
         ff.coFilter.Text = "Bern Team"
         Answering(Sub() Run(ff, "coFilter_KeyDown", ff.coFilter, New KeyEventArgs(Keys.Enter)))
         Assert.StartsWith("SELECT * FROM ((Personen", ff.teSQL.Text)

@@ -32,6 +32,22 @@ Public Class UpgradeTests
         Assert.Equal("A|7.0|3.0|1|1", Sql(old, "SELECT Kategorie || '|' || Wert || '|' || Punkte || '|' || VersionNr || '|' || Anzeigen FROM Ressourcen WHERE ResId = 1"))
         Assert.Equal("Basel|B|8.0|2|0", Sql(old, "SELECT Ort || '|' || Kategorie || '|' || Wert || '|' || VersionNr || '|' || Anzeigen FROM Ressourcen WHERE ResId = 2"))
         Assert.True(Shown.Count = 0, String.Join(" | ", Shown))
+
+        ' A step that fails, here because a file takes the backup folder's name, is not stored as
+        ' done: the next opening runs it again.
+        Sql(SysDb, "UPDATE Optionen SET dbVersion = 'update0007' WHERE rDbName = ?", DbKey(old))
+        Dim blocker As String = Path.Combine(Path.GetDirectoryName(old), "DbBackup")
+        Directory.Delete(blocker, True)
+        File.WriteAllText(blocker, "")
+        Answering(Sub() fo.mnDaÖffnen.PerformClick(), old)
+        Pump()
+        Assert.StartsWith("Fehler beim Update der Datenbank", Shown.Single())
+        Assert.Equal("update0007", Sql(SysDb, "SELECT dbVersion FROM Optionen WHERE rDbName = ?", DbKey(old)))
+        File.Delete(blocker)
+        Answering(Sub() fo.mnDaÖffnen.PerformClick(), old)
+        Pump()
+        Assert.Equal("update0008", Sql(SysDb, "SELECT dbVersion FROM Optionen WHERE rDbName = ?", DbKey(old)))
+        Assert.Empty(Shown)
     End Sub
 
     <Fact>

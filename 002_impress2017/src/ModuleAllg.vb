@@ -63,6 +63,8 @@ Module ModuleAllg
 
     Public dbVersion As String = Nothing
     Public dbSysVersion As String = Nothing
+    ' Set by an upgrade step of the open database that shows an error; its version is then not saved.
+    Private vUpdateFehler As Boolean = False
     Public vZoomTextBox As TextBox = Nothing
 
     ''' <summary>
@@ -872,14 +874,16 @@ Module ModuleAllg
         dbVersion = rsSysTemp.Fields("dbVersion").Value
 
         Dim habDuAlles As Boolean = False
-        ' Runs one schema step per pass until dbVersion is "update0008", which is the only value
-        ' that ends the loop. Each step stores the next version number at once, so a later start
-        ' picks up at the step after the last stored one.
-        While habDuAlles = False
+        vUpdateFehler = False
+        ' Runs one schema step per pass until dbVersion is "update0008" or a step has failed.
+        ' Each step stores the next version number at once, so a later start picks up at the
+        ' step after the last stored one.
+        While habDuAlles = False And vUpdateFehler = False
 
             Select Case dbVersion
-                ' Each update step catches its own errors and returns normally, so the version is
-                ' advanced and saved even after a step has shown an error.
+                ' Each update step catches its own errors and returns normally. A step that has
+                ' shown an error sets vUpdateFehler: its version is not saved and it runs again
+                ' at the next start.
                 Case Is = "update0001"
                     update0001()
                     dbVersion = "update0002"
@@ -917,9 +921,10 @@ Module ModuleAllg
     End Sub
 
     ''' <summary>
-    ''' Only the first options row for rDbName is changed.
+    ''' Only the first options row for rDbName is changed, and nothing after a failed step.
     ''' </summary>
     Private Sub SaveDbVersion()
+        If vUpdateFehler Then Exit Sub
         rsSysTemp = dbSysDao.OpenRecordset("SELECT * FROM Optionen WHERE rdbName = '" & Replace(rDbName, "'", "''") & "'")
 
         With rsSysTemp
@@ -1128,6 +1133,7 @@ Module ModuleAllg
                 Exit Try
             Else
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Fehler beim Update der Datenbank. Wenden Sie sich an info@helpdesk.example")
+                vUpdateFehler = True
             End If
         End Try
         foStart.Cursor = Cursors.Default
@@ -1186,6 +1192,7 @@ Module ModuleAllg
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Fehler beim Update der Datenbank. Wenden Sie sich an info@helpdesk.example")
+            vUpdateFehler = True
         End Try
 
         foStart.Cursor = Cursors.Default
@@ -1228,6 +1235,7 @@ Module ModuleAllg
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Fehler beim Update der Datenbank. Wenden Sie sich an info@helpdesk.example")
+            vUpdateFehler = True
         End Try
 
         foStart.Cursor = Cursors.Default
@@ -1299,6 +1307,7 @@ Module ModuleAllg
                 Exit Sub
             Else
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Fehler beim Update der Datenbank. Wenden Sie sich an info@helpdesk.example")
+                vUpdateFehler = True
             End If
         End Try
 
@@ -1350,6 +1359,7 @@ Module ModuleAllg
                 Exit Try
             Else
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Fehler beim Update der Datenbank. Wenden Sie sich an info@helpdesk.example")
+                vUpdateFehler = True
             End If
         End Try
 
@@ -1468,6 +1478,7 @@ Module ModuleAllg
                 Exit Sub
             Else
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Fehler beim Update der Datenbank. Wenden Sie sich an info@helpdesk.example")
+                vUpdateFehler = True
             End If
         End Try
         foStart.Cursor = Cursors.Default
@@ -1554,6 +1565,7 @@ Module ModuleAllg
                 Exit Sub
             Else
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Fehler beim Update der Datenbank. Wenden Sie sich an info@helpdesk.example")
+                vUpdateFehler = True
             End If
         End Try
         foStart.Cursor = Cursors.Default

@@ -2275,12 +2275,14 @@ ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer)
 
             rsTemp = dbDao.OpenRecordset("Stichworte", RecordsetTypeEnum.dbOpenTable)
             With rsTemp
-                ' Seek on the Stichwort index checks whether the new name exists already.
+                ' Seek on the Stichwort index checks whether the new name exists already. The seek
+                ' ignores letter case, so a name that differs from the old one only in case finds
+                ' the keyword itself, which is renamed and not merged into itself.
                 .Index = "Stichwort"
                 '-----Seek Stichwort 1 (gesuchtes Stichwort)
                 .Seek("=", vStw2)
                 '-----Abbruch wenn noMatch
-                If .NoMatch Then
+                If .NoMatch Or LCase(vStw2) = LCase(vStw1) Then
                     ' InStr > 1 counts "(gr)" only after the first character. "Jugend (gr)" gives
                     ' 8 and becomes a group; a name starting with "(gr)" gives 1 and keeps Gruppe
                     ' False.

@@ -320,7 +320,7 @@ Public Class foFilter
             vKeyCode = 0
         Else
             'Die Sub wird bei der Initalisierung des Forms ausgeführt. Dies verhindern, ist vCancelSub <> True
-            If coFilter.SelectedIndex >= 0 And vCancelSub = False And (coFilter.Text <> "Bestehende Filter wählen und bearbeiten" And coFilter.Text <> "System.Data.DataRowView" And coFilter.SelectedValue.ToString <> "System.Data.DataRowView") Then
+            If coFilter.SelectedIndex >= 0 AndAlso vCancelSub = False AndAlso (coFilter.Text <> "Bestehende Filter wählen und bearbeiten" And coFilter.Text <> "System.Data.DataRowView" And coFilter.SelectedValue.ToString <> "System.Data.DataRowView") Then
                 coFilterSub()
             End If
         End If
@@ -362,8 +362,8 @@ Public Class foFilter
             End If
         End With
 
-        'Unabhängig von .NoMatch eben gefunden wird, geht's weiter.
-        btDelFilter.Enabled = True
+        'Löschen nur für einen gefundenen Filter.
+        btDelFilter.Enabled = Not rsTemp.NoMatch
 
         'Und schliessen.
         rsTemp.Close()
@@ -616,7 +616,8 @@ Public Class foFilter
         'Gruppen und SW - Elemente (siehe vGrStwId) mit der jeweiligen Where-Abfrage verknüpfen.
         'Im SQL Command Gruppe1 = Gruppe1 vGrOperator Gruppe2 = Gruppe2 etc.
 
-        If coGrStw.Text = "Gruppe wählen" Or coGrStw.Text = "Stichwort wählen" Then
+        ' A typed name that is not in the list has no StwId to take.
+        If coGrStw.Text = "Gruppe wählen" Or coGrStw.Text = "Stichwort wählen" Or coGrStw.FindStringExact(coGrStw.Text) = -1 Then
             MessageBox.Show("Wählen Sie zuerst ein Stichwort oder eine Gruppe aus dem obigen Auswahlfeld.", "Fehlende Stichwort- oder Gruppenwahl", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             If btGrOperator.Enabled = False Then
@@ -1225,15 +1226,12 @@ Public Class foFilter
         'Im SQL Command Feld = "Wert" oder "Wert" Operator Feld = "Wert".
 
         'Bei Jahresabfragen wird kein Operator benötigt.
-        If InStr(coFldWert.Text, "Jahr") <> 0 Then
-            teFldSql.Text = "YEAR(" & Strings.Left(coFldWert.Text, InStr(coFldWert.Text, " ")) & ") = " & Strings.Right(coFldWert.Text, 4)
+        'Sonst prüfen ob der Operator zwischen Datenfeld und Wert gewählt wurde.
+        If InStr(coFldWert.Text, "Jahr") = 0 And coFldOperator.Text = "operator" Then
+            MessageBox.Show("Zwischen dem Datenfeld und dem Wert braucht es einen Operator, wie ein Gleichheitszeichen oder ähnlich.", "Fehlender Operand wählen", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            coFldOperator.Focus()
+            Exit Sub
         Else
-            'Prüfen ob der Operator zwischen Datenfeld und Wert gewählt wurde.
-            If coFldOperator.Text = "operator" Then
-                MessageBox.Show("Zwischen dem Datenfeld und dem Wert braucht es einen Operator, wie ein Gleichheitszeichen oder ähnlich.", "Fehlender Operand wählen", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                coFldOperator.Focus()
-                Exit Sub
-            End If
 
             'Personen sortieren freigeben, weil nun eine Auswahl stattfindet.
             boxSortPers.Enabled = True
@@ -1272,8 +1270,11 @@ Public Class foFilter
                 teFldSql.Text = teFldSql.Text & "("
             End If
 
+            ' A year condition is added to the earlier ones like any other, as YEAR(field) = year.
+            If InStr(coFldWert.Text, "Jahr") <> 0 Then
+                teFldSql.Text = teFldSql.Text & " YEAR(" & Strings.Left(coFldWert.Text, InStr(coFldWert.Text, " ")) & ") = " & Strings.Right(coFldWert.Text, 4)
             'Bei LIKE wird das Prozentzeichen vorne und hinten angehängt.
-            If InStr(coFldOperator.Text, "LIKE") > 0 Then
+            ElseIf InStr(coFldOperator.Text, "LIKE") > 0 Then
                 teFldSql.Text = teFldSql.Text & " " & coFields.Text & " " & coFldOperator.Text & " " & "'%" & Replace(coFldWert.Text, "'", "''") & "%'"
             Else
                 'Ohne % bei anderen Operatoren.

@@ -125,16 +125,15 @@ Partial Public Class foImportExport
                         If Not IsDBNull(.Fields("GebDate").Value) Then
                             dat = CDate(Format(.Fields("GebDate").Value, "dd.MM.yyyy"))
                             If chExOutlGebDate05.Checked = True Or chExOutlGebDate10.Checked = True Then
-                                ' Each year from now to now + 20 is tested, and both kinds of
-                                ' entry are checked whichever of the two boxes is ticked. The age
-                                ' in year u is u - Year(dat): a last digit of 5 gives a "5erGeb"
-                                ' entry and 0 gives a "10erGeb" entry. Born 1986, u = 2031 gives
-                                ' age 45, so a 5erGeb entry.
+                                ' Each year from now to now + 20 is tested. The age in year u is
+                                ' u - Year(dat): a last digit of 5 gives a "5erGeb" entry when its
+                                ' box is ticked, and 0 a "10erGeb" entry when that box is ticked.
+                                ' Born 1986, u = 2031 gives age 45, so a 5erGeb entry.
                                 Dim u As Integer
                                 For u = Year(Now) To Year(Now) + 20
                                     If DateSerial(u, Month(dat), Microsoft.VisualBasic.Day(dat)) < Now Then u += 1 'falls Geburtsdatum bereits überschritten.
                                     'Modul 5
-                                    If CDbl(Microsoft.VisualBasic.Right(Str(u - Year(dat)), 1)) = 5 Then
+                                    If chExOutlGebDate05.Checked = True And CDbl(Microsoft.VisualBasic.Right(Str(u - Year(dat)), 1)) = 5 Then
                                         olcalitem = olapp.CreateItem(Outlook.OlItemType.olAppointmentItem)
                                         With olcalitem
                                             .Start = DateSerial(u, Month(dat), Microsoft.VisualBasic.Day(dat))
@@ -155,7 +154,7 @@ Partial Public Class foImportExport
                                         End With
                                     End If
                                     'richtigen Geburtstag holen
-                                    If CDbl(Microsoft.VisualBasic.Right(Str(u - Year(dat)), 1)) = 0 Then
+                                    If chExOutlGebDate10.Checked = True And CDbl(Microsoft.VisualBasic.Right(Str(u - Year(dat)), 1)) = 0 Then
                                         olcalitem = olapp.CreateItem(Outlook.OlItemType.olAppointmentItem)
                                         With olcalitem
                                             .Start = DateSerial(u, Month(dat), Microsoft.VisualBasic.Day(dat))

@@ -191,7 +191,8 @@ Partial Public Class foImportExport
                     rsT.Fields("Name").Value = rsT.Fields("Ort").Value
                     rsT.Fields("Vorname").Value = "Viva Kirche"
                 End If
-                rsT.Fields("KircheFirma").Value = rsT.Fields("Ort").Value & " " & rsT.Fields("Name").Value
+                ' The imported Name, as rsT's Name may have become the town just above.
+                rsT.Fields("KircheFirma").Value = rsT.Fields("Ort").Value & " " & rsImp.Fields("Name").Value
             End If
         End If
 

@@ -139,18 +139,23 @@ Partial Public Class foStart
 
     Private Sub chBuchGeliehen_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chBuchGeliehen.CheckedChanged
 
-        ' While vCancelSub is True, the lending fields are neither changed nor written.
+        ' While vCancelSub is True, the lending fields are neither changed nor written. While a
+        ' new book is entered (vNeuRB) only the fields change; saving the new book writes them.
         If vCancelSub = False Then
-            drvBuch.BeginEdit()
-            drvBuch("WriteDate") = Now()
+            If vNeuRB = False Then
+                drvBuch.BeginEdit()
+                drvBuch("WriteDate") = Now()
+            End If
 
             If chBuchGeliehen.Checked = True Then
                 coBuchGeliehen.Enabled = True
                 teBuchGeliehen.Enabled = True
                 btBuchGeliehen.Enabled = True
-                If Len(teBuchGeliehen.Text) Then teBuchGeliehen.Text = Now()
-                drvBuch("AusgeliehenDate") = teBuchGeliehen.Text
-                drvBuch("AusgeliehenCheck") = True
+                If IsDate(teBuchGeliehen.Text) = False Then teBuchGeliehen.Text = Now()
+                If vNeuRB = False Then
+                    drvBuch("AusgeliehenDate") = teBuchGeliehen.Text
+                    drvBuch("AusgeliehenCheck") = True
+                End If
                 coBuchGeliehen.Focus()
                 coBuchGeliehen.SelectAll()
             Else
@@ -159,15 +164,19 @@ Partial Public Class foStart
                 coBuchGeliehen.Enabled = False
                 teBuchGeliehen.Enabled = False
                 btBuchGeliehen.Enabled = False
-                drvBuch("AusgeliehenDate") = DBNull.Value
-                drvBuch("AusgeliehenCheck") = False
+                If vNeuRB = False Then
+                    drvBuch("AusgeliehenDate") = DBNull.Value
+                    drvBuch("AusgeliehenCheck") = False
+                End If
             End If
 
             ' This runs in both branches. On uncheck the person was cleared above, so an empty
             ' string is stored.
-            drvBuch("AusgeliehenPerson") = coBuchGeliehen.Text
-            drvBuch.EndEdit()
-            BuchChangeFields()
+            If vNeuRB = False Then
+                drvBuch("AusgeliehenPerson") = coBuchGeliehen.Text
+                drvBuch.EndEdit()
+                BuchChangeFields()
+            End If
 
         End If
 

@@ -36,12 +36,16 @@ Partial Public Class foStart
                             MessageBox.Show("Die Datei:  " & vNewPfad & zs & " kann nicht gelöscht werden, weil impress sie schon für die Vorschau geöffnet hat. Wählen Sie zuerst ein anderes Buch und als zweites nochmals dieses eBook. Klicken Sie nun mit der rechten Maustaste direkt auf die Datei und löschen Sie diese.", "eBook-Datei kann nicht gelöscht werden", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             Exit Sub
                         Else
-                            ' For other IO errors on a PDF, the browser is replaced and after a
-                            ' three-second wait the delete is tried once more; if that retry
-                            ' throws, the exception leaves this method and the database row stays.
+                            ' For other IO errors on a PDF, the browser is replaced in its panel
+                            ' and after a three-second wait the delete is tried once more; if that
+                            ' retry throws, the exception leaves this method and the database row
+                            ' stays.
                             Me.BuchWebBrowser.Navigate("About:Blank")
                             Me.BuchWebBrowser.Dispose()
                             Me.BuchWebBrowser = New System.Windows.Forms.WebBrowser
+                            Me.BuchWebBrowser.Dock = DockStyle.Fill
+                            Me.panelBuch2.Controls.Add(Me.BuchWebBrowser)
+                            Me.BuchWebBrowser.BringToFront()
                             Me.BuchWebBrowser.Refresh(WebBrowserRefreshOption.Completely)
                             Thread.Sleep(3000)
                             My.Computer.FileSystem.DeleteFile(vNewPfad, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
