@@ -496,7 +496,7 @@ Public Class SearchViewTests
         ff.coFields.SelectedIndex = ff.coFields.FindStringExact("Titel")
         Answering(Sub() Run(ff, "coFields_KeyDown", ff.coFields, New KeyEventArgs(Keys.Enter)))
         ff.coFldOperator.Text = "LIKE"
-        ff.coFldWert.Text = "ahr"
+        ff.coFldWert.Text = "Jahr"
         Answering(Sub() ff.btFldInsert.PerformClick())
         ff.opBuchJahr.Checked = True
         ff.chEmpty.Checked = True

@@ -1227,7 +1227,7 @@ Public Class foFilter
 
         'Bei Jahresabfragen wird kein Operator benötigt.
         'Sonst prüfen ob der Operator zwischen Datenfeld und Wert gewählt wurde.
-        If InStr(coFldWert.Text, "Jahr") = 0 And coFldOperator.Text = "operator" Then
+        If vFldArt <> "Date" And coFldOperator.Text = "operator" Then
             MessageBox.Show("Zwischen dem Datenfeld und dem Wert braucht es einen Operator, wie ein Gleichheitszeichen oder ähnlich.", "Fehlender Operand wählen", MessageBoxButtons.OK, MessageBoxIcon.Information)
             coFldOperator.Focus()
             Exit Sub
@@ -1270,8 +1270,9 @@ Public Class foFilter
                 teFldSql.Text = teFldSql.Text & "("
             End If
 
-            ' A year condition is added to the earlier ones like any other, as YEAR(field) = year.
-            If InStr(coFldWert.Text, "Jahr") <> 0 Then
+            ' A year condition (a date field's "<field> Jahr <year>") is added to the earlier ones
+            ' like any other, as YEAR(field) = year; a text that holds "Jahr" stays a text.
+            If vFldArt = "Date" Then
                 teFldSql.Text = teFldSql.Text & " YEAR(" & Strings.Left(coFldWert.Text, InStr(coFldWert.Text, " ")) & ") = " & Strings.Right(coFldWert.Text, 4)
             'Bei LIKE wird das Prozentzeichen vorne und hinten angehängt.
             ElseIf InStr(coFldOperator.Text, "LIKE") > 0 Then
