@@ -1227,7 +1227,7 @@ Public Class foFilter
 
         'Bei Jahresabfragen wird kein Operator benötigt.
         'Sonst prüfen ob der Operator zwischen Datenfeld und Wert gewählt wurde.
-        If vFldArt <> "Date" And coFldOperator.Text = "operator" Then
+        If Not (vFldArt = "Date" And InStr(coFldWert.Text, "Jahr") <> 0) And coFldOperator.Text = "operator" Then
             MessageBox.Show("Zwischen dem Datenfeld und dem Wert braucht es einen Operator, wie ein Gleichheitszeichen oder ähnlich.", "Fehlender Operand wählen", MessageBoxButtons.OK, MessageBoxIcon.Information)
             coFldOperator.Focus()
             Exit Sub
@@ -1272,7 +1272,7 @@ Public Class foFilter
 
             ' A year condition (a date field's "<field> Jahr <year>") is added to the earlier ones
             ' like any other, as YEAR(field) = year; a text that holds "Jahr" stays a text.
-            If vFldArt = "Date" Then
+            If vFldArt = "Date" And InStr(coFldWert.Text, "Jahr") <> 0 Then
                 teFldSql.Text = teFldSql.Text & " YEAR(" & Strings.Left(coFldWert.Text, InStr(coFldWert.Text, " ")) & ") = " & Strings.Right(coFldWert.Text, 4)
             'Bei LIKE wird das Prozentzeichen vorne und hinten angehängt.
             ElseIf InStr(coFldOperator.Text, "LIKE") > 0 Then
