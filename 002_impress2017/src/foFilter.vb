@@ -1225,9 +1225,13 @@ Public Class foFilter
         'Feld und Wert mit der jeweiligen Where-Abfrage verknüpfen.
         'Im SQL Command Feld = "Wert" oder "Wert" Operator Feld = "Wert".
 
+        ' A year condition is a date field's "<field> Jahr <year>" entry; a text that holds "Jahr"
+        ' stays a text.
+        Dim vJahr As Boolean = vFldArt = "Date" And InStr(coFldWert.Text, "Jahr") <> 0
+
         'Bei Jahresabfragen wird kein Operator benötigt.
         'Sonst prüfen ob der Operator zwischen Datenfeld und Wert gewählt wurde.
-        If Not (vFldArt = "Date" And InStr(coFldWert.Text, "Jahr") <> 0) And coFldOperator.Text = "operator" Then
+        If Not vJahr And coFldOperator.Text = "operator" Then
             MessageBox.Show("Zwischen dem Datenfeld und dem Wert braucht es einen Operator, wie ein Gleichheitszeichen oder ähnlich.", "Fehlender Operand wählen", MessageBoxButtons.OK, MessageBoxIcon.Information)
             coFldOperator.Focus()
             Exit Sub
@@ -1270,9 +1274,8 @@ Public Class foFilter
                 teFldSql.Text = teFldSql.Text & "("
             End If
 
-            ' A year condition (a date field's "<field> Jahr <year>") is added to the earlier ones
-            ' like any other, as YEAR(field) = year; a text that holds "Jahr" stays a text.
-            If vFldArt = "Date" And InStr(coFldWert.Text, "Jahr") <> 0 Then
+            ' A year condition is added to the earlier ones like any other, as YEAR(field) = year.
+            If vJahr Then
                 teFldSql.Text = teFldSql.Text & " YEAR(" & Strings.Left(coFldWert.Text, InStr(coFldWert.Text, " ")) & ") = " & Strings.Right(coFldWert.Text, 4)
             'Bei LIKE wird das Prozentzeichen vorne und hinten angehängt.
             ElseIf InStr(coFldOperator.Text, "LIKE") > 0 Then
